@@ -1,0 +1,52 @@
+Partial Class FrmDepositRemit
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ImgLstButton As System.Windows.Forms.ImageList
+    Friend WithEvents PnlTop As System.Windows.Forms.Panel
+    Friend WithEvents BtnInformation As System.Windows.Forms.Button
+    Friend WithEvents LblTitle As System.Windows.Forms.Label
+    Friend WithEvents TxtRecordNum As System.Windows.Forms.TextBox
+    Friend WithEvents LblRecordCount As System.Windows.Forms.Label
+    Friend WithEvents BtnLast As System.Windows.Forms.Button
+    Friend WithEvents BtnNext As System.Windows.Forms.Button
+    Friend WithEvents BtnBack As System.Windows.Forms.Button
+    Friend WithEvents BtnFirst As System.Windows.Forms.Button
+    Friend WithEvents PnlBottom As System.Windows.Forms.Panel
+    Friend WithEvents BtnPrint As System.Windows.Forms.Button
+    Friend WithEvents BtnConfirm As System.Windows.Forms.Button
+    Friend WithEvents BtnLock As System.Windows.Forms.Button
+    Friend WithEvents BtnDelete As System.Windows.Forms.Button
+    Friend WithEvents BtnNew As System.Windows.Forms.Button
+    Friend WithEvents BtnSave As System.Windows.Forms.Button
+    Friend WithEvents TabPaid As System.Windows.Forms.TabControl
+    Friend WithEvents TabPageSearch As System.Windows.Forms.TabPage
+    Friend WithEvents TabPagePaid As System.Windows.Forms.TabPage
+    Friend WithEvents ImgLstTab As System.Windows.Forms.ImageList
+    Friend WithEvents GrpPreviewOption As System.Windows.Forms.GroupBox
+    Friend WithEvents BtnSearchBeneficiary As System.Windows.Forms.Button
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents CmbSearchBeneficiary As System.Windows.Forms.ComboBox
+    Friend WithEvents BtnSearchSender As System.Windows.Forms.Button
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents CmbSearchSender As System.Windows.Forms.ComboBox
+    Friend WithEvents TxtSearchAddress As System.Windows.Forms.TextBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents TxtSearchPhone As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents CmbSearchCurrency As System.Windows.Forms.ComboBox
+    Friend WithEvents TxtSearchGeneralNo As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents TxtSearchAmount As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents BtnPreview As System.Windows.Forms.Button
+    Friend WithEvents GrpPaymentInformation As System.Windows.Forms.GroupBox
+    Friend WithEvents PnlPayCommCurrency As System.Windows.Forms.Panel
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents TxtPayCommPercent As System.Windows.Forms.TextBox
+    Friend WithEvents LnkPayWages As System.Windows.Forms.LinkLabel
+    Friend WithEvents TxtPayCommValue As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents LblPayNet As System.Windows.Forms.Label
+    Friend WithEvents CmbPayComm As System.Windows.Forms.ComboBox
+End Class

@@ -1,0 +1,57 @@
+Partial Class FrmDepositRemit
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents TxtPayAmount As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents TxtPayPrice As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents CmbPayPriceMethod As System.Windows.Forms.ComboBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents CmbPayAccount As System.Windows.Forms.ComboBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents CmbPayCurrency As System.Windows.Forms.ComboBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents BtnBeneficiary As System.Windows.Forms.Button
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents CmbBeneficiary As System.Windows.Forms.ComboBox
+    Friend WithEvents TxtPayNet As System.Windows.Forms.TextBox
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents TxtNote As System.Windows.Forms.TextBox
+    Friend WithEvents TxtPayDeserve As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents TxtPayRemainder As System.Windows.Forms.TextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents DtpPayDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents BtnPaid As System.Windows.Forms.Button
+    Friend WithEvents LblSender As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents BtnPaidMovements As System.Windows.Forms.Button
+    Friend WithEvents BtnNotice As System.Windows.Forms.Button
+    Friend WithEvents ChkShowShowRemittancesPaid As System.Windows.Forms.CheckBox
+    Friend WithEvents GrpRemitInformation As System.Windows.Forms.GroupBox
+    Friend WithEvents LblRemitTotalPaid As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents LblRemitAmount As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents LblRemitCurrency As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents LblRemitFromBranch As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents LblRemitReceiptAccount As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents LblRemitDate As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents LblRemitGeneralNo As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents CMnuAccount As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents CMnuCard As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMnuLedger As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CMnuBalance As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DgvResult As Super.exDataGridView
+    Friend WithEvents ColStatus As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents ColGeneralNo As System.Windows.Forms.DataGridViewTextBoxColumn
+End Class

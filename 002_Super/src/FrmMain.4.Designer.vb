@@ -1,0 +1,4 @@
+Partial Class FrmMain
+    Inherits System.Windows.Forms.Form
+
+End Class

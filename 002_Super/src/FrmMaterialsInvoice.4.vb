@@ -1,0 +1,354 @@
+Partial Public Class FrmMaterialsInvoice
+    Inherits Form
+
+    Private Sub FrmMaterialsInvoice_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Icon = FrmMain.Icon
+
+        Label1.Text = getLanguage(52)
+        Label2.Text = getLanguage(132)
+        LnkCheck.Text = getLanguage(216)
+        Label4.Text = getLanguage(321)
+        Label3.Text = getLanguage(47)
+        Label5.Text = getLanguage(901)
+        Label6.Text = getLanguage(902)
+        Label8.Text = getLanguage(903)
+        Label9.Text = getLanguage(905)
+        Label10.Text = getLanguage(45)
+        Label11.Text = getLanguage(64)
+        Label13.Text = getLanguage(86)
+        Label12.Text = getLanguage(785)
+        Label12.Tag = getLanguage(785)
+        Label14.Text = getLanguage(1010)
+        Label14.Tag = getLanguage(1010)
+        Label16.Text = getLanguage(1026)
+        LblDocumentNo.Text = getLanguage(53)
+
+        CMnuCard.Text = getLanguage(307) & "..."
+        CMnuLedger.Text = getLanguage(25) & "..."
+        CMnuBalance.Text = getLanguage(82) & "..."
+
+        BtnNew.Text = getLanguage(49)
+        BtnDelete.Text = getLanguage(50)
+        BtnPrint.Text = getLanguage(250)
+
+        With CmbMethod
+
+            .Items.Clear()
+            .Items.Add(getLanguage(143))
+            .Items.Add(getLanguage(331))
+            .Items.Add(getLanguage(216))
+            .Items.Add(getLanguage(144))
+            .SelectedIndex = 0
+        End With
+
+
+        Select Case InvoiceCode
+            Case 101
+                Text = getLanguage(899)
+                LblNetWrite.BackColor = Color.FromArgb(0, 180, 110)
+            Case 102
+                Text = getLanguage(900)
+                LblNetWrite.BackColor = Color.FromArgb(244, 52, 52)
+            Case 103
+                'اذن لصرف مواد
+                Text = getLanguage(910)
+                LblNetWrite.BackColor = Color.FromArgb(188, 54, 168)
+
+                ' Issue slips are fixed to method 3, and the combo is disabled so it cannot
+                ' change.
+                CmbMethod.SelectedIndex = 3
+                CmbMethod.Enabled = False
+                ColDiscount.Visible = False
+                Label6.Visible = False
+
+                Label8.Visible = False
+                Label16.Visible = False
+                TxtDiscountItems.Visible = False
+                TxtDiscountValue.Visible = False
+                TxtAddedValue.Visible = False
+                DgvExpenses.Visible = False
+                GroupBox3.Visible = False
+                ' With the discount and expense controls hidden, the total, grid and net label are
+                ' moved up and widened to fill the gap.
+                TxtTotal.Location = TxtAddedValue.Location
+                Label5.Location = Label16.Location
+                ' The grid is stretched down to 5 px above the total box.
+                DgvDetails.Height = TxtTotal.Top - 5 - DgvDetails.Top
+                LblNetWrite.Width = DgvDetails.Width
+                LblNetWrite.Left = DgvDetails.Left
+                Label15.Width = LblNetWrite.Width
+                Label15.Left = LblNetWrite.Left + 1
+                Label15.Top = LblNetWrite.Top + 1
+
+            Case 106
+                'مرتجع الشراء
+                Text = getLanguage(966)
+                LblNetWrite.BackColor = Color.FromArgb(3, 198, 109)
+
+                ' Visual styles have to be off for the custom header back colors to take effect.
+                DgvDetails.EnableHeadersVisualStyles = False
+                DgvDetails.ColumnHeadersDefaultCellStyle.BackColor = DgvDetails.BackgroundColor
+                DgvDetails.RowHeadersDefaultCellStyle.BackColor = DgvDetails.ColumnHeadersDefaultCellStyle.BackColor
+            Case 107
+                'مرتجع مبيعات
+                Text = getLanguage(967)
+                LblNetWrite.BackColor = Color.FromArgb(244, 52, 52)
+
+                DgvDetails.EnableHeadersVisualStyles = False
+                DgvDetails.ColumnHeadersDefaultCellStyle.BackColor = DgvDetails.BackgroundColor
+                DgvDetails.RowHeadersDefaultCellStyle.BackColor = DgvDetails.ColumnHeadersDefaultCellStyle.BackColor
+        End Select
+
+        ColStore.HeaderText = getLanguage(138)
+        ColMaterial.HeaderText = getLanguage(158)
+        ColUnit.HeaderText = getLanguage(118)
+        ColCount.HeaderText = getLanguage(294)
+        ColPrice.HeaderText = getLanguage(134)
+        ColTotal.HeaderText = getLanguage(137)
+        ColDiscount.ToolTipText = getLanguage(88) & " %"
+        ColNet.HeaderText = getLanguage(133)
+        ColNote.HeaderText = getLanguage(45)
+
+        ColExDiscount.HeaderText = getLanguage(88)
+        ColExAdded.HeaderText = getLanguage(1025)
+        ColExCurrency.HeaderText = getLanguage(321)
+        ColExAccount.HeaderText = getLanguage(47)
+        ColExContraAccount.HeaderText = getLanguage(56)
+        ColExNote.HeaderText = getLanguage(45)
+
+
+        MnuCost.Text = getLanguage(894)
+        MnuPurchase.Text = getLanguage(895)
+        MnuSale.Text = getLanguage(896)
+        MnuDistributor.Text = getLanguage(897)
+        MnuWhole.Text = getLanguage(898)
+        MnuLastPurchase.Text = getLanguage(908)
+        MnuLastSale.Text = getLanguage(909)
+        MnuLastPurchaseOfAccount.Text = getLanguage(964)
+        MnuLastSaleOfAccount.Text = getLanguage(965)
+        MnuHideLastPurchase.Text = getLanguage(1020)
+
+        ColCount.DefaultCellStyle.Format = getFormatNumber(True)
+        ColPrice.DefaultCellStyle.Format = getFormatNumber(False)
+        ColTotal.DefaultCellStyle.Format = getFormatNumber(False)
+        ColNet.DefaultCellStyle.Format = getFormatNumber(False)
+
+        setFormatDateTimePicker(DtpDate, False)
+
+        DgvDetails.AlternatingRowsDefaultCellStyle.BackColor = colorMaritalRowsDataGrid()
+        ColExDiscount.DefaultCellStyle.Format = getFormatNumber(False)
+        ColExAdded.DefaultCellStyle.Format = getFormatNumber(False)
+        DgvExpenses.AlternatingRowsDefaultCellStyle.BackColor = colorMaritalRowsDataGrid()
+
+
+        BtnNext.Image = Image.FromFile(Application.StartupPath & "\img\MoveNext.png")
+        BtnLast.Image = Image.FromFile(Application.StartupPath & "\img\MoveLast.png")
+        BtnBack.Image = Image.FromFile(Application.StartupPath & "\img\MoveBack.png")
+        BtnFirst.Image = Image.FromFile(Application.StartupPath & "\img\MoveFirst.png")
+        RotateImageRightLayout(BtnNext.Image)
+        RotateImageRightLayout(BtnLast.Image)
+        RotateImageRightLayout(BtnBack.Image)
+        RotateImageRightLayout(BtnFirst.Image)
+
+        BtnSetting.Image = Image.FromFile(Application.StartupPath & "\img\Range.png")
+        CMnuLedger.Image = Image.FromFile(Application.StartupPath & "\img\Ledger.png")
+        CMnuBalance.Image = Image.FromFile(Application.StartupPath & "\img\Currency.png")
+        BtnSave.Image = Image.FromFile(Application.StartupPath & "\img\Save.png")
+        BtnNew.Image = Image.FromFile(Application.StartupPath & "\img\New.png")
+        BtnDelete.Image = Image.FromFile(Application.StartupPath & "\img\Delete.png")
+        BtnLock.Image = Image.FromFile(Application.StartupPath & "\img\Lock.png")
+        BtnPrint.Image = Image.FromFile(Application.StartupPath & "\img\Print.png")
+
+        FillCombo(CmbCurrency, "Viw_Branch_Currencies", "currency_name", "Currecny_ID", "", 0, "Branch_ID=" & Val(currentLoginBranchId), "Currecny_Order")
+
+        ' The form is reset first, and a stored invoice is loaded over it only when ReadMoveId >
+        ' 0.
+        BtnNew_Click(BtnNew, Nothing)
+
+        If ReadMoveId > 0 Then ReadData()
+        ' Settings are kept under the same application/section keys, and the HideLastPurchase flag
+        ' is keyed per invoice code.
+        MnuHideLastPurchase.Checked = CBool(GetSetting("SuperForAccounting", "MaterialInvoice", "HideLastPurchase" & InvoiceCode, "False"))
+        LblInvoiceProfit.Tag = CInt(GetSetting("SuperForAccounting", "MaterialInvoice", "InvoiceSaleProfit", 0))
+
+        Label7_TextChanged(Nothing, Nothing)
+    End Sub
+    Private Sub BtnNew_Click(sender As Object, e As EventArgs) Handles BtnNew.Click
+
+        ' Users without permission 2005 are limited to unlocked invoices. The same filter is
+        ' applied to the record count below.
+        If Not Permission.GetPermissionScalar(currentLoginUserId, 2005, currentLoginBranchId) Then
+            WhereReadLock = "InvoiceIsLocked = 0"
+        Else
+            WhereReadLock = ""
+        End If
+        oldNet = 0
+        ' The count covers only this invoice code in the current branch.
+        LblRecordCount.Text = "/" & getRecordCountTable("Tb_Material_Invoice", "Id", Identities, "InvoiceCode = " & InvoiceCode & " AND InvoiceBranchId=" & currentLoginBranchId & IIf(WhereReadLock.Trim.Length > 0, " AND " & WhereReadLock, ""))
+
+
+        ' Passing CmbCurrency as sender, rather than Nothing, makes the method and account refresh
+        ' actually run.
+        CmbMethod_SelectedIndexChanged(CmbCurrency, Nothing)
+        ' The cash account list uses the same types as payment method 0 ("1, 2").
+        FillCombo(CmbCashAccount, "F_LoadAccountsDefault('1, 2', " & CmbCurrency.SelectedValue & ", " & Val(currentLoginBranchId) & ", " & Val(currentLoginUserId) & ")", "Acc_Serial_No+' '+Acc_Name", "ID", "", 0, "", "")
+
+
+        With ColStore
+            ' The column gets its own copy of the store table.
+            .DataSource = GetDataTable("Tb_Store", "*", "BranchId = " & currentLoginBranchId, "").Copy
+            .DisplayMember = "StoreName"
+            .ValueMember = "Id"
+        End With
+
+        ' Expense account types depend on the invoice code: 101 uses "8, 28", 107 uses "8", and
+        ' 102/106 use "7". Code 103 and any other code keep "0".
+        Dim TypeId As String = "0"
+        Select Case InvoiceCode
+            Case 101
+                TypeId = "8, 28"
+            Case 107
+                TypeId = "8"
+            Case 102, 106
+                TypeId = "7"
+        End Select
+
+        With GetDataTable("F_LoadAccountsDefault('" & TypeId & "', " & CmbCurrency.SelectedValue & ", " & Val(currentLoginBranchId) & ", " & Val(currentLoginUserId) & ")", "ID, Acc_Serial_No+' '+Acc_Name AS AccountName", "", "")
+            'البند الاضافي
+            DgvExpenses.Rows.Clear()
+            ColExCurrency.DataSource = CType(CmbCurrency.DataSource, DataTable).Copy
+            ColExCurrency.DisplayMember = CmbCurrency.DisplayMember
+            ColExCurrency.ValueMember = CmbCurrency.ValueMember
+            If .Rows.Count > 0 Then
+                For i = 0 To .Rows.Count - 1
+                    ' One expense row per default account. The cell shows the account name and its
+                    ' Tag holds the account ID.
+                    DgvExpenses.Rows.Add(New Object() {"", "", CmbCurrency.SelectedValue, .Rows(i).Item("AccountName")})
+                    DgvExpenses.Rows.Item(i).Cells("ColExAccount").Tag = .Rows(i).Item("ID")
+                Next
+            End If
+
+        End With
+
+        ' The stored price type is saved per invoice code. It must be a valid index into the
+        ' ToolStripMenuItem entries of MnuPrices, or the lookup throws.
+        Dim idx As Integer = Val(GetSetting("SuperForAccounting", "MaterialInvoice", "PriceType" & InvoiceCode, "0"))
+        MnuCost_Click(MnuPrices.Items.OfType(Of ToolStripMenuItem).ToList()(idx), Nothing)
+        BtnLock.Tag = False
+        CheckData = New ClsCheckData
+        BtnSave.Tag = 0
+        TxtRecordNum.Text = "+"
+
+        LblTitle.Text = Me.Text & " (" & getLanguage(49).ToString & ")"
+        LblTitle.Tag = 0
+        TxtSearch.Text = ""
+        TxtSearch_Leave(TxtSearch, Nothing)
+
+        DgvDetails.Rows.Clear()
+
+        DtpDate.Value = Now
+        TxtNote.Text = ""
+        TxtDocumentNo.Text = ""
+
+        SumRecords()
+        DgvExpenses_CellEndEdit(Nothing, Nothing)
+        EnabledState()
+        LblRecordCount_Resize(Nothing, Nothing)
+        DgvDetails.Focus()
+        ' The cursor is placed on column 1 of the new row so that entry starts there.
+        DgvDetails.CurrentCell = DgvDetails.Rows(DgvDetails.NewRowIndex).Cells(1)
+    End Sub
+    Private Sub CmbMethod_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbMethod.SelectedIndexChanged, CmbCurrency.SelectedIndexChanged
+        ' Does nothing while the form is not yet visible, or before the currency combo is bound
+        ' and has a currency selected. The call from the first BtnNew_Click during Load therefore
+        ' exits here.
+        If Not Me.Visible Or CmbCurrency.ValueMember.Length = 0 OrElse Val(CmbCurrency.SelectedValue) = 0 Then Exit Sub
+        ' Only a non-Nothing sender does the work, so a caller can pass Nothing to skip it.
+        If sender IsNot Nothing Then
+            Dim TypeId As String = "0"
+            LnkCheck.Visible = False
+            ' Index 3 gets no account type. For that method the account combo is unbound and
+            ' free-typed instead.
+            Select Case CmbMethod.SelectedIndex
+                Case 0
+                    TypeId = "1, 2"
+                Case 1
+                    TypeId = "3, 4"
+                Case 2
+                    TypeId = "16"
+                    LnkCheck.Visible = True
+            End Select
+
+            ' The payment, remaining and balance fields appear only for method 3 on codes 101,
+            ' 102, 106 and 107. Code 103 forces method 3 but keeps them hidden.
+            Label11.Visible = CmbMethod.SelectedIndex = 3 And (InvoiceCode = 101 Or InvoiceCode = 102 Or InvoiceCode = 106 Or InvoiceCode = 107)
+            TxtPayment.Visible = Label11.Visible
+            TxtPayment.Text = ""
+            Label13.Visible = Label11.Visible
+            CmbCashAccount.Visible = Label11.Visible
+            Label12.Visible = Label11.Visible
+            TxtRemaining.Visible = Label11.Visible
+            ' The payment is cleared above, so the remaining amount starts at the full net.
+            TxtRemaining.Text = TxtNet.Text
+
+            Label14.Visible = Label11.Visible
+            TxtAccountBalance.Visible = Label11.Visible
+            If CmbMethod.SelectedIndex <> 3 Then
+                FillCombo(CmbAccount, "F_LoadAccountsDefault('" & TypeId & "', " & CmbCurrency.SelectedValue & ", " & Val(currentLoginBranchId) & ", " & Val(currentLoginUserId) & ")", "Acc_Serial_No+' '+Acc_Name", "ID", "", 0, IIf(CmbMethod.SelectedIndex = 0 Or CmbMethod.SelectedIndex = 1, "Branch_ID = " & Val(currentLoginBranchId), ""), "")
+                CmbAccount.DropDownStyle = ComboBoxStyle.DropDownList
+                ' The expense grid is resized to fit whichever of these field layouts is shown.
+                DgvExpenses.Height = Label15.Top + Label15.Height - DgvExpenses.Top
+            Else
+                CmbAccount.DataSource = Nothing
+                CmbAccount.Text = ""
+                CmbAccount.BackColor = Color.White
+                CmbAccount.DropDownStyle = ComboBoxStyle.DropDown
+                DgvExpenses.Height = TxtNet.Top + TxtNet.Height - DgvExpenses.Top
+            End If
+
+            ' Expense currencies follow the invoice currency only while no discount or added value
+            ' has been entered. Amounts that were already typed keep the currency they were
+            ' entered in.
+            If getNumber(TxtDiscountValue.Text) = 0 And getNumber(TxtAddedValue.Text) = 0 Then
+                For i = 0 To DgvExpenses.Rows.Count - 1
+                    DgvExpenses.Rows.Item(i).Cells("ColExCurrency").Value = CmbCurrency.SelectedValue
+                Next
+            End If
+            DgvExpenses_CellEndEdit(Nothing, Nothing)
+        End If
+    End Sub
+
+    Private Sub CmbAccount_KeyPress(sender As Object, e As KeyPressEventArgs) Handles CmbAccount.KeyPress
+
+        ' CmbAccount.Tag is 1 only while FillAccount runs. Afterwards it is reset to 0 and the
+        ' change handler is called once directly.
+        If Asc(e.KeyChar) = Keys.Enter Then
+            If sender.Text.Trim.Length > 0 Then
+                CmbAccount.Tag = 1
+                FillAccount(sender, "F_LoadAccountSearchBy(4," & CmbCurrency.SelectedValue & ", " & currentLoginBranchId & ", " & currentLoginUserId & ")", "Acc_Serial_No +' '+Acc_Name", "Acc_Kind=0 AND Branch_ID=" & Val(currentLoginBranchId))
+                CmbAccount.Tag = 0
+                CmbAccount_SelectedIndexChanged(CmbAccount, Nothing)
+            End If
+
+        End If
+    End Sub
+    Private Sub DgvDetails_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles DgvDetails.CellBeginEdit
+        If DgvDetails.Columns(e.ColumnIndex) Is ColMaterial Then
+            ' The material's id and name are captured before the edit starts.
+            BeginEditMaterialId = DgvDetails.CurrentCell.Tag
+            BeginEditMaterialName = DgvDetails.CurrentCell.Value
+        ElseIf DgvDetails.Columns(e.ColumnIndex) Is ColUnit Then
+            ' The unit's selected index is captured before the edit starts.
+            BeginEditMaterialUnit = getSelectedIndexComboBoxCell(DgvDetails.CurrentCell)
+        ElseIf DgvDetails.Columns(e.ColumnIndex) Is ColCount Or DgvDetails.Columns(e.ColumnIndex) Is ColPrice Then
+            ' ColTotal.Tag records which side was edited last: 0 after count or price, 1 after the
+            ' total itself.
+            DgvDetails.Rows(e.RowIndex).Cells("ColTotal").Tag = 0
+
+        ElseIf DgvDetails.Columns(e.ColumnIndex) Is ColTotal Then
+            DgvDetails.Rows(e.RowIndex).Cells("ColTotal").Tag = 1
+
+        End If
+    End Sub
+
+End Class

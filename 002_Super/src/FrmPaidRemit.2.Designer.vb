@@ -1,0 +1,49 @@
+Partial Class FrmPaidRemit
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ImgLstButton As System.Windows.Forms.ImageList
+    Friend WithEvents BtnInformation As System.Windows.Forms.Button
+    Friend WithEvents LblTitle As System.Windows.Forms.Label
+    Friend WithEvents TxtRecordNum As System.Windows.Forms.TextBox
+    Friend WithEvents LblRecordCount As System.Windows.Forms.Label
+    Friend WithEvents BtnLast As System.Windows.Forms.Button
+    Friend WithEvents BtnNext As System.Windows.Forms.Button
+    Friend WithEvents BtnBack As System.Windows.Forms.Button
+    Friend WithEvents BtnFirst As System.Windows.Forms.Button
+    Friend WithEvents BtnPrint As System.Windows.Forms.Button
+    Friend WithEvents BtnConfirm As System.Windows.Forms.Button
+    Friend WithEvents BtnLock As System.Windows.Forms.Button
+    Friend WithEvents BtnDelete As System.Windows.Forms.Button
+    Friend WithEvents BtnNew As System.Windows.Forms.Button
+    Friend WithEvents BtnSave As System.Windows.Forms.Button
+    Friend WithEvents ImgLstTab As System.Windows.Forms.ImageList
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents TxtPayCommPercent As System.Windows.Forms.TextBox
+    Friend WithEvents LnkPayWages As System.Windows.Forms.LinkLabel
+    Friend WithEvents TxtPayCommValue As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents LblPayNet As System.Windows.Forms.Label
+    Friend WithEvents CmbPayComm As System.Windows.Forms.ComboBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents TxtPayAmount As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents TxtPayPrice As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents CmbPayPriceMethod As System.Windows.Forms.ComboBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents CmbPayAccount As System.Windows.Forms.ComboBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents LnkCheck As System.Windows.Forms.LinkLabel
+    Friend WithEvents OptCheck As System.Windows.Forms.RadioButton
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents CmbPayMethod As System.Windows.Forms.ComboBox
+    Friend WithEvents CmbPayCurrency As System.Windows.Forms.ComboBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents BtnBeneficiary As System.Windows.Forms.Button
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents CmbBeneficiary As System.Windows.Forms.ComboBox
+    Friend WithEvents TxtPayNet As System.Windows.Forms.TextBox
+    Friend WithEvents TxtRelationship As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents TxtReceiverAddress As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,49 @@
+Partial Class FrmReceiptRemit
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents BtnInformation As Button
+    Friend WithEvents LblTitle As Label
+    Friend WithEvents TxtRecordNum As TextBox
+    Friend WithEvents LblRecordCount As Label
+    Friend WithEvents BtnLast As Button
+    Friend WithEvents BtnNext As Button
+    Friend WithEvents BtnBack As Button
+    Friend WithEvents BtnFirst As Button
+    Friend WithEvents ImgLstButton As ImageList
+    Friend WithEvents BtnPrint As Button
+    Friend WithEvents BtnConfirm As Button
+    Friend WithEvents BtnLock As Button
+    Friend WithEvents BtnCancel As Button
+    Friend WithEvents BtnDelete As Button
+    Friend WithEvents BtnNew As Button
+    Friend WithEvents BtnSave As Button
+    Friend WithEvents DtpDate As DateTimePicker
+    Friend WithEvents Label1 As Label
+    Friend WithEvents CmbRemitType As ComboBox
+    Friend WithEvents CmbRemitCurrency As ComboBox
+    Friend WithEvents Label3 As Label
+    Friend WithEvents TxtRemitAmount As TextBox
+    Friend WithEvents Label4 As Label
+    Friend WithEvents Label5 As Label
+    Friend WithEvents TxtRemitCommValue As TextBox
+    Friend WithEvents Label6 As Label
+    Friend WithEvents TxtRemitCommPercent As TextBox
+    Friend WithEvents CmbCountry As ComboBox
+    Friend WithEvents CmbDeliveryType As ComboBox
+    Friend WithEvents Label8 As Label
+    Friend WithEvents Label9 As Label
+    Friend WithEvents CmbService As ComboBox
+    Friend WithEvents TxtSenderAddress As TextBox
+    Friend WithEvents BtnBeneficiary As Button
+    Friend WithEvents Label11 As Label
+    Friend WithEvents CmbBeneficiary As ComboBox
+    Friend WithEvents BtnSender As Button
+    Friend WithEvents Label10 As Label
+    Friend WithEvents CmbSender As ComboBox
+    Friend WithEvents Label12 As Label
+    Friend WithEvents CmbReason As ComboBox
+    Friend WithEvents Label17 As Label
+    Friend WithEvents Label15 As Label
+    Friend WithEvents TxtBeneficiaryPhone As TextBox
+    Friend WithEvents Label14 As Label
+End Class

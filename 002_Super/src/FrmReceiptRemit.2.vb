@@ -1,0 +1,4 @@
+Partial Public Class FrmReceiptRemit
+    Inherits Form
+
+End Class

@@ -1,0 +1,54 @@
+Partial Class FrmRemitBank
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents PnlTop As System.Windows.Forms.Panel
+    Friend WithEvents BtnInformation As System.Windows.Forms.Button
+    Friend WithEvents LblTitle As System.Windows.Forms.Label
+    Friend WithEvents TxtRecordNum As System.Windows.Forms.TextBox
+    Friend WithEvents LblRecordCount As System.Windows.Forms.Label
+    Friend WithEvents BtnLast As System.Windows.Forms.Button
+    Friend WithEvents BtnNext As System.Windows.Forms.Button
+    Friend WithEvents BtnBack As System.Windows.Forms.Button
+    Friend WithEvents BtnFirst As System.Windows.Forms.Button
+    Friend WithEvents ImgLstButton As System.Windows.Forms.ImageList
+    Friend WithEvents PnlBottom As System.Windows.Forms.Panel
+    Friend WithEvents BtnPrint As System.Windows.Forms.Button
+    Friend WithEvents BtnConfirm As System.Windows.Forms.Button
+    Friend WithEvents BtnLock As System.Windows.Forms.Button
+    Friend WithEvents BtnCancel As System.Windows.Forms.Button
+    Friend WithEvents BtnDelete As System.Windows.Forms.Button
+    Friend WithEvents BtnNew As System.Windows.Forms.Button
+    Friend WithEvents BtnSave As System.Windows.Forms.Button
+    Friend WithEvents GrpRemitInformation As System.Windows.Forms.GroupBox
+    Friend WithEvents DtpDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents CmbRemitType As System.Windows.Forms.ComboBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents CmbRemitCurrency As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents TxtRemitAmount As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents CmbCountry As System.Windows.Forms.ComboBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents BtnBeneficiary As System.Windows.Forms.Button
+    Friend WithEvents CmbBeneficiary As System.Windows.Forms.ComboBox
+    Friend WithEvents BtnSender As System.Windows.Forms.Button
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents CmbSender As System.Windows.Forms.ComboBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents CmbReason As System.Windows.Forms.ComboBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents TxtBeneficiaryAddress As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GrpReceiptInformation As System.Windows.Forms.GroupBox
+    Friend WithEvents GrpSendInformation As System.Windows.Forms.GroupBox
+    Friend WithEvents CmbRecCurrency As System.Windows.Forms.ComboBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents CmbRecMethod As System.Windows.Forms.ComboBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents PnlBank As System.Windows.Forms.Panel
+    Friend WithEvents LnkCheck As System.Windows.Forms.LinkLabel
+    Friend WithEvents OptPayment As System.Windows.Forms.RadioButton
+    Friend WithEvents OptCheck As System.Windows.Forms.RadioButton
+End Class

@@ -1,0 +1,52 @@
+Partial Class FrmRemitBank
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents CmbSenComm As System.Windows.Forms.ComboBox
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents TxtSenAmount As System.Windows.Forms.TextBox
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents TxtSenPrice As System.Windows.Forms.TextBox
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents CmbSenPriceMethod As System.Windows.Forms.ComboBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents TxtNote As System.Windows.Forms.TextBox
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents TxtUID As System.Windows.Forms.TextBox
+    Friend WithEvents LblUID As System.Windows.Forms.Label
+    Friend WithEvents LnkRecWages As System.Windows.Forms.LinkLabel
+    Friend WithEvents LnkSenWages As System.Windows.Forms.LinkLabel
+    Friend WithEvents PnlRecComm As System.Windows.Forms.Panel
+    Friend WithEvents PnlSenComm As System.Windows.Forms.Panel
+    Friend WithEvents PnlRecCommCurrency As System.Windows.Forms.Panel
+    Friend WithEvents PnlSenCommCurrency As System.Windows.Forms.Panel
+    Friend WithEvents CMnuAccount As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents CMnuCard As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMnuLedger As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CMnuBalance As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TabBank As System.Windows.Forms.TabControl
+    Friend WithEvents TabPageSenderBeneficiary As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageBank As System.Windows.Forms.TabPage
+    Friend WithEvents TxtAccountNo As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents TxtIBANCode As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents CmbBank As System.Windows.Forms.ComboBox
+    Friend WithEvents BtnBank As System.Windows.Forms.Button
+    Friend WithEvents CmbIntermediaryBank As System.Windows.Forms.ComboBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents DtpMaturityDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents TxtBankNote As System.Windows.Forms.TextBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents TxtBankCode As System.Windows.Forms.TextBox
+    Friend WithEvents LblCodeType As System.Windows.Forms.Label
+    Friend WithEvents TxtBankAddress As System.Windows.Forms.TextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents TxtInvoiceNo As System.Windows.Forms.TextBox
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents TxtCountryOrigin As System.Windows.Forms.TextBox
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+End Class
