@@ -1,0 +1,61 @@
+''' <summary>
+''' The user's preferences (number, date and time formats, colours, printers, scale-barcode
+''' positions, language), read at start and kept between runs by Save.
+''' </summary>
+Public Module ClsSetting
+    Private Const AppName As String = "SuperForAccounting"
+    Private Const Section As String = "Setting"
+
+    Public DigitsAfterDecimal As Integer = Val(GetSetting(AppName, Section, "DigitsAfterDecimal", "2"))
+    Public DigitsAfterDecimalPrice As Integer = Val(GetSetting(AppName, Section, "DigitsAfterDecimalPrice", "4"))
+    Public RoundingType As Integer = Val(GetSetting(AppName, Section, "RoundingType", "0"))
+    Public DigitGrouping As Boolean = Boolean.Parse(GetSetting(AppName, Section, "DigitGrouping", "True"))
+    Public NegativeNumberFormat As Integer = Val(GetSetting(AppName, Section, "NegativeNumberFormat", "0"))
+    Public DateFormat As String = GetSetting(AppName, Section, "DateFormat", "yyyy/MM/dd")
+    Public TimeFormat As String = GetSetting(AppName, Section, "TimeFormat", "hh:mm tt")
+    Public BackgroundColor As Color = Color.FromArgb(Val(GetSetting(AppName, Section, "BackgroundColor", Color.White.ToArgb.ToString)))
+    Public DebitColor As Color = Color.FromArgb(Val(GetSetting(AppName, Section, "DebitColor", Color.Black.ToArgb.ToString)))
+    Public CreditColor As Color = Color.FromArgb(Val(GetSetting(AppName, Section, "CreditColor", Color.Red.ToArgb.ToString)))
+    Public PrinterName As String = GetSetting(AppName, Section, "PrinterName", "")
+    Public RollPrinterName As String = GetSetting(AppName, Section, "RollPrinterName", "")
+    Public UseRollPrinterExchange As Boolean = Boolean.Parse(GetSetting(AppName, Section, "UseRollPrinterExchange", "False"))
+    Public UseRollPrinterStores As Boolean = Boolean.Parse(GetSetting(AppName, Section, "UseRollPrinterStores", "False"))
+    Public UseRollPrinterLedger As Boolean = Boolean.Parse(GetSetting(AppName, Section, "UseRollPrinterLedger", "False"))
+    Public MaterialBarcodeFrom As Integer = Val(GetSetting(AppName, Section, "MaterialBarcodeFrom", "3"))
+    Public MaterialBarcodeLength As Integer = Val(GetSetting(AppName, Section, "MaterialBarcodeLength", "5"))
+    Public IntegerWeightFrom As Integer = Val(GetSetting(AppName, Section, "IntegerWeightFrom", "8"))
+    Public IntegerWeightLength As Integer = Val(GetSetting(AppName, Section, "IntegerWeightLength", "2"))
+    Public DecimalWeightFrom As Integer = Val(GetSetting(AppName, Section, "DecimalWeightFrom", "10"))
+    Public DecimalWeightLength As Integer = Val(GetSetting(AppName, Section, "DecimalWeightLength", "3"))
+    Public NumberCopiesWhenPrintingSalesInvoice As Integer = Val(GetSetting(AppName, Section, "NumberCopiesWhenPrintingSalesInvoice", "1"))
+    'NumberToWordKind (0=Eng,1=ARA)
+    Public NumberToWordsKind As Integer = Val(GetSetting(AppName, Section, "NumberToWordsKind", "0"))
+    Public LanguageFile As String = GetSetting(AppName, Section, "LanguageFile", "English")
+
+    Public Sub Save()
+        SaveSetting(AppName, Section, "DigitsAfterDecimal", DigitsAfterDecimal)
+        SaveSetting(AppName, Section, "DigitsAfterDecimalPrice", DigitsAfterDecimalPrice)
+        SaveSetting(AppName, Section, "RoundingType", RoundingType)
+        SaveSetting(AppName, Section, "DigitGrouping", DigitGrouping.ToString)
+        SaveSetting(AppName, Section, "NegativeNumberFormat", NegativeNumberFormat)
+        SaveSetting(AppName, Section, "DateFormat", DateFormat)
+        SaveSetting(AppName, Section, "TimeFormat", TimeFormat)
+        SaveSetting(AppName, Section, "BackgroundColor", BackgroundColor.ToArgb)
+        SaveSetting(AppName, Section, "DebitColor", DebitColor.ToArgb)
+        SaveSetting(AppName, Section, "CreditColor", CreditColor.ToArgb)
+        SaveSetting(AppName, Section, "PrinterName", PrinterName)
+        SaveSetting(AppName, Section, "RollPrinterName", RollPrinterName)
+        SaveSetting(AppName, Section, "UseRollPrinterExchange", UseRollPrinterExchange.ToString)
+        SaveSetting(AppName, Section, "UseRollPrinterStores", UseRollPrinterStores.ToString)
+        SaveSetting(AppName, Section, "UseRollPrinterLedger", UseRollPrinterLedger.ToString)
+        SaveSetting(AppName, Section, "MaterialBarcodeFrom", MaterialBarcodeFrom)
+        SaveSetting(AppName, Section, "MaterialBarcodeLength", MaterialBarcodeLength)
+        SaveSetting(AppName, Section, "IntegerWeightFrom", IntegerWeightFrom)
+        SaveSetting(AppName, Section, "IntegerWeightLength", IntegerWeightLength)
+        SaveSetting(AppName, Section, "DecimalWeightFrom", DecimalWeightFrom)
+        SaveSetting(AppName, Section, "DecimalWeightLength", DecimalWeightLength)
+        SaveSetting(AppName, Section, "NumberCopiesWhenPrintingSalesInvoice", NumberCopiesWhenPrintingSalesInvoice)
+        SaveSetting(AppName, Section, "NumberToWordsKind", NumberToWordsKind)
+        SaveSetting(AppName, Section, "LanguageFile", LanguageFile)
+    End Sub
+End Module
