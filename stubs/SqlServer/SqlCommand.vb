@@ -143,7 +143,12 @@ Namespace Global.System.Data.SqlClient
             Execute("DROP DATABASE IF EXISTS " & Temporary)
             Execute("CREATE DATABASE " & Temporary & " TEMPLATE template0")
             Execute("ALTER DATABASE " & Temporary & " SET search_path = dbo, public")
-            SqlConnection.Tool("pg_restore", "--exit-on-error", "--no-owner", "--dbname=" & SqlConnection.MapDatabase(Name) & "_restore", SqlConnection.ToolPath(File))
+            Try
+                SqlConnection.Tool("pg_restore", "--exit-on-error", "--no-owner", "--dbname=" & SqlConnection.MapDatabase(Name) & "_restore", SqlConnection.ToolPath(File))
+            Catch
+                Execute("DROP DATABASE " & Temporary)
+                Throw
+            End Try
             Execute("DROP DATABASE IF EXISTS " & Target & " WITH (FORCE)")
             Execute("ALTER DATABASE " & Temporary & " RENAME TO " & Target)
             NpgsqlConnection.ClearAllPools()
