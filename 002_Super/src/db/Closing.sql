@@ -27,8 +27,8 @@ BEGIN
   INSERT INTO Tb_AccEntry_Det (Entry_ID, Account_ID, Currency_ID, Debit, Credit, ExchangePrice, Notes)
     SELECT e, h.AccountId, h.CurrencyId, greatest(s.v, 0), greatest(-s.v, 0), COALESCE((SELECT Price FROM F_Get_Exchange_Rate(h.CurrencyId,
       F_Main_Currency(h.BranchId), 2, NULL, h.BranchId, 0, h.UserId)), 1), h.Note
-    FROM (SELECT sum((l.Debit - l.Credit) * COALESCE((SELECT CASE r.Method WHEN 1 THEN 1 / r.Price ELSE r.Price END
-        FROM F_Get_Exchange_Rate(l.CurrencyId, h.CurrencyId, 2, NULL, h.BranchId, 0, h.UserId) r), 1)) AS v
+    FROM (SELECT round(sum((l.Debit - l.Credit) * COALESCE((SELECT CASE r.Method WHEN 1 THEN 1 / r.Price ELSE r.Price END
+        FROM F_Get_Exchange_Rate(l.CurrencyId, h.CurrencyId, 2, NULL, h.BranchId, 0, h.UserId) r), 1))::numeric, 4) AS v
       FROM Tb_Closing_Det l WHERE l.ClosingId = p_id) s
     WHERE s.v <> 0;
 END$$;

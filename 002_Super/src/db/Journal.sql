@@ -6,8 +6,9 @@
 -- stores the line in the main currency, debit minus credit, in ExchangeValue. Balances are the sums
 -- of Debit - Credit over the entries that are not cancelled.
 -- A document procedure posts with F_AccEntry_New(kind, move id, date, branch, user, note), which
--- drops the earlier entry of that document and returns the id of the new header, then inserts the
--- lines; deleting the document deletes its entry (the lines go with it).
+-- returns the header of the entry of that document (kept with its id when the document is saved
+-- again, its lines dropped), then inserts the lines; deleting the document deletes its entry (the
+-- lines and matching marks go with it).
 CREATE TABLE Tb_AccEntry (ID serial PRIMARY KEY, DateEntry timestamp NOT NULL, KindEntry int NOT NULL, MoveID int, Branch_ID int NOT NULL,
   User_ID int, Cancel_Status boolean NOT NULL DEFAULT false, NoteEntry text);
 CREATE INDEX ON Tb_AccEntry (KindEntry, MoveID);
@@ -28,14 +29,19 @@ BEGIN
 END$$;
 CREATE TRIGGER Tr_AccEntry_Det_Value BEFORE INSERT OR UPDATE ON Tb_AccEntry_Det FOR EACH ROW EXECUTE FUNCTION F_AccEntry_Det_Value();
 
--- A MoveID of NULL makes the entry its own document.
+-- The header of the entry of document (p_kind, p_move), its lines dropped, or a new one; a p_move of
+-- NULL makes the entry its own document.
 CREATE FUNCTION F_AccEntry_New(p_kind int, p_move int, p_date timestamp, p_branch int, p_user int, p_note text) RETURNS int LANGUAGE plpgsql AS $$
 DECLARE e int;
 BEGIN
-  DELETE FROM Tb_AccEntry WHERE KindEntry = p_kind AND MoveID = p_move;
-  INSERT INTO Tb_AccEntry (DateEntry, KindEntry, MoveID, Branch_ID, User_ID, NoteEntry)
-    VALUES (p_date, p_kind, p_move, p_branch, p_user, p_note) RETURNING ID INTO e;
-  UPDATE Tb_AccEntry SET MoveID = e WHERE ID = e AND MoveID IS NULL;
+  UPDATE Tb_AccEntry SET DateEntry = p_date, Branch_ID = p_branch, User_ID = p_user, NoteEntry = p_note
+    WHERE KindEntry = p_kind AND MoveID = p_move RETURNING ID INTO e;
+  IF e IS NULL THEN
+    INSERT INTO Tb_AccEntry (DateEntry, KindEntry, MoveID, Branch_ID, User_ID, NoteEntry)
+      VALUES (p_date, p_kind, p_move, p_branch, p_user, p_note) RETURNING ID INTO e;
+    UPDATE Tb_AccEntry SET MoveID = e WHERE ID = e AND MoveID IS NULL;
+  END IF;
+  DELETE FROM Tb_AccEntry_Det WHERE Entry_ID = e;
   RETURN e;
 END$$;
 CREATE PROCEDURE p_Tb_AccEntry_Ins(INOUT id int DEFAULT NULL, dateentry timestamp DEFAULT NULL, kindentry int DEFAULT NULL,
