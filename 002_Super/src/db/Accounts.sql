@@ -1,32 +1,32 @@
 -- Chart of accounts (levels 1 to 4; level 4 takes the entries, level 3 accounts may be default
 -- parents; Acc_Kind 3 is a final account), the branches and currencies each account is used in,
 -- default accounts by role, operation kinds, commission kinds, cost centers.
-CREATE TABLE Tb_AccountsChart (ID serial PRIMARY KEY, Acc_No text NOT NULL, Acc_Serial_No text NOT NULL DEFAULT '', Acc_Name text NOT NULL,
+CREATE TABLE dbo.Tb_AccountsChart (ID serial PRIMARY KEY, Acc_No text NOT NULL, Acc_Serial_No text NOT NULL DEFAULT '', Acc_Name text NOT NULL,
   Acc_Name_Latin text, ParentID int NOT NULL DEFAULT 0, Acc_Level int NOT NULL, Acc_Kind int NOT NULL DEFAULT 0,
   Acc_ISDefault boolean NOT NULL DEFAULT false, ListNo numeric);
-CREATE TABLE Tb_AccountsChart_Branches (Account_ID int REFERENCES Tb_AccountsChart ON DELETE CASCADE, Branch_ID int REFERENCES Tb_Branches,
+CREATE TABLE dbo.Tb_AccountsChart_Branches (Account_ID int REFERENCES Tb_AccountsChart ON DELETE CASCADE, Branch_ID int REFERENCES Tb_Branches,
   PRIMARY KEY (Account_ID, Branch_ID));
-CREATE TABLE Tb_AccountsChart_Currencies (Account_ID int REFERENCES Tb_AccountsChart ON DELETE CASCADE, Currency_ID int REFERENCES Tb_Currencies,
+CREATE TABLE dbo.Tb_AccountsChart_Currencies (Account_ID int REFERENCES Tb_AccountsChart ON DELETE CASCADE, Currency_ID int REFERENCES Tb_Currencies,
   PRIMARY KEY (Account_ID, Currency_ID));
 -- D_Module as in Tb_Operations_Acc: 0 accounts, 1 exchange, 2 remittances. Roles 1 to 25 are written by the program.
-CREATE TABLE Tb_AccountsDefault (Default_ID int PRIMARY KEY, Default_Acc_No int NOT NULL DEFAULT 0, D_Acc_Name text, D_Acc_Name_Latin text,
+CREATE TABLE dbo.Tb_AccountsDefault (Default_ID int PRIMARY KEY, Default_Acc_No int NOT NULL DEFAULT 0, D_Acc_Name text, D_Acc_Name_Latin text,
   D_Module int NOT NULL DEFAULT 0);
 INSERT INTO Tb_AccountsDefault VALUES (26, 40, 'رأس المال', 'Capital', 0), (28, 41, 'مصاريف المشتريات', 'Purchase Expenses', 0),
   (29, 43, 'إضافات المبيعات', 'Sales Additions', 0), (30, 42, 'إضافات المشتريات', 'Purchase Additions', 0);
 -- The journal KindEntry values; kinds 1 to 78 are written by the program, the document codes by their scripts.
-CREATE TABLE Tb_Operations_Acc (Operate_No int PRIMARY KEY, Operate_Title text, Operate_Title_Latin text, Operate_Module int NOT NULL DEFAULT 0);
+CREATE TABLE dbo.Tb_Operations_Acc (Operate_No int PRIMARY KEY, Operate_Title text, Operate_Title_Latin text, Operate_Module int NOT NULL DEFAULT 0);
 INSERT INTO Tb_Operations_Acc VALUES (17, 'سند إقفال', 'Closing Voucher', 0);
 -- Commision_Type 0 taken from the customer, 1 paid by us. ID is last: the program inserts the other columns by position.
-CREATE TABLE Tb_CommissionsDefined (CommisionDesc text, CommisionDesc_Latin text, CommisionDesc_Visible boolean NOT NULL DEFAULT true,
+CREATE TABLE dbo.Tb_CommissionsDefined (CommisionDesc text, CommisionDesc_Latin text, CommisionDesc_Visible boolean NOT NULL DEFAULT true,
   Commision_Type int NOT NULL DEFAULT 0, ID serial PRIMARY KEY);
-CREATE TABLE Tb_CostCenters (ID serial PRIMARY KEY, CostCenter_Name text NOT NULL, IS_Active boolean NOT NULL DEFAULT true);
+CREATE TABLE dbo.Tb_CostCenters (ID serial PRIMARY KEY, CostCenter_Name text NOT NULL, IS_Active boolean NOT NULL DEFAULT true);
 
-CREATE VIEW Viw_AccountsDefault AS
+CREATE OR REPLACE VIEW dbo.Viw_AccountsDefault AS
   SELECT d.Default_ID, d.D_Acc_Name, d.Default_Acc_No, COALESCE(a.Acc_No, '') AS Acc_No, COALESCE(a.Acc_Name, '') AS Acc_Name
   FROM Tb_AccountsDefault d LEFT JOIN Tb_AccountsChart a ON a.ID = d.Default_Acc_No;
 
 -- Accounts of a level (0 all) used in the currency (0 all); Branch_ID is p_branch when the account is used in it.
-CREATE FUNCTION F_LoadAccountSearchBy(p_level int, p_currency int, p_branch int, p_user int)
+CREATE OR REPLACE FUNCTION dbo.F_LoadAccountSearchBy(p_level int, p_currency int, p_branch int, p_user int)
 RETURNS TABLE (ID int, Acc_No text, Acc_Serial_No text, Acc_Name text, Acc_Kind int, Branch_ID int, Acc_ISDefault boolean)
 LANGUAGE sql STABLE AS $$
   SELECT a.ID, a.Acc_No, a.Acc_Serial_No, a.Acc_Name, a.Acc_Kind, b.Branch_ID, a.Acc_ISDefault
@@ -36,7 +36,7 @@ LANGUAGE sql STABLE AS $$
   ORDER BY a.Acc_No
 $$;
 -- The accounts under the parents of the listed roles (a text such as 1, 2) used in the branch and the currency (0 all).
-CREATE FUNCTION F_LoadAccountsDefault(p_kinds text, p_currency int, p_branch int, p_user int)
+CREATE OR REPLACE FUNCTION dbo.F_LoadAccountsDefault(p_kinds text, p_currency int, p_branch int, p_user int)
 RETURNS TABLE (ID int, Acc_No text, Acc_Serial_No text, Acc_Name text, Branch_ID int) LANGUAGE sql STABLE AS $$
   SELECT a.ID, a.Acc_No, a.Acc_Serial_No, a.Acc_Name, b.Branch_ID
   FROM Tb_AccountsDefault d JOIN Tb_AccountsChart a ON a.ParentID = d.Default_Acc_No AND d.Default_Acc_No <> 0
@@ -48,7 +48,7 @@ $$;
 
 -- Rows of the table named by the root element, one child element each, its attributes named as the
 -- columns in lower case; a serial ID given in the file moves the sequence past it.
-CREATE PROCEDURE P_XML_Insert(xmlfile xml DEFAULT NULL, INOUT returnsuccess boolean DEFAULT NULL) LANGUAGE plpgsql AS $$
+CREATE OR REPLACE PROCEDURE dbo.P_XML_Insert(xmlfile xml DEFAULT NULL, INOUT returnsuccess boolean DEFAULT NULL) LANGUAGE plpgsql AS $$
 DECLARE t text := lower(array_to_string(xpath('name(/*)', xmlfile), '')); cols text; defs text; s text;
 BEGIN
   SELECT string_agg(a.attname, ', ' ORDER BY a.attnum),
@@ -61,7 +61,7 @@ BEGIN
   returnsuccess := true;
 END$$;
 -- After the chart: every branch gets every currency, every level 4 account without currencies gets them all.
-CREATE PROCEDURE P_SetCurrenciesAcc(INOUT returnsuccess boolean DEFAULT NULL) LANGUAGE sql AS $$
+CREATE OR REPLACE PROCEDURE dbo.P_SetCurrenciesAcc(INOUT returnsuccess boolean DEFAULT NULL) LANGUAGE sql AS $$
   INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID, Currecny_Order)
     SELECT b.ID, c.ID, c.ID FROM Tb_Branches b, Tb_Currencies c
     WHERE NOT EXISTS (SELECT 1 FROM Tb_Branch_Currencies x WHERE x.Branch_ID = b.ID AND x.Currecny_ID = c.ID);
@@ -70,7 +70,7 @@ CREATE PROCEDURE P_SetCurrenciesAcc(INOUT returnsuccess boolean DEFAULT NULL) LA
     WHERE a.Acc_Level = 4 AND NOT EXISTS (SELECT 1 FROM Tb_AccountsChart_Currencies x WHERE x.Account_ID = a.ID);
   SELECT true
 $$;
-CREATE PROCEDURE p_Tb_AccountsDefault_Upd(accdefault json DEFAULT NULL, INOUT returnsuccess boolean DEFAULT NULL) LANGUAGE sql AS $$
+CREATE OR REPLACE PROCEDURE dbo.p_Tb_AccountsDefault_Upd(accdefault json DEFAULT NULL, INOUT returnsuccess boolean DEFAULT NULL) LANGUAGE sql AS $$
   UPDATE Tb_AccountsDefault d SET Default_Acc_No = x.default_acc_no
     FROM json_to_recordset(accdefault) x(id int, default_acc_no int) WHERE d.Default_ID = x.id;
   SELECT true

@@ -1,16 +1,16 @@
 -- Closing vouchers (document code 17): each line closes the balance of an account in a currency, a
 -- debit balance by a credit and the other way round; the closing account takes the difference of
 -- all the lines in the voucher currency, at the break-even rates.
-CREATE TABLE Tb_Closing (Id serial PRIMARY KEY, No int NOT NULL, Date timestamp NOT NULL, AccountId int NOT NULL REFERENCES Tb_AccountsChart,
+CREATE TABLE dbo.Tb_Closing (Id serial PRIMARY KEY, No int NOT NULL, Date timestamp NOT NULL, AccountId int NOT NULL REFERENCES Tb_AccountsChart,
   CurrencyId int NOT NULL REFERENCES Tb_Currencies, Note text NOT NULL DEFAULT '', UserId int, BranchId int NOT NULL);
-CREATE TABLE Tb_Closing_Det (ClosingId int NOT NULL REFERENCES Tb_Closing ON DELETE CASCADE, AccountId int NOT NULL REFERENCES Tb_AccountsChart,
+CREATE TABLE dbo.Tb_Closing_Det (ClosingId int NOT NULL REFERENCES Tb_Closing ON DELETE CASCADE, AccountId int NOT NULL REFERENCES Tb_AccountsChart,
   CurrencyId int NOT NULL REFERENCES Tb_Currencies, Debit numeric NOT NULL DEFAULT 0, Credit numeric NOT NULL DEFAULT 0, Note text);
-CREATE INDEX ON Tb_Closing_Det (ClosingId);
+CREATE INDEX ON dbo.Tb_Closing_Det (ClosingId);
 -- The accounts the closing voucher reads the balances of, per branch.
-CREATE TABLE Tb_Closing_Template (BranchId int NOT NULL, AccountId int NOT NULL, CurrencyId int);
+CREATE TABLE dbo.Tb_Closing_Template (BranchId int NOT NULL, AccountId int NOT NULL, CurrencyId int);
 
 -- Writes the lines of voucher p_id and posts its entry.
-CREATE PROCEDURE P_Tb_Closing_Post(p_id int, p_details json) LANGUAGE plpgsql AS $$
+CREATE OR REPLACE PROCEDURE dbo.P_Tb_Closing_Post(p_id int, p_details json) LANGUAGE plpgsql AS $$
 DECLARE h Tb_Closing; e int;
 BEGIN
   SELECT * INTO h FROM Tb_Closing WHERE Id = p_id;
@@ -32,7 +32,7 @@ BEGIN
       FROM Tb_Closing_Det l WHERE l.ClosingId = p_id) s
     WHERE s.v <> 0;
 END$$;
-CREATE PROCEDURE P_Tb_Closing_Ins(INOUT id int DEFAULT NULL, code int DEFAULT NULL, date timestamp DEFAULT NULL, accountid int DEFAULT NULL,
+CREATE OR REPLACE PROCEDURE dbo.P_Tb_Closing_Ins(INOUT id int DEFAULT NULL, code int DEFAULT NULL, date timestamp DEFAULT NULL, accountid int DEFAULT NULL,
   currencyid int DEFAULT NULL, note text DEFAULT NULL, userid int DEFAULT NULL, branchid int DEFAULT NULL, details json DEFAULT NULL,
   INOUT returnsuccess boolean DEFAULT NULL) LANGUAGE plpgsql AS $$
 #variable_conflict use_variable
@@ -43,7 +43,7 @@ BEGIN
   CALL P_Tb_Closing_Post(id, details);
   returnsuccess := true;
 END$$;
-CREATE PROCEDURE P_Tb_Closing_Upd(id int DEFAULT NULL, date timestamp DEFAULT NULL, accountid int DEFAULT NULL, currencyid int DEFAULT NULL,
+CREATE OR REPLACE PROCEDURE dbo.P_Tb_Closing_Upd(id int DEFAULT NULL, date timestamp DEFAULT NULL, accountid int DEFAULT NULL, currencyid int DEFAULT NULL,
   note text DEFAULT NULL, userid int DEFAULT NULL, branchid int DEFAULT NULL, details json DEFAULT NULL,
   INOUT returnsuccess boolean DEFAULT NULL) LANGUAGE plpgsql AS $$
 #variable_conflict use_variable
@@ -53,7 +53,7 @@ BEGIN
   CALL P_Tb_Closing_Post(id, details);
   returnsuccess := true;
 END$$;
-CREATE PROCEDURE P_Tb_Closing_Del(id int DEFAULT NULL, INOUT returnsuccess boolean DEFAULT NULL) LANGUAGE sql AS $$
+CREATE OR REPLACE PROCEDURE dbo.P_Tb_Closing_Del(id int DEFAULT NULL, INOUT returnsuccess boolean DEFAULT NULL) LANGUAGE sql AS $$
   DELETE FROM Tb_AccEntry WHERE KindEntry = 17 AND MoveID = p_tb_closing_del.id;
   DELETE FROM Tb_Closing WHERE Id = p_tb_closing_del.id;
   SELECT true

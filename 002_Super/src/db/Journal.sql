@@ -9,16 +9,16 @@
 -- returns the header of the entry of that document (kept with its id when the document is saved
 -- again, its lines dropped), then inserts the lines; deleting the document deletes its entry (the
 -- lines and matching marks go with it).
-CREATE TABLE Tb_AccEntry (ID serial PRIMARY KEY, DateEntry timestamp NOT NULL, KindEntry int NOT NULL, MoveID int, Branch_ID int NOT NULL,
+CREATE TABLE dbo.Tb_AccEntry (ID serial PRIMARY KEY, DateEntry timestamp NOT NULL, KindEntry int NOT NULL, MoveID int, Branch_ID int NOT NULL,
   User_ID int, Cancel_Status boolean NOT NULL DEFAULT false, NoteEntry text);
-CREATE INDEX ON Tb_AccEntry (KindEntry, MoveID);
-CREATE TABLE Tb_AccEntry_Det (Entry_ID int NOT NULL REFERENCES Tb_AccEntry ON DELETE CASCADE, Account_ID int NOT NULL REFERENCES Tb_AccountsChart,
+CREATE INDEX ON dbo.Tb_AccEntry (KindEntry, MoveID);
+CREATE TABLE dbo.Tb_AccEntry_Det (Entry_ID int NOT NULL REFERENCES Tb_AccEntry ON DELETE CASCADE, Account_ID int NOT NULL REFERENCES Tb_AccountsChart,
   Currency_ID int NOT NULL REFERENCES Tb_Currencies, Debit numeric NOT NULL DEFAULT 0, Credit numeric NOT NULL DEFAULT 0,
   ExchangePrice numeric NOT NULL DEFAULT 1, ExchangeValue numeric, CostCenter_ID int, Notes text);
-CREATE INDEX ON Tb_AccEntry_Det (Entry_ID);
-CREATE INDEX ON Tb_AccEntry_Det (Account_ID);
+CREATE INDEX ON dbo.Tb_AccEntry_Det (Entry_ID);
+CREATE INDEX ON dbo.Tb_AccEntry_Det (Account_ID);
 
-CREATE FUNCTION F_AccEntry_Det_Value() RETURNS trigger LANGUAGE plpgsql AS $$
+CREATE OR REPLACE FUNCTION dbo.F_AccEntry_Det_Value() RETURNS trigger LANGUAGE plpgsql AS $$
 BEGIN
   NEW.ExchangeValue := NEW.Debit - NEW.Credit;
   IF NEW.Currency_ID <> F_Main_Currency((SELECT Branch_ID FROM Tb_AccEntry WHERE ID = NEW.Entry_ID)) AND NEW.ExchangePrice > 0 THEN
@@ -27,11 +27,11 @@ BEGIN
   END IF;
   RETURN NEW;
 END$$;
-CREATE TRIGGER Tr_AccEntry_Det_Value BEFORE INSERT OR UPDATE ON Tb_AccEntry_Det FOR EACH ROW EXECUTE FUNCTION F_AccEntry_Det_Value();
+CREATE TRIGGER Tr_AccEntry_Det_Value BEFORE INSERT OR UPDATE ON dbo.Tb_AccEntry_Det FOR EACH ROW EXECUTE FUNCTION F_AccEntry_Det_Value();
 
 -- The header of the entry of document (p_kind, p_move), its lines dropped, or a new one; a p_move of
 -- NULL makes the entry its own document.
-CREATE FUNCTION F_AccEntry_New(p_kind int, p_move int, p_date timestamp, p_branch int, p_user int, p_note text) RETURNS int LANGUAGE plpgsql AS $$
+CREATE OR REPLACE FUNCTION dbo.F_AccEntry_New(p_kind int, p_move int, p_date timestamp, p_branch int, p_user int, p_note text) RETURNS int LANGUAGE plpgsql AS $$
 DECLARE e int;
 BEGIN
   UPDATE Tb_AccEntry SET DateEntry = p_date, Branch_ID = p_branch, User_ID = p_user, NoteEntry = p_note
@@ -44,7 +44,7 @@ BEGIN
   DELETE FROM Tb_AccEntry_Det WHERE Entry_ID = e;
   RETURN e;
 END$$;
-CREATE PROCEDURE p_Tb_AccEntry_Ins(INOUT id int DEFAULT NULL, dateentry timestamp DEFAULT NULL, kindentry int DEFAULT NULL,
+CREATE OR REPLACE PROCEDURE dbo.p_Tb_AccEntry_Ins(INOUT id int DEFAULT NULL, dateentry timestamp DEFAULT NULL, kindentry int DEFAULT NULL,
   branch_id int DEFAULT NULL, currency_id text DEFAULT NULL, documentno text DEFAULT NULL, noteentry text DEFAULT NULL,
   auditor_name text DEFAULT NULL, auditor_date text DEFAULT NULL, user_id int DEFAULT NULL, accentry_det json DEFAULT NULL,
   INOUT returnsuccess boolean DEFAULT NULL) LANGUAGE plpgsql AS $$
@@ -59,45 +59,45 @@ BEGIN
 END$$;
 
 -- Balance per currency, Debit - Credit, of an account in the entries of the branch.
-CREATE FUNCTION F_Read_BalanceAccount(p_account int, p_user int, p_branch int)
+CREATE OR REPLACE FUNCTION dbo.F_Read_BalanceAccount(p_account int, p_user int, p_branch int)
 RETURNS TABLE (Currency_ID int, Currency_name text, Balance numeric) LANGUAGE sql STABLE AS $$
   SELECT c.ID, c.currency_name, sum(d.Debit - d.Credit)
   FROM Tb_AccEntry_Det d JOIN Tb_AccEntry e ON e.ID = d.Entry_ID JOIN Tb_Currencies c ON c.ID = d.Currency_ID
   WHERE d.Account_ID = p_account AND e.Branch_ID = p_branch AND NOT e.Cancel_Status
   GROUP BY c.ID, c.currency_name ORDER BY c.ID
 $$;
-CREATE FUNCTION F_Get_Balance_Account(p_account int, p_currency int, p_user int, p_branch int) RETURNS float8 LANGUAGE sql STABLE AS $$
+CREATE OR REPLACE FUNCTION dbo.F_Get_Balance_Account(p_account int, p_currency int, p_user int, p_branch int) RETURNS float8 LANGUAGE sql STABLE AS $$
   SELECT COALESCE((SELECT b.Balance FROM F_Read_BalanceAccount(p_account, p_user, p_branch) b WHERE b.Currency_ID = p_currency), 0)
 $$;
 -- A cash account (under the roles 1 and 2) may not pay more than its balance.
-CREATE PROCEDURE P_Checkup_AccountBalance_Exceed(account_id int DEFAULT NULL, currency_id int DEFAULT NULL, amount float8 DEFAULT NULL,
+CREATE OR REPLACE PROCEDURE dbo.P_Checkup_AccountBalance_Exceed(account_id int DEFAULT NULL, currency_id int DEFAULT NULL, amount float8 DEFAULT NULL,
   branch_id int DEFAULT NULL, user_id int DEFAULT NULL, INOUT process boolean DEFAULT NULL) LANGUAGE sql AS $$
   SELECT account_id NOT IN (SELECT a.ID FROM F_LoadAccountsDefault('1, 2', 0, 0, 0) a)
     OR F_Get_Balance_Account(account_id, currency_id, user_id, branch_id) >= amount
 $$;
 -- 1 the date may take entries, 2 it may not: it is later than today.
-CREATE FUNCTION F_Checkup_EntryDate(p_date date, p_branch int, p_user int) RETURNS int LANGUAGE sql STABLE AS $$
+CREATE OR REPLACE FUNCTION dbo.F_Checkup_EntryDate(p_date date, p_branch int, p_user int) RETURNS int LANGUAGE sql STABLE AS $$
   SELECT CASE WHEN p_date > current_date THEN 2 ELSE 1 END
 $$;
 
 -- Matching marks on the lines of one account in one entry (Matching_Type 1 to 3).
-CREATE TABLE Tb_AccountsMatching (ID serial PRIMARY KEY, Entry_ID int NOT NULL REFERENCES Tb_AccEntry ON DELETE CASCADE, Account_ID int NOT NULL,
+CREATE TABLE dbo.Tb_AccountsMatching (ID serial PRIMARY KEY, Entry_ID int NOT NULL REFERENCES Tb_AccEntry ON DELETE CASCADE, Account_ID int NOT NULL,
   Matching_Currency int, Matching_Amount numeric, Matching_Notes text NOT NULL DEFAULT '', Matching_Type int NOT NULL, User_ID int, Branch_ID int);
-CREATE PROCEDURE P_Tb_AccountsMatching(INOUT id int DEFAULT NULL, entry_id int DEFAULT NULL, account_id int DEFAULT NULL,
+CREATE OR REPLACE PROCEDURE dbo.P_Tb_AccountsMatching(INOUT id int DEFAULT NULL, entry_id int DEFAULT NULL, account_id int DEFAULT NULL,
   matching_currency int DEFAULT NULL, matching_amount numeric DEFAULT NULL, matching_notes text DEFAULT NULL, user_id int DEFAULT NULL,
   branch_id int DEFAULT NULL, matching_type int DEFAULT NULL, INOUT returnsuccess boolean DEFAULT NULL) LANGUAGE sql AS $$
   INSERT INTO Tb_AccountsMatching (Entry_ID, Account_ID, Matching_Currency, Matching_Amount, Matching_Notes, Matching_Type, User_ID, Branch_ID)
   VALUES (entry_id, account_id, matching_currency, matching_amount, COALESCE(matching_notes, ''), matching_type, user_id, branch_id)
   RETURNING ID, true
 $$;
-CREATE PROCEDURE P_Tb_AccountsMatching_Del(id int DEFAULT NULL, INOUT returnsuccess boolean DEFAULT NULL) LANGUAGE sql AS $$
+CREATE OR REPLACE PROCEDURE dbo.P_Tb_AccountsMatching_Del(id int DEFAULT NULL, INOUT returnsuccess boolean DEFAULT NULL) LANGUAGE sql AS $$
   DELETE FROM Tb_AccountsMatching WHERE ID = p_tb_accountsmatching_del.id;
   SELECT true
 $$;
 -- Moves the lines of the source account, in the entries of the branch dated in the range (days
 -- included) of the listed kinds (a text such as 3, 5), to the target account; their matching marks
 -- go with them or, when KeepMatching is 0, are dropped.
-CREATE PROCEDURE P_TransferAccount(source_account int DEFAULT NULL, target_account int DEFAULT NULL, from_date timestamp DEFAULT NULL,
+CREATE OR REPLACE PROCEDURE dbo.P_TransferAccount(source_account int DEFAULT NULL, target_account int DEFAULT NULL, from_date timestamp DEFAULT NULL,
   to_date timestamp DEFAULT NULL, operate_no text DEFAULT NULL, branch_id int DEFAULT NULL, user_id int DEFAULT NULL,
   keepmatching int DEFAULT NULL, INOUT returnsuccess boolean DEFAULT NULL) LANGUAGE sql AS $$
   WITH l AS (UPDATE Tb_AccEntry_Det d SET Account_ID = target_account FROM Tb_AccEntry e
@@ -113,9 +113,9 @@ $$;
 
 -- Cheques of the documents paid by cheque, joined to them by Move_ID alone: documents that keep
 -- cheques take their ids from Seq_Move, so no two of them share an id.
-CREATE SEQUENCE Seq_Move;
-CREATE TABLE Tb_Checks_Info (Move_ID int NOT NULL, Check_No text, Check_Value numeric, Check_Date timestamp, Maturity_Date timestamp,
+CREATE SEQUENCE dbo.Seq_Move;
+CREATE TABLE dbo.Tb_Checks_Info (Move_ID int NOT NULL, Check_No text, Check_Value numeric, Check_Date timestamp, Maturity_Date timestamp,
   Bank_Name text, Bank_Branch_Name text, Bank_Address text, Beneficiary_Name text);
-CREATE INDEX ON Tb_Checks_Info (Move_ID);
+CREATE INDEX ON dbo.Tb_Checks_Info (Move_ID);
 -- Cheque movements, each in the cheque collecting document Parent_ID.
-CREATE TABLE Tb_Checks_Move (ID serial PRIMARY KEY, Parent_ID int NOT NULL);
+CREATE TABLE dbo.Tb_Checks_Move (ID serial PRIMARY KEY, Parent_ID int NOT NULL);
