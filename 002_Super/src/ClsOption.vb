@@ -5,6 +5,13 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class ClsOption
 
+    Public Enum Optionsoftwarecode
+        NotificationClosing = 1
+        NotificationSaving = 2
+        NotificationEdit = 3
+        NotificationDelete = 4
+    End Enum
+
     '#Access_Right_#DONE_OPTION_------------------------------------------------------------  
     Public Shared Function GetOptionScalar(ByVal OptionNo As Integer) As Boolean
         Dim Query1 As SqlCommand

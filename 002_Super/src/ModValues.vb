@@ -41,6 +41,32 @@ Public Module ModValues
         YouCannotPrint
     End Enum
 
+    ' Option_Number values of Tb_Options_Details (ClsOption.GetOptionScalar).
+    Public Enum OptionField
+        Allow_Change_Datime_Of_The_Payment_Entry = 8
+        Print_Direct_After_Save = 9
+        Question_Message_If_Print_Direct = 10
+    End Enum
+
+    Public Enum OptionRow
+        LocalPrinter = 6
+    End Enum
+
+    Public Enum IntOption
+        ShowDialog = 6
+    End Enum
+
+    ' KindEntry of the journal entries (Tb_Operations_Acc).
+    Public Enum IntVoucherEntry
+        Rem_Storage = 71
+    End Enum
+
+    ' Object ids of the permissions (F_LoadUser_Obj_Permssions).
+    Public Enum FormTypeValue
+        To_Clients = 2
+        Ledger_Clients = 1003
+    End Enum
+
     Public Function getLanguage(ByVal Index As Integer) As String
         If Texts Is Nothing Then ReadLanguageFile()
         Dim Text As String = Nothing

@@ -19,6 +19,9 @@ Public Class ClsDbManagement
     Private Shared _MSEdition As SQlEdition
     Private Shared _Dbname_DataFilepath As String
     Private Shared _Dbname_LogFilepath As String
+    Public Shared Dbname As String
+    ' The file P_BackupDB wrote, set by Backup_DB_withoutSMO.
+    Public Shared DbBackupPathOutput As String
 
     Public Shared Property MSSQL_Status As Boolean
         Get
@@ -269,6 +272,7 @@ Public Class ClsDbManagement
         sp(2).Direction = Data.ParameterDirection.Output
 
         If executeProcedure("P_BackupDB", sp) Then
+            DbBackupPathOutput = sp(2).Value
             Return True
         Else : Return False
         End If
