@@ -37,49 +37,64 @@ Partial Class FrmCheckData
         '
         'Labels
         '
+        Me.LblCheckNo.Name = "LblCheckNo"
         Me.LblCheckNo.Location = New System.Drawing.Point(12, 15)
         Me.LblCheckNo.Size = New System.Drawing.Size(130, 20)
+        Me.LblDateCheck.Name = "LblDateCheck"
         Me.LblDateCheck.Location = New System.Drawing.Point(12, 45)
         Me.LblDateCheck.Size = New System.Drawing.Size(130, 20)
+        Me.LblDateMaturity.Name = "LblDateMaturity"
         Me.LblDateMaturity.Location = New System.Drawing.Point(12, 75)
         Me.LblDateMaturity.Size = New System.Drawing.Size(130, 20)
+        Me.LblBankName.Name = "LblBankName"
         Me.LblBankName.Location = New System.Drawing.Point(12, 105)
         Me.LblBankName.Size = New System.Drawing.Size(130, 20)
+        Me.LblBankBranch.Name = "LblBankBranch"
         Me.LblBankBranch.Location = New System.Drawing.Point(12, 135)
         Me.LblBankBranch.Size = New System.Drawing.Size(130, 20)
+        Me.LblBankAddress.Name = "LblBankAddress"
         Me.LblBankAddress.Location = New System.Drawing.Point(12, 165)
         Me.LblBankAddress.Size = New System.Drawing.Size(130, 20)
+        Me.LblBeneficiaryName.Name = "LblBeneficiaryName"
         Me.LblBeneficiaryName.Location = New System.Drawing.Point(12, 195)
         Me.LblBeneficiaryName.Size = New System.Drawing.Size(130, 20)
         '
         'Inputs
         '
+        Me.TxtCheckNo.Name = "TxtCheckNo"
         Me.TxtCheckNo.Location = New System.Drawing.Point(150, 12)
         Me.TxtCheckNo.Size = New System.Drawing.Size(220, 20)
         Me.TxtCheckNo.TabIndex = 0
         Me.DtpDateCheck.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.DtpDateCheck.Name = "DtpDateCheck"
         Me.DtpDateCheck.Location = New System.Drawing.Point(150, 42)
         Me.DtpDateCheck.Size = New System.Drawing.Size(220, 20)
         Me.DtpDateCheck.TabIndex = 1
         Me.DtpDateMaturity.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.DtpDateMaturity.Name = "DtpDateMaturity"
         Me.DtpDateMaturity.Location = New System.Drawing.Point(150, 72)
         Me.DtpDateMaturity.Size = New System.Drawing.Size(220, 20)
         Me.DtpDateMaturity.TabIndex = 2
+        Me.TxtBankName.Name = "TxtBankName"
         Me.TxtBankName.Location = New System.Drawing.Point(150, 102)
         Me.TxtBankName.Size = New System.Drawing.Size(220, 20)
         Me.TxtBankName.TabIndex = 3
+        Me.TxtBankBranch.Name = "TxtBankBranch"
         Me.TxtBankBranch.Location = New System.Drawing.Point(150, 132)
         Me.TxtBankBranch.Size = New System.Drawing.Size(220, 20)
         Me.TxtBankBranch.TabIndex = 4
+        Me.TxtBankAddress.Name = "TxtBankAddress"
         Me.TxtBankAddress.Location = New System.Drawing.Point(150, 162)
         Me.TxtBankAddress.Size = New System.Drawing.Size(220, 20)
         Me.TxtBankAddress.TabIndex = 5
+        Me.TxtBeneficiaryName.Name = "TxtBeneficiaryName"
         Me.TxtBeneficiaryName.Location = New System.Drawing.Point(150, 192)
         Me.TxtBeneficiaryName.Size = New System.Drawing.Size(220, 20)
         Me.TxtBeneficiaryName.TabIndex = 6
         '
         'BtnOk
         '
+        Me.BtnOk.Name = "BtnOk"
         Me.BtnOk.Location = New System.Drawing.Point(214, 230)
         Me.BtnOk.Size = New System.Drawing.Size(75, 25)
         Me.BtnOk.TabIndex = 7
@@ -87,6 +102,7 @@ Partial Class FrmCheckData
         'BtnCancel
         '
         Me.BtnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.BtnCancel.Name = "BtnCancel"
         Me.BtnCancel.Location = New System.Drawing.Point(295, 230)
         Me.BtnCancel.Size = New System.Drawing.Size(75, 25)
         Me.BtnCancel.TabIndex = 8
