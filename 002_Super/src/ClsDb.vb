@@ -12,12 +12,17 @@ Public Class ClsConnectionData
 End Class
 
 ''' <summary>
-''' Data access: every call opens its own connection from ConnectionData. Lists are bound with
-''' the value column "id" and the display column "value".
+''' Data access over the connection of the open company file (ConnectionData). Lists are bound
+''' with the value column "id" and the display column "value".
 ''' </summary>
 Public Module ClsDb
     Public ConnectionData As New ClsConnectionData
+    <ThreadStatic> Private Con As SqlConnection
 
+    ''' <summary>
+    ''' The open connection of this thread, made anew when ConnectionData has changed and opened
+    ''' again when a caller has closed it. A reader may still be open on it while other commands run.
+    ''' </summary>
     Public Function Connect() As SqlConnection
         Dim ConnectionString As String = "Data Source=" & ConnectionData.ServerName & ";Initial Catalog=" & ConnectionData.Database
         If ConnectionData.AuthentictionWindows Then
@@ -25,8 +30,12 @@ Public Module ClsDb
         Else
             ConnectionString &= ";User ID=" & ConnectionData.UserName & ";Password=" & ConnectionData.Password
         End If
-        Dim Con As New SqlConnection(ConnectionString)
-        Con.Open()
+        ConnectionString &= ";MultipleActiveResultSets=True"
+        If Con Is Nothing OrElse Con.ConnectionString <> ConnectionString Then
+            If Con IsNot Nothing Then Con.Close()
+            Con = New SqlConnection(ConnectionString)
+        End If
+        If Con.State <> ConnectionState.Open Then Con.Open()
         Return Con
     End Function
 
@@ -41,7 +50,6 @@ Public Module ClsDb
         Dim Dt As New DataTable("Table")
         Dim Adp As New SqlDataAdapter(Cmd)
         Adp.Fill(Dt)
-        Cmd.Connection.Close()
         Return Dt
     End Function
 
@@ -49,12 +57,8 @@ Public Module ClsDb
         Return FillTable(New SqlCommand(SelectText(Table, Fields, Where, OrderBy), Connect))
     End Function
 
-    ''' <summary>
-    ''' The reader closes its connection when it is closed.
-    ''' </summary>
     Public Function GetRecords(ByVal Table As String, ByVal Fields As String, ByVal Where As String, ByVal OrderBy As String) As SqlDataReader
-        Dim Cmd As New SqlCommand(SelectText(Table, Fields, Where, OrderBy), Connect)
-        Return Cmd.ExecuteReader(CommandBehavior.CloseConnection)
+        Return New SqlCommand(SelectText(Table, Fields, Where, OrderBy), Connect).ExecuteReader()
     End Function
 
     Public Function ExecuteQueryResultTable(ByVal Sql As String) As DataTable
@@ -62,10 +66,7 @@ Public Module ClsDb
     End Function
 
     Public Function ExecuteNonQuery(ByVal Sql As String) As Integer
-        Dim Cmd As New SqlCommand(Sql, Connect)
-        Dim Count As Integer = Cmd.ExecuteNonQuery()
-        Cmd.Connection.Close()
-        Return Count
+        Return New SqlCommand(Sql, Connect).ExecuteNonQuery()
     End Function
 
     ''' <summary>
@@ -214,7 +215,6 @@ Public Module ClsDb
         Dim Cmd As New SqlCommand("SELECT Operate_Title FROM Tb_Operations_Acc WHERE Operate_No = @KindEntry", Connect)
         Cmd.Parameters.AddWithValue("@KindEntry", KindEntry)
         Dim Title As Object = Cmd.ExecuteScalar()
-        Cmd.Connection.Close()
         If Title Is Nothing OrElse IsDBNull(Title) Then Return ""
         Return Title.ToString
     End Function
@@ -257,7 +257,6 @@ Public Module ClsDb
         Cmd.Parameters.AddWithValue("@DayStart", EntryDate.Date)
         Cmd.Parameters.AddWithValue("@DayEnd", EntryDate.Date.AddDays(1))
         Dim LastEntry As Object = Cmd.ExecuteScalar()
-        Cmd.Connection.Close()
         If LastEntry IsNot Nothing AndAlso Not IsDBNull(LastEntry) AndAlso CDate(LastEntry) >= EntryDate Then
             EntryDate = CDate(LastEntry).AddSeconds(1)
         End If
