@@ -1,0 +1,20 @@
+Imports Microsoft.Reporting.WinForms
+
+''' <summary>
+''' Previews a report: the callers set RptViewer.LocalReport.ReportPath and call RefreshReport;
+''' PrintReport prints it without showing the window.
+''' </summary>
+Public Class FrmPrintViewer
+
+    ' Every caller passes False as the second argument.
+    Public Sub New(ByVal DataSources() As ReportDataSource, ByVal Flag As Boolean)
+        InitializeComponent()
+        For Each Source As ReportDataSource In DataSources
+            RptViewer.LocalReport.DataSources.Add(Source)
+        Next
+    End Sub
+
+    Private Sub FrmPrintViewer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Text = getLanguage(250) & " - " & RptViewer.LocalReport.DisplayName
+    End Sub
+End Class
