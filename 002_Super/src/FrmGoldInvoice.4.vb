@@ -315,6 +315,14 @@ Partial Public Class FrmGoldInvoice
         End If
     End Sub
 
+    Private Sub TxtNet_TextChanged(sender As Object, e As EventArgs) Handles TxtNet.TextChanged
+        ' The net is purchases less sales: written out in words, its side shown as in the
+        ' balance boxes (0 or less text 54, above 0 text 55), and the remaining amount follows it.
+        LblNetWrite.Text = ClsNumber.getWords(Math.Abs(getNumber(TxtNet.Text)), CmbCurrency.Text)
+        lblNetStatus.Text = IIf(getNumber(TxtNet.Text) <= 0, getLanguage(54), getLanguage(55))
+        TxtPayment_TextChanged(Nothing, Nothing)
+    End Sub
+
     Private Sub CmbAccount_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbAccount.SelectedIndexChanged
         ' The balance is fetched only for method index 3 and while CmbAccount.Tag is 0. Otherwise
         ' TxtAccountBalance keeps its last value.
@@ -354,6 +362,30 @@ Partial Public Class FrmGoldInvoice
 
 #Region "Function"
 
+    Private Sub Print(ByVal IdMove As Integer)
+        Dim Rds As New Microsoft.Reporting.WinForms.ReportDataSource("DataSet1", ClsDb.GetDataTable("Viw_Gold_Invoice", "*", "Id = " & IdMove, ""))
+
+        Dim RptParameters(4) As Microsoft.Reporting.WinForms.ReportParameter
+        RptParameters(0) = New Microsoft.Reporting.WinForms.ReportParameter("ReportTitle", getLanguage(1038))
+        RptParameters(1) = New Microsoft.Reporting.WinForms.ReportParameter("FormatNumber", getFormatNumber(False))
+        RptParameters(2) = New Microsoft.Reporting.WinForms.ReportParameter("FormatDate", ClsSetting.DateFormat)
+        RptParameters(3) = New Microsoft.Reporting.WinForms.ReportParameter("FormatTime", ClsSetting.TimeFormat)
+        RptParameters(4) = New Microsoft.Reporting.WinForms.ReportParameter("LoginName", currentLoginUserName)
+
+        Dim PathReport As String = ClsReport.CreateReportWithFormat("RptGoldInvoice.rdlc", Application.StartupPath & "\report\", RptParameters, Nothing)
+
+        Dim FrmView As New FrmPrintViewer({Rds}, False)
+        FrmView.RptViewer.LocalReport.ReportPath = PathReport
+        FrmView.RptViewer.RefreshReport()
+
+        ' Option 6 shows the preview; otherwise the invoice goes straight to the printer.
+        If ClsOption.GetOptionScalar(6) Then
+            FrmView.Show()
+        Else
+            ClsReport.PrintReport(FrmView.RptViewer.LocalReport, ClsSetting.PrinterName)
+        End If
+        FrmView = Nothing
+    End Sub
 
 #End Region
 

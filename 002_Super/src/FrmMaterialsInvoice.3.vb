@@ -70,6 +70,84 @@ Partial Public Class FrmMaterialsInvoice
         End Try
     End Sub
 
+    Private Sub Label7_TextChanged(sender As Object, e As EventArgs) Handles Label7.TextChanged
+        showInvoiceProfit()
+    End Sub
+
+    Private Sub LblInvoiceProfit_DoubleClick(sender As Object, e As EventArgs) Handles LblInvoiceProfit.DoubleClick
+        ' Switches the cost the profit is taken against: 0 the average price, 1 the last purchase
+        ' price. Load reads it back.
+        LblInvoiceProfit.Tag = IIf(Val(LblInvoiceProfit.Tag) = 0, 1, 0)
+        SaveSetting("SuperForAccounting", "MaterialInvoice", "InvoiceSaleProfit", LblInvoiceProfit.Tag)
+        showInvoiceProfit()
+    End Sub
+
+    Private Sub BtnSetting_Click(sender As Object, e As EventArgs) Handles BtnSetting.Click
+        MnuSetting.Show(BtnSetting, 0, BtnSetting.Height)
+    End Sub
+
+    Private Sub MnuHideLastPurchase_Click(sender As Object, e As EventArgs) Handles MnuHideLastPurchase.Click
+        ' Kept per invoice code, as Load reads it.
+        MnuHideLastPurchase.Checked = Not MnuHideLastPurchase.Checked
+        SaveSetting("SuperForAccounting", "MaterialInvoice", "HideLastPurchase" & InvoiceCode, MnuHideLastPurchase.Checked.ToString)
+        If DgvDetails.CurrentCell IsNot Nothing Then getMaterialData(DgvDetails.CurrentCell.RowIndex)
+    End Sub
+
+    Private Sub CMnuLedger_Click(sender As Object, e As EventArgs) Handles CMnuLedger.Click
+        Dim objPermission As ClsPermission = New ClsPermission(Val(currentLoginUserId), FormTypeValue.Ledger_Clients, Val(currentLoginBranchId))
+        If Not objPermission.Read Then
+            MsgBox(getLanguage(364), msgBoxAlignment() + MsgBoxStyle.Exclamation, getLanguage(161)) : Exit Sub
+        End If
+        ' The ledger gets a one-row list holding only the account the menu was opened on.
+        With New FrmLedgerAccount(objPermission)
+            Dim dt As DataTable = New DataTable
+            dt.Columns.Add("id")
+            dt.Columns.Add("value")
+            dt.Rows.Add(Val(CType(CMnuAccount.SourceControl, ComboBox).SelectedValue), CType(CMnuAccount.SourceControl, ComboBox).Text)
+            .CmbAccount.DataSource = dt
+            .CmbAccount.DisplayMember = "value"
+            .CmbAccount.ValueMember = "id"
+            .MdiParent = FrmMain
+            .Show()
+        End With
+    End Sub
+
+    Private Sub CMnuBalance_Click(sender As Object, e As EventArgs) Handles CMnuBalance.Click
+        With FrmBalance
+            .AccountId = Val(CType(CMnuAccount.SourceControl, ComboBox).SelectedValue)
+            .TxtAccount.Text = CType(CMnuAccount.SourceControl, ComboBox).Text
+            .ShowDialog()
+        End With
+    End Sub
+
+    Private Sub TxtSearch_TextChanged(sender As Object, e As EventArgs) Handles TxtSearch.TextChanged
+        ' Shows only the lines whose material holds every word typed; the hint text counts as
+        ' empty. The last row is the new-row placeholder.
+        For RowIndex As Integer = 0 To DgvDetails.Rows.Count - 2
+            Dim VisibleStatue As Boolean = True
+            If TxtSearch.Text.Trim.Length > 0 AndAlso Not TxtSearch.Text.Trim = getLanguage(46) & "..." Then
+                For Each varSearch As String In TxtSearch.Text.Trim.Split(" ")
+                    If DgvDetails("ColMaterial", RowIndex).Value IsNot Nothing Then VisibleStatue = VisibleStatue And DgvDetails("ColMaterial", RowIndex).Value.ToString.Contains(varSearch)
+                Next
+            End If
+            DgvDetails.Rows(RowIndex).Visible = VisibleStatue
+        Next
+    End Sub
+
+    Private Sub TxtSearch_Enter(sender As Object, e As EventArgs) Handles TxtSearch.Enter
+        If TxtSearch.Text.Trim = getLanguage(46) & "..." Then
+            TxtSearch.Text = ""
+            TxtSearch.ForeColor = Color.Black
+        End If
+    End Sub
+
+    Private Sub TxtSearch_Leave(sender As Object, e As EventArgs) Handles TxtSearch.Leave
+        If TxtSearch.Text.Trim = "" Then
+            TxtSearch.Text = getLanguage(46) & "..."
+            TxtSearch.ForeColor = Color.Silver
+        End If
+    End Sub
+
     Public Sub getMaterialData(ByVal RowIndex As Integer)
 
         Dim UnitIndex As Byte = getSelectedIndexComboBoxCell(CType(DgvDetails.Rows(RowIndex).Cells("ColUnit"), DataGridViewComboBoxCell)) + 1

@@ -332,6 +332,196 @@ Partial Public Class FrmMaterialsInvoice
 
         End If
     End Sub
+    Private Sub FrmMaterialsInvoice_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        ' A branch with no stores cannot hold invoice lines, so the form closes at once.
+        If CType(ColStore.DataSource, DataTable).Rows.Count = 0 Then
+            MsgBox(getLanguage(501), MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161))
+            Me.Dispose()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' One handler for every price type; the item's Tag (0 to 8) is the type the material search
+    ''' prices new lines by, kept per invoice code.
+    ''' </summary>
+    Private Sub MnuCost_Click(sender As Object, e As EventArgs) Handles MnuCost.Click, MnuPurchase.Click, MnuSale.Click, MnuDistributor.Click, MnuWhole.Click,
+        MnuLastPurchase.Click, MnuLastSale.Click, MnuLastPurchaseOfAccount.Click, MnuLastSaleOfAccount.Click
+        For Each Item As ToolStripMenuItem In MnuPrices.Items.OfType(Of ToolStripMenuItem)()
+            Item.Checked = Item Is sender
+        Next
+        LnkPriceType.Tag = Val(sender.Tag)
+        LnkPriceType.Text = sender.Text
+        SaveSetting("SuperForAccounting", "MaterialInvoice", "PriceType" & InvoiceCode, Val(sender.Tag))
+    End Sub
+
+    Private Sub CmbAccount_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbAccount.SelectedIndexChanged
+        ' The balance is fetched only for method 3, and not while CmbAccount.Tag is 1 (a list is
+        ' being bound).
+        If CmbMethod.SelectedIndex = 3 Then
+            If CmbAccount.SelectedValue IsNot Nothing AndAlso CmbAccount.Tag = 0 Then
+                If Val(CmbAccount.SelectedValue) > 0 AndAlso CmbCurrency.SelectedValue IsNot Nothing Then
+                    Dim dt As DataTable = ClsDb.ExecuteQueryResultTable("SELECT dbo.F_Get_Balance_Account(" & Val(CmbAccount.SelectedValue) & ", " & Val(CmbCurrency.SelectedValue) & ", " & Val(currentLoginUserId) & ", " & Val(currentLoginBranchId) & ")")
+                    Dim balance As Double = dt(0)(0)
+                    If balance <= 0 Then
+                        Label14.Text = Label14.Tag & " (" & getLanguage(54) & ")"
+                    Else
+                        Label14.Text = Label14.Tag & " (" & getLanguage(55) & ")"
+                    End If
+                    TxtAccountBalance.Tag = Math.Ceiling(balance)
+                    TxtAccountBalance.Text = Format(Math.Ceiling(Math.Abs(balance)), getFormatNumber(False))
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles BtnSave.Click
+        If Not CheckActiveAndCountEntries() Then Exit Sub
+        ' With option 8 off, the entry-time check runs only when the date was changed from the
+        ' one read.
+        If Not ClsOption.GetOptionScalar(8) Then If dateTime <> DtpDate.Value Then ClsDb.CheckLastTimeEntryOfDay(DtpDate.Value)
+        If Not Permission.GetPermissionExceedDateDaily(DtpDate.Value) Then Exit Sub
+
+        If CmbMethod.SelectedIndex = 2 AndAlso CheckData.CheckNo.Trim.Length = 0 Then
+            MsgBox(getLanguage(357), MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161))
+            Exit Sub
+        ElseIf Val(CmbCurrency.SelectedValue) = 0 Or Val(CmbAccount.SelectedValue) = 0 Then
+            MsgBox(getLanguage(180), MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161))
+            CmbAccount.Focus()
+            Exit Sub
+        End If
+
+        Dim DetailsDataTable As New DataTable("Table1")
+        With DetailsDataTable
+            .Columns.Add("InvoiceStoreId")
+            .Columns.Add("InvoiceMaterialId")
+            .Columns.Add("InvoiceMaterialUnit")
+            .Columns.Add("InvoiceInput")
+            .Columns.Add("InvoiceOutput")
+            .Columns.Add("InvoicePrice")
+            .Columns.Add("InvoiceTotal")
+            .Columns.Add("InvoiceDiscountPercent")
+            .Columns.Add("InvoiceNote")
+        End With
+        ' Codes 102 and 106 take goods out of the store and the others bring them in, as ReadData
+        ' shows them. Lines without a store or material are dropped; a kept line with no count or
+        ' price stops the save.
+        Dim IsOutput As Boolean = InvoiceCode = 102 Or InvoiceCode = 106
+        For r As Integer = 0 To DgvDetails.RowCount - 1
+            If Val(DgvDetails.Rows(r).Cells("ColStore").Value) > 0 And Val(DgvDetails.Rows(r).Cells("ColMaterial").Tag) > 0 Then
+                If getNumber(DgvDetails.Rows(r).Cells("ColCount").Value) = 0 Or getNumber(DgvDetails.Rows(r).Cells("ColPrice").Value) = 0 Then
+                    MsgBox(getLanguage(955))
+                    Exit Sub
+                End If
+                DetailsDataTable.Rows.Add(
+                    Val(DgvDetails.Rows(r).Cells("ColStore").Value),
+                    Val(DgvDetails.Rows(r).Cells("ColMaterial").Tag),
+                    getSelectedIndexComboBoxCell(DgvDetails.Rows(r).Cells("ColUnit")) + 1,
+                    IIf(IsOutput, 0, getNumber(DgvDetails.Rows(r).Cells("ColCount").Value)),
+                    IIf(IsOutput, getNumber(DgvDetails.Rows(r).Cells("ColCount").Value), 0),
+                    getNumber(DgvDetails.Rows(r).Cells("ColPrice").Value),
+                    getNumber(DgvDetails.Rows(r).Cells("ColTotal").Value),
+                    getNumber(DgvDetails.Rows(r).Cells("ColDiscount").Value),
+                    DgvDetails.Rows(r).Cells("ColNote").Value)
+            End If
+        Next
+        If DetailsDataTable.Rows.Count = 0 Then
+            MsgBox(getLanguage(192), MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161))
+            DgvDetails.Focus()
+            Exit Sub
+        ElseIf getNumber(TxtNet.Text) <= 0 Then
+            MsgBox(getLanguage(185), MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161))
+            Exit Sub
+        End If
+
+        ' Expense rows with an account and an amount. An empty contra account is the invoice
+        ' account, as ReadData reads it back.
+        Dim InvoiceExpensesDataTable As New DataTable
+        With InvoiceExpensesDataTable
+            .Columns.Add("AccountId")
+            .Columns.Add("ContraAccountId")
+            .Columns.Add("CurrencyId")
+            .Columns.Add("DiscountValue")
+            .Columns.Add("AddedValue")
+            .Columns.Add("ExchangePrice")
+            .Columns.Add("ExchangeValue")
+            .Columns.Add("Note")
+        End With
+        For r As Integer = 0 To DgvExpenses.RowCount - 1
+            With DgvExpenses.Rows(r)
+                If Val(.Cells("ColExAccount").Tag) > 0 And (getNumber(.Cells("ColExDiscount").Value) > 0 Or getNumber(.Cells("ColExAdded").Value) > 0) Then
+                    InvoiceExpensesDataTable.Rows.Add(
+                        Val(.Cells("ColExAccount").Tag),
+                        IIf(Val(.Cells("ColExContraAccount").Tag) > 0, Val(.Cells("ColExContraAccount").Tag), Val(CmbAccount.SelectedValue)),
+                        Val(.Cells("ColExCurrency").Value),
+                        getNumber(.Cells("ColExDiscount").Value),
+                        getNumber(.Cells("ColExAdded").Value),
+                        Val(.Cells("ColExPrice").Value),
+                        Val(.Cells("ColExValue").Value),
+                        .Cells("ColExNote").Value)
+                End If
+            End With
+        Next
+
+        Dim Params(23) As SqlClient.SqlParameter
+        Params(0) = New SqlClient.SqlParameter("@InvoiceId", SqlDbType.Int)
+        Params(1) = New SqlClient.SqlParameter("@InvoiceCode", InvoiceCode)
+        Params(2) = New SqlClient.SqlParameter("@InvoiceDate", DtpDate.Value)
+        Params(3) = New SqlClient.SqlParameter("@InvoiceMethod", CmbMethod.SelectedIndex)
+        Params(4) = New SqlClient.SqlParameter("@InvoiceAccountId", CmbAccount.SelectedValue)
+        Params(5) = New SqlClient.SqlParameter("@InvoiceCurrencyId", CmbCurrency.SelectedValue)
+        Params(6) = New SqlClient.SqlParameter("@Check_No", CheckData.CheckNo)
+        Params(7) = New SqlClient.SqlParameter("@Check_Value", 0)
+        Params(8) = New SqlClient.SqlParameter("@Check_Date", CheckData.DateCheck)
+        Params(9) = New SqlClient.SqlParameter("@Maturity_Date", CheckData.DateMaturity)
+        Params(10) = New SqlClient.SqlParameter("@Bank_Name", CheckData.BankName)
+        Params(11) = New SqlClient.SqlParameter("@Bank_Branch_Name", CheckData.BankBranch)
+        Params(12) = New SqlClient.SqlParameter("@Bank_Address", CheckData.BankAddress)
+        Params(13) = New SqlClient.SqlParameter("@Beneficiary_Name", CheckData.BeneficiaryName)
+        Params(14) = New SqlClient.SqlParameter("@InvoiceDiscountValue", getNumber(TxtDiscountValue.Text))
+        Params(15) = New SqlClient.SqlParameter("@InvoiceTaxValue", getNumber(TxtAddedValue.Text))
+        Params(16) = New SqlClient.SqlParameter("@InvoicePaymentValue", getNumber(TxtPayment.Text))
+        Params(17) = New SqlClient.SqlParameter("@InvoicePaymentAccountId", Val(CmbCashAccount.SelectedValue))
+        Params(18) = New SqlClient.SqlParameter("@InvoiceNote", TxtNote.Text.Trim())
+        Params(19) = New SqlClient.SqlParameter("@DocumentNo", TxtDocumentNo.Text.Trim())
+        Params(20) = New SqlClient.SqlParameter("@InvoiceUserId", Val(currentLoginUserId))
+        Params(21) = New SqlClient.SqlParameter("@InvoiceBranchId", Val(currentLoginBranchId))
+        Params(22) = New SqlClient.SqlParameter("@InvoiceDetails", DetailsDataTable)
+        Params(23) = New SqlClient.SqlParameter("@InvoiceExpenses", InvoiceExpensesDataTable)
+
+        If Val(BtnSave.Tag) = 0 Then
+            If Not Permission.Insert Then
+                MsgBox(getLanguage(365), MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161))
+                Exit Sub
+            End If
+            If MessageQuestionSave() = MsgBoxResult.Yes Then
+                Params(0).Direction = ParameterDirection.Output
+                If executeProcedure("P_Tb_Material_Invoice_Ins", Params) Then
+                    MsgBox(getLanguage(170), MsgBoxStyle.Information + msgBoxAlignment(), getLanguage(114))
+                    BtnNew_Click(Nothing, Nothing)
+                Else
+                    MsgBox(getLanguage(172), MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161))
+                    DtpDate.Focus()
+                End If
+            End If
+        Else
+            If Not Permission.Edit Then
+                MsgBox(getLanguage(366), MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161))
+                Exit Sub
+            End If
+            If MessageQuestionUpdate() = MsgBoxResult.Yes Then
+                ' The update procedure takes no @InvoiceCode; @InvoiceId then carries the stored id.
+                removeItemSqlParameter(Params, 1)
+                Params(0).Value = Val(BtnSave.Tag)
+                If executeProcedure("P_Tb_Material_Invoice_Upd", Params) Then
+                    MsgBox(getLanguage(170), MsgBoxStyle.Information + msgBoxAlignment(), getLanguage(114))
+                Else
+                    MsgBox(getLanguage(174), MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161))
+                    DtpDate.Focus()
+                End If
+            End If
+        End If
+    End Sub
+
     Private Sub DgvDetails_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles DgvDetails.CellBeginEdit
         If DgvDetails.Columns(e.ColumnIndex) Is ColMaterial Then
             ' The material's id and name are captured before the edit starts.

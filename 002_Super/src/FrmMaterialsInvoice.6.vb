@@ -249,6 +249,21 @@ Partial Public Class FrmMaterialsInvoice
         ' + 30 = 960.
         TxtNet.Text = Format(getNumber(TxtTotal.Text) - getNumber(TxtDiscountItems.Text) - getNumber(TxtDiscountValue.Text) + getNumber(TxtAddedValue.Text), getFormatNumber(False))
     End Sub
+    Private Sub TxtPayment_TextChanged(sender As Object, e As EventArgs) Handles TxtPayment.TextChanged
+        setFormatNumber(sender, False)
+        ' The remaining amount is the account balance plus the net, plus the payment when it goes
+        ' through another account than the invoice's; its side is shown as text 54 or 55.
+        TxtRemaining.Tag = Val(TxtAccountBalance.Tag) + (getNumber(TxtNet.Text) + IIf(CmbAccount.SelectedValue <> CmbCashAccount.SelectedValue, getNumber(TxtPayment.Text), 0))
+        TxtRemaining.Text = Format(Math.Abs(Val(TxtRemaining.Tag)), getFormatNumber(False))
+        If Val(TxtRemaining.Tag) <= 0 Then
+            Label12.Text = Label12.Tag & " (" & getLanguage(54) & ")"
+        Else
+            Label12.Text = Label12.Tag & " (" & getLanguage(55) & ")"
+        End If
+    End Sub
+    Private Sub DgvExpenses_RowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs) Handles DgvExpenses.RowsRemoved
+        If Me.Visible Then DgvExpenses_CellEndEdit(Nothing, Nothing)
+    End Sub
     Private Sub TxtDiscountValue_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtDiscountValue.KeyPress, TxtPayment.KeyPress
         filterNumberOnly(sender, e, True, "")
     End Sub

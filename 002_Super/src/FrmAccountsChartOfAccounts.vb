@@ -1,0 +1,7 @@
+Public Class FrmAccountsChartOfAccounts
+    Inherits Form
+
+    Public Sub New()
+        Text = getLanguage(20)
+    End Sub
+End Class

@@ -1,0 +1,7 @@
+Public Class FrmCarsInvoicesInquiry
+    Inherits Form
+
+    Public Sub New(ByVal Perm As ClsPermission)
+        Text = getLanguage(917)
+    End Sub
+End Class

@@ -1,0 +1,7 @@
+Public Class FrmCustomers
+    Inherits Form
+
+    Public Sub New()
+        Text = getLanguage(464)
+    End Sub
+End Class

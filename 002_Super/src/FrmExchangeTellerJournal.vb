@@ -1,0 +1,7 @@
+Public Class FrmExchangeTellerJournal
+    Inherits Form
+
+    Public Sub New()
+        Text = getLanguage(543)
+    End Sub
+End Class

@@ -1,0 +1,7 @@
+Public Class FrmManufacturingModels
+    Inherits Form
+
+    Public Sub New()
+        Text = getLanguage(926)
+    End Sub
+End Class

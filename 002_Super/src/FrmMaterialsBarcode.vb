@@ -1,0 +1,3 @@
+Public Class FrmMaterialsBarcode
+    Inherits Form
+End Class

@@ -1,0 +1,7 @@
+Public Class FrmProperties
+    Inherits Form
+
+    Public Sub New()
+        Text = getLanguage(973)
+    End Sub
+End Class

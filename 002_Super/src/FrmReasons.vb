@@ -1,0 +1,7 @@
+Public Class FrmReasons
+    Inherits Form
+
+    Public Sub New()
+        Text = getLanguage(462)
+    End Sub
+End Class

@@ -1,0 +1,7 @@
+Public Class FrmRemitExport
+    Inherits Form
+
+    Public Sub New()
+        Text = getLanguage(1084)
+    End Sub
+End Class

@@ -1,0 +1,7 @@
+Public Class FrmToolsCountries
+    Inherits Form
+
+    Public Sub New()
+        Text = getLanguage(196)
+    End Sub
+End Class

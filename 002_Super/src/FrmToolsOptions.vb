@@ -1,0 +1,7 @@
+Public Class FrmToolsOptions
+    Inherits Form
+
+    Public Sub New()
+        Text = getLanguage(513)
+    End Sub
+End Class

@@ -1,0 +1,7 @@
+Public Class FrmVouchersEntry
+    Inherits Form
+
+    Public Sub New()
+        Text = getLanguage(23)
+    End Sub
+End Class
