@@ -39,62 +39,26 @@ Namespace UI
         End Function
     End Class
 
+    ''' <summary>
+    ''' A column as declared. Name, FieldName, widths and visibility take effect when the template
+    ''' binds (columns added, data source set); a HeaderText or FormatString set later shows at once.
+    ''' </summary>
     Public MustInherit Class GridViewColumn
-        Private _Name As String = "", _FieldName As String = "", _HeaderText As String = ""
-        Private _Width As Integer = 100, _MinWidth As Integer = 20, _IsVisible As Boolean = True
+        Private _HeaderText As String = ""
         Friend Owner As GridViewTemplate
 
-        Public Property Name As String
-            Get
-                Return _Name
-            End Get
-            Set(value As String)
-                _Name = value
-                Changed()
-            End Set
-        End Property
-        Public Property FieldName As String
-            Get
-                Return _FieldName
-            End Get
-            Set(value As String)
-                _FieldName = value
-                Changed()
-            End Set
-        End Property
+        Public Property Name As String = ""
+        Public Property FieldName As String = ""
+        Public Property Width As Integer = 100
+        Public Property MinWidth As Integer = 20
+        Public Property IsVisible As Boolean = True
+
         Public Property HeaderText As String
             Get
                 Return _HeaderText
             End Get
             Set(value As String)
                 _HeaderText = value
-                Changed()
-            End Set
-        End Property
-        Public Property Width As Integer
-            Get
-                Return _Width
-            End Get
-            Set(value As Integer)
-                _Width = value
-                Changed()
-            End Set
-        End Property
-        Public Property MinWidth As Integer
-            Get
-                Return _MinWidth
-            End Get
-            Set(value As Integer)
-                _MinWidth = value
-                Changed()
-            End Set
-        End Property
-        Public Property IsVisible As Boolean
-            Get
-                Return _IsVisible
-            End Get
-            Set(value As Boolean)
-                _IsVisible = value
                 Changed()
             End Set
         End Property
@@ -299,8 +263,6 @@ Namespace UI
         ''' <summary>The rows of a child template, filtered by its relation.</summary>
         Friend View As DataView
         Private _DataSource As Object
-        Private _AllowAddNewRow As Boolean = True, _AllowDeleteRow As Boolean = True, _AllowEditRow As Boolean = True
-        Private _AutoSizeColumnsMode As GridViewAutoSizeColumnsMode
 
         Public ReadOnly Property Columns As GridViewColumnCollection
         Public ReadOnly Property Templates As GridViewTemplateCollection
@@ -341,60 +303,13 @@ Namespace UI
             End Set
         End Property
 
-        Public Property AllowAddNewRow As Boolean
-            Get
-                Return _AllowAddNewRow
-            End Get
-            Set(value As Boolean)
-                _AllowAddNewRow = value
-                ApplyOptions()
-            End Set
-        End Property
-        Public Property AllowDeleteRow As Boolean
-            Get
-                Return _AllowDeleteRow
-            End Get
-            Set(value As Boolean)
-                _AllowDeleteRow = value
-                ApplyOptions()
-            End Set
-        End Property
-        Public Property AllowEditRow As Boolean
-            Get
-                Return _AllowEditRow
-            End Get
-            Set(value As Boolean)
-                _AllowEditRow = value
-                ApplyOptions()
-            End Set
-        End Property
-        Public Property AllowColumnReorder As Boolean
-            Get
-                Return Grid.AllowUserToOrderColumns
-            End Get
-            Set(value As Boolean)
-                Grid.AllowUserToOrderColumns = value
-            End Set
-        End Property
-        Public Property AllowRowResize As Boolean
-            Get
-                Return Grid.AllowUserToResizeRows
-            End Get
-            Set(value As Boolean)
-                Grid.AllowUserToResizeRows = value
-            End Set
-        End Property
+        ''' <summary>These options take effect at the next Bind (columns added, data source set).</summary>
+        Public Property AllowAddNewRow As Boolean = True
+        Public Property AllowDeleteRow As Boolean = True
+        Public Property AllowEditRow As Boolean = True
+        Public Property AllowColumnReorder As Boolean = True
+        Public Property AllowRowResize As Boolean = True
         Public Property AutoSizeColumnsMode As GridViewAutoSizeColumnsMode
-            Get
-                Return _AutoSizeColumnsMode
-            End Get
-            Set(value As GridViewAutoSizeColumnsMode)
-                _AutoSizeColumnsMode = value
-                For Each Column In Columns
-                    UpdateColumn(Column)
-                Next
-            End Set
-        End Property
 
         Friend ReadOnly Property RowCount As Integer
             Get
@@ -404,9 +319,11 @@ Namespace UI
 
         Friend Sub ApplyOptions()
             Dim Locked As Boolean = Owner IsNot Nothing AndAlso Owner.ReadOnly
-            Grid.ReadOnly = Locked OrElse Not _AllowEditRow
-            Grid.AllowUserToAddRows = _AllowAddNewRow AndAlso Not Locked
-            Grid.AllowUserToDeleteRows = _AllowDeleteRow AndAlso Not Locked
+            Grid.ReadOnly = Locked OrElse Not AllowEditRow
+            Grid.AllowUserToAddRows = AllowAddNewRow AndAlso Not Locked
+            Grid.AllowUserToDeleteRows = AllowDeleteRow AndAlso Not Locked
+            Grid.AllowUserToOrderColumns = AllowColumnReorder
+            Grid.AllowUserToResizeRows = AllowRowResize
         End Sub
 
         ''' <summary>The data field a column Name (or a field name) stands for, as the source spells it.</summary>
@@ -420,6 +337,7 @@ Namespace UI
 
         ''' <summary>Rebuilds the grid's columns and binds the data source (a child's through its View).</summary>
         Friend Sub Bind()
+            ApplyOptions()
             Grid.DataSource = Nothing
             Grid.Columns.Clear()
             View = Nothing
@@ -445,7 +363,7 @@ Namespace UI
                 .DataPropertyName = FieldOf(Column.Name)
                 .HeaderText = If(Column.HeaderText = "", Column.FieldName, Column.HeaderText)
                 .MinimumWidth = Math.Max(2, Column.MinWidth)
-                If _AutoSizeColumnsMode = GridViewAutoSizeColumnsMode.Fill Then
+                If AutoSizeColumnsMode = GridViewAutoSizeColumnsMode.Fill Then
                     .FillWeight = Math.Max(1, Column.Width)
                     .AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
                 Else
