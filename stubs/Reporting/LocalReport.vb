@@ -52,21 +52,16 @@ Public Class ReportParameterInfoCollection
 End Class
 
 Public Class LocalReport
-    Private _DisplayName As String = ""
     Private ReadOnly Values As New Dictionary(Of String, List(Of String))(StringComparer.OrdinalIgnoreCase)
 
     Public Property ReportPath As String = ""
     Public ReadOnly Property DataSources As New ReportDataSourceCollection
 
-    ''' <summary>The report's name: the name of the report file unless one is set.</summary>
-    Public Property DisplayName As String
+    ''' <summary>The report's name: the name of the report file.</summary>
+    Public ReadOnly Property DisplayName As String
         Get
-            If _DisplayName <> "" Then Return _DisplayName
             Return Path.GetFileNameWithoutExtension(If(ReportPath, "").Replace("\", "/"))
         End Get
-        Set(value As String)
-            _DisplayName = value
-        End Set
     End Property
 
     Public Sub SetParameters(Parameters As IEnumerable(Of ReportParameter))
@@ -80,7 +75,11 @@ Public Class LocalReport
         Dim Names As New List(Of String)
         Dim Defaults As New Dictionary(Of String, List(Of String))(StringComparer.OrdinalIgnoreCase)
         If ReportPath <> "" AndAlso File.Exists(ReportPath) Then
-            For Each Parameter In XDocument.Load(ReportPath).Descendants().Where(Function(x) x.Name.LocalName = "ReportParameter")
+            Dim Definition As XDocument
+            Using Stream = File.OpenRead(ReportPath)
+                Definition = XDocument.Load(Stream)
+            End Using
+            For Each Parameter In Definition.Descendants().Where(Function(x) x.Name.LocalName = "ReportParameter")
                 Dim Name As String = CStr(Parameter.Attribute("Name"))
                 If Name Is Nothing Then Continue For
                 Names.Add(Name)
