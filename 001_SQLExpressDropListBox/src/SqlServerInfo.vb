@@ -17,7 +17,14 @@ Namespace Util
 
         Public Shared Function Seek() As SqlServerInfo()
             Dim list As New List(Of SqlServerInfo)
-            For Each row As DataRow In SqlDataSourceEnumerator.Instance.GetDataSources().Rows
+            Dim sources As DataTable
+            Try
+                sources = SqlDataSourceEnumerator.Instance.GetDataSources()
+            Catch ex As NotImplementedException
+                ' Mono's framework has no enumerator: no server is found on the network.
+                Return list.ToArray
+            End Try
+            For Each row As DataRow In sources.Rows
                 list.Add(New SqlServerInfo With {.mServerName = row("ServerName").ToString, .mInstanceName = row("InstanceName").ToString})
             Next
             Return list.ToArray

@@ -169,10 +169,10 @@ Tb_Closing_Det.CurrencyId, Tb_Currencies.currency_name AS CurrencyName
         DgvTotal.AlternatingRowsDefaultCellStyle.BackColor = ModValues.colorMaritalRowsDataGrid
 
         'Images  Buttons
-        BtnNext.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\img\MoveNext.png")
-        BtnLast.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\img\MoveLast.png")
-        BtnBack.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\img\MoveBack.png")
-        BtnFirst.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\img\MoveFirst.png")
+        BtnNext.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/img/MoveNext.png")
+        BtnLast.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/img/MoveLast.png")
+        BtnBack.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/img/MoveBack.png")
+        BtnFirst.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/img/MoveFirst.png")
 
         'Rotate Images Right Layout
         ModFunction.RotateImageRightLayout(Me.BtnNext.Image)
@@ -180,10 +180,10 @@ Tb_Closing_Det.CurrencyId, Tb_Currencies.currency_name AS CurrencyName
         ModFunction.RotateImageRightLayout(Me.BtnBack.Image)
         ModFunction.RotateImageRightLayout(Me.BtnFirst.Image)
 
-        BtnSetting.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\img\Range.png")
-        BtnSave.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\img\Save.png")
-        BtnNew.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\img\New.png")
-        BtnDelete.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\img\Delete.png")
+        BtnSetting.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/img/Range.png")
+        BtnSave.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/img/Save.png")
+        BtnNew.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/img/New.png")
+        BtnDelete.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/img/Delete.png")
 
         ' The currency list must be filled before any SumRecords call, because the converted
         ' result reads CmbCurrency.SelectedValue.

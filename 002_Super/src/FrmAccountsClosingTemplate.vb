@@ -60,7 +60,7 @@ Public Class FrmAccountsClosingTemplate
 
         DgvDetails.AlternatingRowsDefaultCellStyle.BackColor = colorMaritalRowsDataGrid()
 
-        BtnSave.Image = Image.FromFile(Application.StartupPath & "\img\Save.png")
+        BtnSave.Image = Image.FromFile(Application.StartupPath & "/img/Save.png")
 
         'Load Currencies
         With ColCurrency

@@ -61,7 +61,7 @@ Public Class FrmBalance
         Dim font1 = New Font("Segoe UI", 20, FontStyle.Bold, GraphicsUnit.Pixel)
         Dim font2 = New Font("Segoe UI", 20, FontStyle.Bold, GraphicsUnit.Pixel)
         Dim mySize = TextRenderer.MeasureText(pText, font1)
-        Dim bmp As Image = Image.FromFile(Application.StartupPath & "\img\BalanceMatch1.png")
+        Dim bmp As Image = Image.FromFile(Application.StartupPath & "/img/BalanceMatch1.png")
         Dim gr As Graphics = Graphics.FromImage(bmp)
         gr.DrawImageUnscaled(bmp, 0, 0)
         ' Each line is centred: x = (image width − text width) \ 2, so a 200 px text on a 600 px

@@ -33,14 +33,14 @@ Public Class FrmCarsChart
         ToolTip1.SetToolTip(BtnDelete, getLanguage(330))
         ToolTip1.SetToolTip(BtnRefresh, getLanguage(66).Replace("&", ""))
         ToolTip1.SetToolTip(BtnSearch, getLanguage(46))
-        BtnSearch.Image = Image.FromFile(Application.StartupPath & "\img\Search.png")
-        BtnRefresh.Image = Image.FromFile(Application.StartupPath & "\img\Refresh.png")
-        BtnAdd.Image = Image.FromFile(Application.StartupPath & "\img\Add.png")
-        BtnEdit.Image = Image.FromFile(Application.StartupPath & "\img\Edit.png")
-        BtnDelete.Image = Image.FromFile(Application.StartupPath & "\img\Delete.png")
-        CMnuAdd.Image = Image.FromFile(Application.StartupPath & "\img\Add.png")
-        CMnuEdit.Image = Image.FromFile(Application.StartupPath & "\img\Edit.png")
-        CMnuDelete.Image = Image.FromFile(Application.StartupPath & "\img\Delete.png")
+        BtnSearch.Image = Image.FromFile(Application.StartupPath & "/img/Search.png")
+        BtnRefresh.Image = Image.FromFile(Application.StartupPath & "/img/Refresh.png")
+        BtnAdd.Image = Image.FromFile(Application.StartupPath & "/img/Add.png")
+        BtnEdit.Image = Image.FromFile(Application.StartupPath & "/img/Edit.png")
+        BtnDelete.Image = Image.FromFile(Application.StartupPath & "/img/Delete.png")
+        CMnuAdd.Image = Image.FromFile(Application.StartupPath & "/img/Add.png")
+        CMnuEdit.Image = Image.FromFile(Application.StartupPath & "/img/Edit.png")
+        CMnuDelete.Image = Image.FromFile(Application.StartupPath & "/img/Delete.png")
         ' Loading reuses Refresh to fill the tree and set the button states.
         BtnRefresh_Click(Nothing, Nothing)
     End Sub
@@ -48,8 +48,8 @@ Public Class FrmCarsChart
     Sub BtnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRefresh.Click
         Dim A As New ImageList
         ' The order of adding fixes the image indexes, 0 then 1.
-        A.Images.Add(Image.FromFile(Application.StartupPath & "\img\form\tree_item.png"))
-        A.Images.Add(Image.FromFile(Application.StartupPath & "\img\form\car.png"))
+        A.Images.Add(Image.FromFile(Application.StartupPath & "/img/form/tree_item.png"))
+        A.Images.Add(Image.FromFile(Application.StartupPath & "/img/form/car.png"))
         A.ColorDepth = ColorDepth.Depth32Bit
         TreCars.ImageList = A
         ClsDb.FillTree(TreCars, "Tb_Car", "CarNo + ' ' + CarName", "Id", "CarParent", {"CarLevel=1", "CarLevel=2"}, {"CarLevel=1", "CarLevel=2"}, "")

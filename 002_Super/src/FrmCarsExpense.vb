@@ -331,22 +331,22 @@ Public Class FrmCarsExpense
 
         DgvDetails.AlternatingRowsDefaultCellStyle.BackColor = colorMaritalRowsDataGrid()
 
-        BtnNext.Image = Bitmap.FromFile(Application.StartupPath & "\img\MoveNext.png")
-        BtnLast.Image = Bitmap.FromFile(Application.StartupPath & "\img\MoveLast.png")
-        BtnBack.Image = Bitmap.FromFile(Application.StartupPath & "\img\MoveBack.png")
-        BtnFirst.Image = Bitmap.FromFile(Application.StartupPath & "\img\MoveFirst.png")
+        BtnNext.Image = Bitmap.FromFile(Application.StartupPath & "/img/MoveNext.png")
+        BtnLast.Image = Bitmap.FromFile(Application.StartupPath & "/img/MoveLast.png")
+        BtnBack.Image = Bitmap.FromFile(Application.StartupPath & "/img/MoveBack.png")
+        BtnFirst.Image = Bitmap.FromFile(Application.StartupPath & "/img/MoveFirst.png")
         RotateImageRightLayout(BtnNext.Image)
         RotateImageRightLayout(BtnLast.Image)
         RotateImageRightLayout(BtnBack.Image)
         RotateImageRightLayout(BtnFirst.Image)
 
-        CMnuLedger.Image = Bitmap.FromFile(Application.StartupPath & "\img\Ledger.png")
-        CMnuBalance.Image = Bitmap.FromFile(Application.StartupPath & "\img\Currency.png")
-        BtnSave.Image = Bitmap.FromFile(Application.StartupPath & "\img\Save.png")
-        BtnNew.Image = Bitmap.FromFile(Application.StartupPath & "\img\New.png")
-        BtnDelete.Image = Bitmap.FromFile(Application.StartupPath & "\img\Delete.png")
-        BtnLock.Image = Bitmap.FromFile(Application.StartupPath & "\img\Lock.png")
-        BtnPrint.Image = Bitmap.FromFile(Application.StartupPath & "\img\Print.png")
+        CMnuLedger.Image = Bitmap.FromFile(Application.StartupPath & "/img/Ledger.png")
+        CMnuBalance.Image = Bitmap.FromFile(Application.StartupPath & "/img/Currency.png")
+        BtnSave.Image = Bitmap.FromFile(Application.StartupPath & "/img/Save.png")
+        BtnNew.Image = Bitmap.FromFile(Application.StartupPath & "/img/New.png")
+        BtnDelete.Image = Bitmap.FromFile(Application.StartupPath & "/img/Delete.png")
+        BtnLock.Image = Bitmap.FromFile(Application.StartupPath & "/img/Lock.png")
+        BtnPrint.Image = Bitmap.FromFile(Application.StartupPath & "/img/Print.png")
 
         ' This must run before ReadData, because it builds the browse list, currencies and expense
         ' types that reading relies on.

@@ -215,7 +215,7 @@ Public Class FrmFunds
         ' This must run before the preview, because the preview reads the currency combo.
         CmbBranch_SelectedIndexChanged(Nothing, Nothing)
 
-        BtnPrint.Image = Image.FromFile(Application.StartupPath & "\img\Print.png")
+        BtnPrint.Image = Image.FromFile(Application.StartupPath & "/img/Print.png")
         BtnPreview_Click(Nothing, Nothing)
     End Sub
 

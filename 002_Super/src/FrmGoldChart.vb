@@ -41,15 +41,15 @@ Public Class FrmGoldChart
         ToolTip1.SetToolTip(BtnRefresh, getLanguage(66).Replace("&", ""))
         ToolTip1.SetToolTip(BtnSearch, getLanguage(46))
 
-        BtnSearch.Image = Image.FromFile(Application.StartupPath & "\img\Search.png")
-        BtnRefresh.Image = Image.FromFile(Application.StartupPath & "\img\Refresh.png")
-        BtnAdd.Image = Image.FromFile(Application.StartupPath & "\img\Add.png")
-        BtnEdit.Image = Image.FromFile(Application.StartupPath & "\img\Edit.png")
-        BtnDelete.Image = Image.FromFile(Application.StartupPath & "\img\Delete.png")
+        BtnSearch.Image = Image.FromFile(Application.StartupPath & "/img/Search.png")
+        BtnRefresh.Image = Image.FromFile(Application.StartupPath & "/img/Refresh.png")
+        BtnAdd.Image = Image.FromFile(Application.StartupPath & "/img/Add.png")
+        BtnEdit.Image = Image.FromFile(Application.StartupPath & "/img/Edit.png")
+        BtnDelete.Image = Image.FromFile(Application.StartupPath & "/img/Delete.png")
 
-        CMnuAdd.Image = Image.FromFile(Application.StartupPath & "\img\Add.png")
-        CMnuEdit.Image = Image.FromFile(Application.StartupPath & "\img\Edit.png")
-        CMnuDelete.Image = Image.FromFile(Application.StartupPath & "\img\Delete.png")
+        CMnuAdd.Image = Image.FromFile(Application.StartupPath & "/img/Add.png")
+        CMnuEdit.Image = Image.FromFile(Application.StartupPath & "/img/Edit.png")
+        CMnuDelete.Image = Image.FromFile(Application.StartupPath & "/img/Delete.png")
 
         ' Load fills the tree through the refresh handler, which also puts the item count in the
         ' title.
@@ -58,9 +58,9 @@ Public Class FrmGoldChart
 
     Sub BtnRefresh_Click(sender As Object, e As EventArgs) Handles BtnRefresh.Click
         Dim Il As New ImageList
-        Il.Images.Add(Image.FromFile(Application.StartupPath & "\img\MaterialLevel1.png"))
-        Il.Images.Add(Image.FromFile(Application.StartupPath & "\img\MaterialLevel1.png"))
-        Il.Images.Add(Image.FromFile(Application.StartupPath & "\img\MaterialLevel3.png"))
+        Il.Images.Add(Image.FromFile(Application.StartupPath & "/img/MaterialLevel1.png"))
+        Il.Images.Add(Image.FromFile(Application.StartupPath & "/img/MaterialLevel1.png"))
+        Il.Images.Add(Image.FromFile(Application.StartupPath & "/img/MaterialLevel3.png"))
         Il.ColorDepth = ColorDepth.Depth32Bit
 
         TreItems.ImageList = Il

@@ -391,7 +391,7 @@ Partial Public Class FrmMain
         FrmArchivesPriceBulletins.Show()
     End Sub
 
-    Private Sub MnuToolsAccountsBulletins_Click(sender As Object, e As EventArgs)
+    Private Sub MnuToolsAccountsBulletins_Click(sender As Object, e As EventArgs) Handles MnuToolsAccountsBulletins.Click
         ' Unlike every other handler here, this one checks Edit, not Read, and uses permission
         ' number 1.
         Dim myper As New ClsPermission(currentLoginUserId, 1, currentLoginBranchId)
@@ -432,7 +432,7 @@ Partial Public Class FrmMain
         FrmCarsInvoicesInquiry = Nothing
     End Sub
 
-    Private Sub MnuCarsInquiry_Click(sender As Object, e As EventArgs)
+    Private Sub MnuCarsInquiry_Click(sender As Object, e As EventArgs) Handles MnuCarsInquiry.Click
         Dim myper As New ClsPermission(currentLoginUserId, 7304, currentLoginBranchId)
         If Not myper.Read Then
             MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
@@ -444,7 +444,7 @@ Partial Public Class FrmMain
         FrmCarsInquiry = Nothing
     End Sub
 
-    Private Sub MnuCarsPayment_Click(sender As Object, e As EventArgs)
+    Private Sub MnuCarsPayment_Click(sender As Object, e As EventArgs) Handles MnuCarsPayment.Click
         Dim myper As New ClsPermission(currentLoginUserId, 7208, currentLoginBranchId)
         If Not myper.Read Then
             MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
@@ -456,7 +456,7 @@ Partial Public Class FrmMain
         FrmCarPayment = Nothing
     End Sub
 
-    Private Sub MnuCarsExpensesInquiry_Click(sender As Object, e As EventArgs)
+    Private Sub MnuCarsExpensesInquiry_Click(sender As Object, e As EventArgs) Handles MnuCarsExpensesInquiry.Click
         Dim myper As New ClsPermission(currentLoginUserId, 7305, currentLoginBranchId)
         If Not myper.Read Then
             MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
@@ -468,7 +468,7 @@ Partial Public Class FrmMain
         FrmCarsExpensesInquiry = Nothing
     End Sub
 
-    Private Sub MnuCarsContracts_Click(sender As Object, e As EventArgs)
+    Private Sub MnuCarsContracts_Click(sender As Object, e As EventArgs) Handles MnuCarsContracts.Click
         Dim myper As New ClsPermission(currentLoginUserId, 7209, currentLoginBranchId)
         If Not myper.Read Then
             MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
@@ -499,6 +499,419 @@ Partial Public Class FrmMain
         End If
         FrmGoldGalleries.MdiParent = Me
         FrmGoldGalleries.Show()
+    End Sub
+
+    Private Sub MnuFileOpenFile_Click(sender As Object, e As EventArgs) Handles MnuFileOpenFile.Click
+        ' As at the start: the file is chosen, then the login runs and the menus follow.
+        FrmOpenFile.ShowDialog()
+        currentLoginBranchId = Nothing
+        currentLoginUserId = Nothing
+        If currentDatabaseStatus = 1 Then
+            If checkUpdate() Then
+                FrmLogin.ShowDialog()
+            End If
+        End If
+        ShowMainMenu()
+    End Sub
+
+    Private Sub MnuFileDb_Backup_Click(sender As Object, e As EventArgs) Handles MnuFileDb_Backup.Click
+        FrmBackup.ShowDialog()
+    End Sub
+
+    Private Sub MnuFileDb_Restore_Click(sender As Object, e As EventArgs) Handles MnuFileDb_Restore.Click
+        FrmRetoreBackup.ShowDialog()
+    End Sub
+
+    Private Sub MnuAccountsChartOfAccounts_Click(sender As Object, e As EventArgs) Handles MnuAccountsChartOfAccounts.Click
+        FrmAccountsChartOfAccounts.MdiParent = Me
+        FrmAccountsChartOfAccounts.Show()
+    End Sub
+
+    Private Sub MnuAccountsJournal_Click(sender As Object, e As EventArgs) Handles MnuAccountsJournal.Click
+        FrmEntriesList.MdiParent = Me
+        FrmEntriesList.Show()
+    End Sub
+
+    Private Sub MnuAccountsLedger_Click(sender As Object, e As EventArgs) Handles MnuAccountsLedger.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 1003, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        Dim FrmLedgerAccount As New FrmLedgerAccount(myper)
+        FrmLedgerAccount.MdiParent = Me
+        FrmLedgerAccount.Show()
+        FrmLedgerAccount = Nothing
+    End Sub
+
+    Private Sub MnuAccountsTrialBalance_Click(sender As Object, e As EventArgs) Handles MnuAccountsTrialBalance.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 1001, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        Dim FrmTrailBalance As New FrmTrailBalance(myper)
+        FrmTrailBalance.MdiParent = Me
+        FrmTrailBalance.Show()
+        FrmTrailBalance = Nothing
+    End Sub
+
+    Private Sub MnuAccountsCuttingValuation_Click(sender As Object, e As EventArgs) Handles MnuAccountsCuttingValuation.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 16, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        Dim FrmCuttingValuation As New FrmCuttingValuation(0)
+        FrmCuttingValuation.MdiParent = Me
+        FrmCuttingValuation.Show()
+        FrmCuttingValuation = Nothing
+    End Sub
+
+    Private Sub MnuAccountsChecks_Click(sender As Object, e As EventArgs) Handles MnuAccountsChecks.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 11, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        Dim FrmCheckCollecting As New FrmCheckCollecting(0)
+        FrmCheckCollecting.MdiParent = Me
+        FrmCheckCollecting.Show()
+        FrmCheckCollecting = Nothing
+    End Sub
+
+    Private Sub MnuAccountsTransfer_Click(sender As Object, e As EventArgs) Handles MnuAccountsTransfer.Click
+        FrmTransfer.MdiParent = Me
+        FrmTransfer.Show()
+    End Sub
+
+    Private Sub MnuAccountsCostCenters_Click(sender As Object, e As EventArgs) Handles MnuAccountsCostCenters.Click
+        FrmAccountsCostCenters.MdiParent = Me
+        FrmAccountsCostCenters.Show()
+    End Sub
+
+    Private Sub MnuAccountsDefaultAccounts_Click(sender As Object, e As EventArgs) Handles MnuAccountsDefaultAccounts.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 4, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        FrmAccountsDefault.MdiParent = Me
+        FrmAccountsDefault.Show()
+    End Sub
+
+    Private Sub MnuAccountsFunds_Click(sender As Object, e As EventArgs) Handles MnuAccountsFunds.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 1007, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        Dim FrmFunds As New FrmFunds(myper)
+        FrmFunds.MdiParent = Me
+        FrmFunds.Show()
+        FrmFunds = Nothing
+    End Sub
+
+    Private Sub MnuAccountsDormant_Click(sender As Object, e As EventArgs) Handles MnuAccountsDormant.Click
+        FrmAccountsDormant.MdiParent = Me
+        FrmAccountsDormant.Show()
+    End Sub
+
+    Private Sub MnuAccountsIncomeStatement_Click(sender As Object, e As EventArgs) Handles MnuAccountsIncomeStatement.Click
+        FrmAccountsIncomeStatement.MdiParent = Me
+        FrmAccountsIncomeStatement.Show()
+    End Sub
+
+    Private Sub MnuAccountsFinal_Click(sender As Object, e As EventArgs) Handles MnuAccountsFinal.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 1006, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        FrmFinalAccounts.MdiParent = Me
+        FrmFinalAccounts.Show()
+    End Sub
+
+    Private Sub MnuVouchersEntry_Click(sender As Object, e As EventArgs) Handles MnuVouchersEntry.Click
+        FrmVouchersEntry.MdiParent = Me
+        FrmVouchersEntry.Show()
+    End Sub
+
+    Private Sub MnuVouchersBeginningEntry_Click(sender As Object, e As EventArgs) Handles MnuVouchersBeginningEntry.Click
+        FrmVouchersBeginningEntry.MdiParent = Me
+        FrmVouchersBeginningEntry.Show()
+    End Sub
+
+    Private Sub MnuVouchersReceipt_Click(sender As Object, e As EventArgs) Handles MnuVouchersReceipt.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 5, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        Dim FrmReceiptVoucher As New FrmReceiptVoucher(0, myper)
+        FrmReceiptVoucher.MdiParent = Me
+        FrmReceiptVoucher.Show()
+        FrmReceiptVoucher = Nothing
+    End Sub
+
+    Private Sub MnuVouchersPayment_Click(sender As Object, e As EventArgs) Handles MnuVouchersPayment.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 6, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        Dim FrmPaymentVoucher As New FrmPaymentVoucher(0, myper)
+        FrmPaymentVoucher.MdiParent = Me
+        FrmPaymentVoucher.Show()
+        FrmPaymentVoucher = Nothing
+    End Sub
+
+    Private Sub MnuVouchersDaily_Click(sender As Object, e As EventArgs) Handles MnuVouchersDaily.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 7, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        Dim FrmDailyVoucher As New FrmDailyVoucher(0, myper)
+        FrmDailyVoucher.MdiParent = Me
+        FrmDailyVoucher.Show()
+        FrmDailyVoucher = Nothing
+    End Sub
+
+    Private Sub MnuVouchersAdjustment_Click(sender As Object, e As EventArgs) Handles MnuVouchersAdjustment.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 10, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        Dim FrmAdjustment As New FrmAdjustment(0, myper)
+        FrmAdjustment.MdiParent = Me
+        FrmAdjustment.Show()
+        FrmAdjustment = Nothing
+    End Sub
+
+    Private Sub MnuVouchersReviewEntries_Click(sender As Object, e As EventArgs) Handles MnuVouchersReviewEntries.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 15, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        Dim FrmEntryReview As New FrmEntryReview(0, myper)
+        FrmEntryReview.MdiParent = Me
+        FrmEntryReview.Show()
+        FrmEntryReview = Nothing
+    End Sub
+
+    Private Sub MnuExchangeInvoiceSaleAndPurchase_Click(sender As Object, e As EventArgs) Handles MnuExchangeInvoiceSaleAndPurchase.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 6002, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        ' Option 1504 chooses the advanced invoice, as the source-document link does.
+        Dim FR As Form
+        If GetOptionScalar(1504) Then
+            FR = New FrmInvoiceSalePurchaseAdv(0, myper)
+        Else
+            FR = New FrmInvoiceSalePurchase(0, myper)
+        End If
+        FR.MdiParent = Me
+        FR.Show()
+        FR = Nothing
+    End Sub
+
+    Private Sub MnuExchangeInvoiceSale_Click(sender As Object, e As EventArgs) Handles MnuExchangeInvoiceSale.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 6003, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        Dim FrmInvoiceSale As New FrmInvoiceSale(0, myper)
+        FrmInvoiceSale.MdiParent = Me
+        FrmInvoiceSale.Show()
+        FrmInvoiceSale = Nothing
+    End Sub
+
+    Private Sub MnuExchangeInvoicePurchase_Click(sender As Object, e As EventArgs) Handles MnuExchangeInvoicePurchase.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 6004, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        Dim FrmInvoicePurchase As New FrmInvoicePurchase(0, myper)
+        FrmInvoicePurchase.MdiParent = Me
+        FrmInvoicePurchase.Show()
+        FrmInvoicePurchase = Nothing
+    End Sub
+
+    Private Sub MnuExchangeTransactions_Click(sender As Object, e As EventArgs) Handles MnuExchangeTransactions.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 6005, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        Dim FrmTransactions As New FrmTransactions(myper)
+        FrmTransactions.MdiParent = Me
+        FrmTransactions.Show()
+        FrmTransactions = Nothing
+    End Sub
+
+    Private Sub MnuExchangeTellerBalances_Click(sender As Object, e As EventArgs) Handles MnuExchangeTellerBalances.Click
+        FrmExchangeTellerBalances.MdiParent = Me
+        FrmExchangeTellerBalances.Show()
+    End Sub
+
+    Private Sub MnuExchangeTellerJournal_Click(sender As Object, e As EventArgs) Handles MnuExchangeTellerJournal.Click
+        FrmExchangeTellerJournal.MdiParent = Me
+        FrmExchangeTellerJournal.Show()
+    End Sub
+
+    Private Sub MnuExchangeCurrencyLedger_Click(sender As Object, e As EventArgs) Handles MnuExchangeCurrencyLedger.Click
+        FrmExchangeCurrencyLedger.MdiParent = Me
+        FrmExchangeCurrencyLedger.Show()
+    End Sub
+
+    Private Sub MnuExchangePurchasesAndSalesDetection_Click(sender As Object, e As EventArgs) Handles MnuExchangePurchasesAndSalesDetection.Click
+        FrmExchangePurchasesAndSalesDetection.MdiParent = Me
+        FrmExchangePurchasesAndSalesDetection.Show()
+    End Sub
+
+    Private Sub MnuExchangeAveragePrices_Click(sender As Object, e As EventArgs) Handles MnuExchangeAveragePrices.Click
+        FrmExchangeAveragePrices.MdiParent = Me
+        FrmExchangeAveragePrices.Show()
+    End Sub
+
+    Private Sub MnuRemittanceApprove_Click(sender As Object, e As EventArgs) Handles MnuRemittanceApprove.Click
+        FrmRemittanceApprove.MdiParent = Me
+        FrmRemittanceApprove.Show()
+    End Sub
+
+    Private Sub MnuRemittanceFaxes_Click(sender As Object, e As EventArgs) Handles MnuRemittanceFaxes.Click
+        FrmRemittanceFaxes.MdiParent = Me
+        FrmRemittanceFaxes.Show()
+    End Sub
+
+    Private Sub MnuRemittanceUndelivered_Click(sender As Object, e As EventArgs) Handles MnuRemittanceUndelivered.Click
+        FrmRemittanceUndelivered.MdiParent = Me
+        FrmRemittanceUndelivered.Show()
+    End Sub
+
+    Private Sub MnuRemittanceUndeliveredTotal_Click(sender As Object, e As EventArgs) Handles MnuRemittanceUndeliveredTotal.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 6601, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        FrmRemitUnDelivtotal.MdiParent = Me
+        FrmRemitUnDelivtotal.Show()
+    End Sub
+
+    Private Sub MnuRemittanceGeneralQuery_Click(sender As Object, e As EventArgs) Handles MnuRemittanceGeneralQuery.Click
+        FrmRemittanceGeneralQuery.MdiParent = Me
+        FrmRemittanceGeneralQuery.Show()
+    End Sub
+
+    Private Sub MnuRemittanceWages_Click(sender As Object, e As EventArgs) Handles MnuRemittanceWages.Click
+        FrmRemittanceWages.MdiParent = Me
+        FrmRemittanceWages.Show()
+    End Sub
+
+    Private Sub MnuRemittanceAgents_Click(sender As Object, e As EventArgs) Handles MnuRemittanceAgents.Click
+        FrmAgents.MdiParent = Me
+        FrmAgents.Show()
+    End Sub
+
+    Private Sub MnuRemittanceBanksAddresses_Click(sender As Object, e As EventArgs) Handles MnuRemittanceBanksAddresses.Click
+        FrmRemittanceBanksAddresses.MdiParent = Me
+        FrmRemittanceBanksAddresses.Show()
+    End Sub
+
+    Private Sub MnuRemittanceBooking_Click(sender As Object, e As EventArgs) Handles MnuRemittanceBooking.Click
+        FrmRemittanceBooking.MdiParent = Me
+        FrmRemittanceBooking.Show()
+    End Sub
+
+    Private Sub MnuStoresMaterials_Click(sender As Object, e As EventArgs) Handles MnuStoresMaterials.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 7001, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        FrmMaterialsChart.MdiParent = Me
+        FrmMaterialsChart.Show()
+    End Sub
+
+    Private Sub MnuToolsCurrencies_Click(sender As Object, e As EventArgs) Handles MnuToolsCurrencies.Click
+        FrmCurrrenciesList.MdiParent = Me
+        FrmCurrrenciesList.Show()
+    End Sub
+
+    Private Sub MnuToolsBranches_Click(sender As Object, e As EventArgs) Handles MnuToolsBranches.Click
+        FrmBranches.MdiParent = Me
+        FrmBranches.Show()
+    End Sub
+
+    Private Sub MnuToolsManageUsers_Click(sender As Object, e As EventArgs) Handles MnuToolsManageUsers.Click
+        FrmToolsManageUsers.MdiParent = Me
+        FrmToolsManageUsers.Show()
+    End Sub
+
+    Private Sub MnuToolsTellers_Click(sender As Object, e As EventArgs) Handles MnuToolsTellers.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 3013, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        FrmTellers.MdiParent = Me
+        FrmTellers.Show()
+    End Sub
+
+    Private Sub MnuToolsReasons_Click(sender As Object, e As EventArgs) Handles MnuToolsReasons.Click
+        FrmReasons.MdiParent = Me
+        FrmReasons.Show()
+    End Sub
+
+    Private Sub MnuToolsCustomers_Click(sender As Object, e As EventArgs) Handles MnuToolsCustomers.Click
+        FrmCustomers.MdiParent = Me
+        FrmCustomers.Show()
+    End Sub
+
+    Private Sub MnuToolsCountries_Click(sender As Object, e As EventArgs) Handles MnuToolsCountries.Click
+        FrmToolsCountries.MdiParent = Me
+        FrmToolsCountries.Show()
+    End Sub
+
+    Private Sub MnuToolsNationalities_Click(sender As Object, e As EventArgs) Handles MnuToolsNationalities.Click
+        FrmToolsNationalities.MdiParent = Me
+        FrmToolsNationalities.Show()
+    End Sub
+
+    Private Sub MnuToolsLanguages_Click(sender As Object, e As EventArgs) Handles MnuToolsLanguages.Click
+        FrmSelectLanguage.ShowDialog()
+    End Sub
+
+    Private Sub MnuToolsCustomize_Click(sender As Object, e As EventArgs) Handles MnuToolsCustomize.Click
+        FrmCustomize.MdiParent = Me
+        FrmCustomize.Show()
+    End Sub
+
+    Private Sub MnuToolsOptions_Click(sender As Object, e As EventArgs) Handles MnuToolsOptions.Click
+        FrmToolsOptions.MdiParent = Me
+        FrmToolsOptions.Show()
+    End Sub
+
+    Private Sub MnuToolsChangePassword_Click(sender As Object, e As EventArgs) Handles MnuToolsChangePassword.Click
+        FrmToolsChangePassword.MdiParent = Me
+        FrmToolsChangePassword.Show()
+    End Sub
+
+    Private Sub MnuToolsLogFile_Click(sender As Object, e As EventArgs) Handles MnuToolsLogFile.Click
+        FrmToolsLogFile.MdiParent = Me
+        FrmToolsLogFile.Show()
+    End Sub
+
+    Private Sub MnuHelpAbout_Click(sender As Object, e As EventArgs) Handles MnuHelpAbout.Click
+        FrmAbout.ShowDialog()
     End Sub
 
 End Class

@@ -29,7 +29,7 @@ Partial Public Class FrmMain
         FR = Nothing
     End Sub
 
-    Private Sub MnuGoldInventory_Click(sender As Object, e As EventArgs)
+    Private Sub MnuGoldInventory_Click(sender As Object, e As EventArgs) Handles MnuGoldInventory.Click
         '7501
         Dim permission As ClsPermission
         permission = New ClsPermission(currentLoginUserId, 7501, currentLoginBranchId)
@@ -42,7 +42,7 @@ Partial Public Class FrmMain
         FR.Show()
         FR = Nothing
     End Sub
-    Private Sub MnuRemittancesProfit_Click(sender As Object, e As EventArgs)
+    Private Sub MnuRemittancesProfit_Click(sender As Object, e As EventArgs) Handles MnuRemittancesProfit.Click
         '6603
         Dim Permission As ClsPermission
         Permission = New ClsPermission(currentLoginUserId, 6603, currentLoginBranchId)
@@ -55,7 +55,7 @@ Partial Public Class FrmMain
         FR.Show()
         FR = Nothing
     End Sub
-    Private Sub MnuRemittancesExport_Click(sender As Object, e As EventArgs)
+    Private Sub MnuRemittancesExport_Click(sender As Object, e As EventArgs) Handles MnuRemittancesExport.Click
         '6512
         Dim Permission As ClsPermission
         Permission = New ClsPermission(currentLoginUserId, 6512, currentLoginBranchId)
@@ -68,7 +68,7 @@ Partial Public Class FrmMain
         FR.Show()
         FR = Nothing
     End Sub
-    Private Sub MnuAccountsClosing_Click(sender As Object, e As EventArgs)
+    Private Sub MnuAccountsClosing_Click(sender As Object, e As EventArgs) Handles MnuAccountsClosing.Click
         '17
         Dim Permission As ClsPermission
         Permission = New ClsPermission(currentLoginUserId, 17, currentLoginBranchId)
@@ -81,7 +81,7 @@ Partial Public Class FrmMain
         FR.Show()
         FR = Nothing
     End Sub
-    Private Sub MnuAccountsMatches_Click(sender As Object, e As EventArgs)
+    Private Sub MnuAccountsMatches_Click(sender As Object, e As EventArgs) Handles MnuAccountsMatches.Click
         '1008
         Dim Permission As ClsPermission
         Permission = New ClsPermission(currentLoginUserId, 1008, currentLoginBranchId)

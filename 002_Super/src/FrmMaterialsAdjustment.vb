@@ -239,19 +239,19 @@ Public Class FrmMaterialsAdjustment
 
         DgvDetails.AlternatingRowsDefaultCellStyle.BackColor = colorMaritalRowsDataGrid()
 
-        BtnNext.Image = Image.FromFile(Application.StartupPath & "\img\MoveNext.png")
-        BtnLast.Image = Image.FromFile(Application.StartupPath & "\img\MoveLast.png")
-        BtnBack.Image = Image.FromFile(Application.StartupPath & "\img\MoveBack.png")
-        BtnFirst.Image = Image.FromFile(Application.StartupPath & "\img\MoveFirst.png")
+        BtnNext.Image = Image.FromFile(Application.StartupPath & "/img/MoveNext.png")
+        BtnLast.Image = Image.FromFile(Application.StartupPath & "/img/MoveLast.png")
+        BtnBack.Image = Image.FromFile(Application.StartupPath & "/img/MoveBack.png")
+        BtnFirst.Image = Image.FromFile(Application.StartupPath & "/img/MoveFirst.png")
 
         RotateImageRightLayout(BtnNext.Image)
         RotateImageRightLayout(BtnLast.Image)
         RotateImageRightLayout(BtnBack.Image)
         RotateImageRightLayout(BtnFirst.Image)
 
-        BtnSave.Image = Image.FromFile(Application.StartupPath & "\img\Save.png")
-        BtnNew.Image = Image.FromFile(Application.StartupPath & "\img\New.png")
-        BtnDelete.Image = Image.FromFile(Application.StartupPath & "\img\Delete.png")
+        BtnSave.Image = Image.FromFile(Application.StartupPath & "/img/Save.png")
+        BtnNew.Image = Image.FromFile(Application.StartupPath & "/img/New.png")
+        BtnDelete.Image = Image.FromFile(Application.StartupPath & "/img/Delete.png")
 
         ' Runs first so that the record list, the count and the store list exist before ReadData
         ' maps a position or id onto them.

@@ -42,17 +42,17 @@ Public Class FrmMaterialsChart
         ToolTip1.SetToolTip(BtnSearch, getLanguage(46))
         ToolTip1.SetToolTip(BtnBalancesRange, getLanguage(960))
         'Row4 Image
-        BtnSearch.Image = Image.FromFile(Application.StartupPath & "\img\Search.png")
-        BtnRefresh.Image = Image.FromFile(Application.StartupPath & "\img\Refresh.png")
-        BtnAdd.Image = Image.FromFile(Application.StartupPath & "\img\Add.png")
-        BtnEdit.Image = Image.FromFile(Application.StartupPath & "\img\Edit.png")
-        BtnDelete.Image = Image.FromFile(Application.StartupPath & "\img\Delete.png")
-        BtnBalancesRange.Image = Image.FromFile(Application.StartupPath & "\img\Range.png")
-        BtnBarcode.Image = Image.FromFile(Application.StartupPath & "\img\Barcode.png")
+        BtnSearch.Image = Image.FromFile(Application.StartupPath & "/img/Search.png")
+        BtnRefresh.Image = Image.FromFile(Application.StartupPath & "/img/Refresh.png")
+        BtnAdd.Image = Image.FromFile(Application.StartupPath & "/img/Add.png")
+        BtnEdit.Image = Image.FromFile(Application.StartupPath & "/img/Edit.png")
+        BtnDelete.Image = Image.FromFile(Application.StartupPath & "/img/Delete.png")
+        BtnBalancesRange.Image = Image.FromFile(Application.StartupPath & "/img/Range.png")
+        BtnBarcode.Image = Image.FromFile(Application.StartupPath & "/img/Barcode.png")
         'Menu
-        CMnuAdd.Image = Image.FromFile(Application.StartupPath & "\img\Add.png")
-        CMnuEdit.Image = Image.FromFile(Application.StartupPath & "\img\Edit.png")
-        CMnuDelete.Image = Image.FromFile(Application.StartupPath & "\img\Delete.png")
+        CMnuAdd.Image = Image.FromFile(Application.StartupPath & "/img/Add.png")
+        CMnuEdit.Image = Image.FromFile(Application.StartupPath & "/img/Edit.png")
+        CMnuDelete.Image = Image.FromFile(Application.StartupPath & "/img/Delete.png")
         'Row6 Exec Procedure
         Call BtnRefresh_Click(Nothing, Nothing)
     End Sub
@@ -60,9 +60,9 @@ Public Class FrmMaterialsChart
     'Row7 Toolbar ...  Click
     Sub BtnRefresh_Click(sender As Object, e As EventArgs) Handles BtnRefresh.Click
         Dim Images As New ImageList
-        Images.Images.Add(Image.FromFile(Application.StartupPath & "\img\MaterialLevel1.png"))
-        Images.Images.Add(Image.FromFile(Application.StartupPath & "\img\MaterialLevel1.png"))
-        Images.Images.Add(Image.FromFile(Application.StartupPath & "\img\MaterialLevel3.png"))
+        Images.Images.Add(Image.FromFile(Application.StartupPath & "/img/MaterialLevel1.png"))
+        Images.Images.Add(Image.FromFile(Application.StartupPath & "/img/MaterialLevel1.png"))
+        Images.Images.Add(Image.FromFile(Application.StartupPath & "/img/MaterialLevel3.png"))
         Images.ColorDepth = ColorDepth.Depth32Bit
         TreMaterials.ImageList = Images
         Call FillTree(TreMaterials, "Tb_Material", "MaterialNo + ' ' + MaterialName", "Id", "MaterialParent", {"MaterialLevel=1", "MaterialLevel=2", "MaterialLevel=3"}, {"MaterialLevel=1", "MaterialLevel=2", "MaterialLevel=3"}, "")

@@ -123,9 +123,9 @@ Public Class FrmOpenFile
         BtnCreateFile.Text = getLanguage(16)
         LnkServerSetting.Text = getLanguage(1)
 
-        BtnOk.Image = Image.FromFile(Application.StartupPath & "\img\" & "Ok.png")
-        BtnOpenFile.Image = Image.FromFile(Application.StartupPath & "\img\" & "Open.png")
-        BtnCreateFile.Image = Image.FromFile(Application.StartupPath & "\img\" & "Add.png")
+        BtnOk.Image = Image.FromFile(Application.StartupPath & "/img/" & "Ok.png")
+        BtnOpenFile.Image = Image.FromFile(Application.StartupPath & "/img/" & "Open.png")
+        BtnCreateFile.Image = Image.FromFile(Application.StartupPath & "/img/" & "Add.png")
     End Sub
 
     Private Sub BtnOpenFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOpenFile.Click

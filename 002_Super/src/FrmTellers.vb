@@ -181,19 +181,19 @@ Public Class FrmTellers
 
         ' Passes BtnNew so the branch combo is filled on first load.
         BtnNew_Click(BtnNew, Nothing)
-        BtnMove.Image = Image.FromFile(Application.StartupPath & "\img\MoveNext.png")
-        BtnBack.Image = Image.FromFile(Application.StartupPath & "\img\MoveBack.png")
-        BtnMoveAll.Image = Image.FromFile(Application.StartupPath & "\img\MoveLast.png")
-        BtnBackAll.Image = Image.FromFile(Application.StartupPath & "\img\MoveFirst.png")
+        BtnMove.Image = Image.FromFile(Application.StartupPath & "/img/MoveNext.png")
+        BtnBack.Image = Image.FromFile(Application.StartupPath & "/img/MoveBack.png")
+        BtnMoveAll.Image = Image.FromFile(Application.StartupPath & "/img/MoveLast.png")
+        BtnBackAll.Image = Image.FromFile(Application.StartupPath & "/img/MoveFirst.png")
         RotateImageRightLayout(BtnMove.Image)
         RotateImageRightLayout(BtnBack.Image)
         RotateImageRightLayout(BtnMoveAll.Image)
         RotateImageRightLayout(BtnBackAll.Image)
-        BtnUp.Image = Image.FromFile(Application.StartupPath & "\img\MoveUp.png")
-        BtnDown.Image = Image.FromFile(Application.StartupPath & "\img\MoveDown.png")
-        BtnSave.Image = Image.FromFile(Application.StartupPath & "\img\Save.png")
-        BtnNew.Image = Image.FromFile(Application.StartupPath & "\img\New.png")
-        BtnDelete.Image = Image.FromFile(Application.StartupPath & "\img\Delete.png")
+        BtnUp.Image = Image.FromFile(Application.StartupPath & "/img/MoveUp.png")
+        BtnDown.Image = Image.FromFile(Application.StartupPath & "/img/MoveDown.png")
+        BtnSave.Image = Image.FromFile(Application.StartupPath & "/img/Save.png")
+        BtnNew.Image = Image.FromFile(Application.StartupPath & "/img/New.png")
+        BtnDelete.Image = Image.FromFile(Application.StartupPath & "/img/Delete.png")
     End Sub
 
     Private Sub BtnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSave.Click
@@ -352,7 +352,7 @@ Public Class FrmTellers
         End If
         Dim ds As SqlClient.SqlDataReader
         Dim list As New ImageList
-        Dim Image As Image = Image.FromFile(Application.StartupPath & "\img\form\teller.png")
+        Dim Image As Image = Image.FromFile(Application.StartupPath & "/img/form/teller.png")
         list.ImageSize = New System.Drawing.Size(30, 30)
         RotateImageRightLayout(Image)
         list.Images.Add(Image)
