@@ -22,7 +22,7 @@ Public Class FrmBalance
         LstBalance.Items.Clear()
         While rd.Read
             ' Balances are stored formatted; the copy handlers read them back with getNumber.
-            LstBalance.Items.Add(rd("Currency_name")).SubItems.Add(Format(rd("Balance"), getFormatNumber(False)))
+            LstBalance.Items.Add(rd("Currency_name")).SubItems.Add(Strings.Format(rd("Balance"), getFormatNumber(False)))
         End While
     End Sub
     Private Sub LstBalance_DoubleClick(sender As Object, e As EventArgs) Handles LstBalance.DoubleClick
