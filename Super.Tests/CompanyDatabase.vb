@@ -29,7 +29,10 @@ Public Class CompanyDatabase
     Public Sub Drop()
         ClsDb.ConnectionData.Database = "master"
         ClsDb.ExecuteNonQuery("DROP DATABASE " & Name & " WITH (FORCE)")
-        File.Delete(Path.Combine(Path.GetTempPath, Name & ".spr"))
+        Dim Spr As String = Path.Combine(Path.GetTempPath, Name & ".spr")
+        File.Delete(Spr)
+        Dim Recent As String = Path.Combine(Application.StartupPath, "Recent.txt")
+        File.WriteAllLines(Recent, File.ReadAllLines(Recent).Where(Function(Line) Line <> Spr))
     End Sub
 
     ''' <summary>
