@@ -118,6 +118,13 @@ Public Module ClsDb
         Lst.DataSource = SearchTable(TextSearch, Table, DisplayMember, ValueMember, Where)
         Lst.DisplayMember = "value"
         Lst.ValueMember = "id"
+        SelectFirst(Lst)
+    End Sub
+
+    ' The first item selected, as binding does under .NET; Mono leaves a list that has no handle yet
+    ' without a selection.
+    Private Sub SelectFirst(ByVal Lst As ListBox)
+        If Lst.Items.Count > 0 Then Lst.SelectedIndex = 0
     End Sub
 
     ''' <summary>
@@ -151,6 +158,7 @@ Public Module ClsDb
         Lst.DataSource = Dt
         Lst.DisplayMember = "value"
         Lst.ValueMember = "id"
+        SelectFirst(Lst)
     End Sub
 
     Private Function FindBarcode(ByVal Barcode As String, ByVal Table As String, ByVal DisplayMember As String, ByVal ValueMember As String) As DataTable

@@ -1,0 +1,182 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+
+''' <summary>
+''' Stores and materials: materials written as rows of Tb_Material, then handled through the
+''' screens as a user does (lines entered by typing the material's name into the grid).
+''' </summary>
+<TestFixture>
+Public Class StoresTest
+    <Test>
+    Public Sub MaterialsChartShowsTheMaterialsAndDeletesOne()
+        Dim Group As Integer = AddGroup("C")
+        Dim Kept As Integer = AddMaterial("C1", "Chart kept", Group, 0)
+        Dim Gone As Integer = AddMaterial("C2", "Chart gone", Group, 0)
+        Using Chart As Form = OpenChart()
+            Dim Tree As TreeView = C(Chart, "TreMaterials")
+            Dim Node As TreeNode = Tree.Nodes.Find(Gone, True)(0)
+            Assert.AreEqual("C2 Chart gone", Node.Text)
+            Assert.AreEqual(Group, Node.Parent.Tag)
+            StringAssert.EndsWith("(" & ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Material WHERE MaterialLevel = 3").Rows(0)(0) & ")", Chart.Text)
+            Tree.SelectedNode = Node
+            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Chart, "BtnDelete")))
+            Assert.AreEqual(0, Tree.Nodes.Find(Gone, True).Length)
+            Assert.AreEqual(1, Tree.Nodes.Find(Kept, True).Length)
+        End Using
+        Assert.AreEqual(0, ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Material WHERE Id = " & Gone).Rows(0)(0))
+    End Sub
+
+    <Test>
+    Public Sub PurchaseAndSaleMoveTheBalanceAndReadBack()
+        Dim Material As Integer = AddMaterial("P1", "Invoice water", AddGroup("P"), 4)
+        StringAssert.Contains(getLanguage(170), SaveInvoice(101, "Invoice water", 10))
+        StringAssert.Contains(getLanguage(170), SaveInvoice(102, "Invoice water", 3))
+        Assert.AreEqual(7, Balance(Material))
+        ' The sale reads back with its line; its entry takes the sales account against the cash account.
+        Using Frm As New FrmMaterialsInvoice(0, 102, New ClsPermission(currentLoginUserId, 7004, currentLoginBranchId))
+            Frm.Show()
+            Click(Frm, "BtnLast")
+            Dim Line As DataGridViewRow = CType(C(Frm, "DgvDetails"), DataGridView).Rows(0)
+            Assert.AreEqual("P1 Invoice water", Line.Cells("ColMaterial").Value)
+            Assert.AreEqual(3, N(Line.Cells("ColCount").Value))
+            Assert.AreEqual(12, N(C(Frm, "TxtNet").Text))
+            Dim Id As Integer = C(Frm, "BtnSave").Tag
+            Assert.AreEqual({"209 0 12", "201 12 0"}, ClsDb.ExecuteQueryResultTable("SELECT d.Account_ID || ' ' || round(d.Debit) || ' ' || round(d.Credit) " &
+                "FROM Tb_AccEntry e JOIN Tb_AccEntry_Det d ON d.Entry_ID = e.ID WHERE e.KindEntry = 102 AND e.MoveID = " & Id & " ORDER BY d.Debit").
+                Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+        End Using
+        ' A material a document uses is not deleted.
+        Using Chart As Form = OpenChart()
+            Dim Tree As TreeView = C(Chart, "TreMaterials")
+            Tree.SelectedNode = Tree.Nodes.Find(Material, True)(0)
+            StringAssert.Contains(getLanguage(177), Said(Sub() Click(Chart, "BtnDelete")))
+            Assert.AreEqual(1, Tree.Nodes.Find(Material, True).Length)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub AdjustmentSavesTheCountedDifferenceAndRefusesNone()
+        Dim Material As Integer = AddMaterial("A1", "Counted salt", AddGroup("A"), 2)
+        StringAssert.Contains(getLanguage(170), SaveInvoice(101, "Counted salt", 8))
+        StringAssert.Contains(getLanguage(170), SaveAdjustment("Counted salt", 5))
+        Assert.AreEqual(5, Balance(Material))
+        Assert.AreEqual({0, 3}, ClsDb.ExecuteQueryResultTable("SELECT InvoiceInput, InvoiceOutput FROM Tb_Material_Invoice_Det WHERE InvoiceMaterialId = " &
+                                                              Material & " AND InvoiceId = (SELECT max(Id) FROM Tb_Material_Invoice WHERE InvoiceCode = 104)").Rows(0).ItemArray)
+        Dim Count As Object = ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Material_Invoice").Rows(0)(0)
+        StringAssert.Contains(getLanguage(192), SaveAdjustment("Counted salt", 5))
+        Assert.AreEqual(Count, ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Material_Invoice").Rows(0)(0))
+    End Sub
+
+    <Test>
+    Public Sub ExceededBalanceListsAMaterialBelowItsMinimumAndPreviewsIt()
+        Dim Group As Integer = AddGroup("E")
+        Dim Low As Integer = AddMaterial("E1", "Low rice", Group, 1)
+        Dim Enough As Integer = AddMaterial("E2", "Enough oil", Group, 1)
+        SaveInvoice(101, "Low rice", 2)
+        SaveInvoice(101, "Enough oil", 9)
+        ' Minimums of 5 set through the balance range of the group.
+        Using Range As New FrmMaterialsBalanceRange(Group)
+            Range.Show()
+            For Each Row As DataGridViewRow In CType(C(Range, "DgvDetails"), DataGridView).Rows
+                Row.Cells("ColMin").Value = 5
+            Next
+            StringAssert.Contains("2 " & getLanguage(734) & " 2", Said(Sub() Click(Range, "BtnSave")))
+        End Using
+
+        Using Frm As New FrmMaterialsExceededBalance(New ClsPermission(currentLoginUserId, 7107, currentLoginBranchId))
+            Frm.Show()
+            CType(C(Frm, "OptLess"), RadioButton).Checked = True
+            Dim Dgv As DataGridView = C(Frm, "DgvDetails")
+            Click(Frm, "BtnDisplay")
+            Dim Until As Date = Now.AddSeconds(20)
+            While Dgv.DataSource Is Nothing AndAlso Now < Until
+                Application.DoEvents()
+            End While
+            Dim Rows As DataTable = Dgv.DataSource
+            Assert.AreEqual(2, Rows.Select("MaterialId = " & Low)(0)("BalanceUnit1"))
+            Assert.AreEqual(0, Rows.Select("MaterialId = " & Enough).Length)
+            Click(Frm, "BtnPrint")
+            Dim Viewer As FrmPrintViewer = Application.OpenForms.OfType(Of FrmPrintViewer).Last
+            Dim Report As Microsoft.Reporting.WinForms.LocalReport = CType(C(Viewer, "RptViewer"), Microsoft.Reporting.WinForms.ReportViewer).LocalReport
+            Assert.AreSame(Rows, Report.DataSources(0).Value)
+            Viewer.Close()
+        End Using
+    End Sub
+
+    ' A group of two levels; returns the lower one.
+    Private Function AddGroup(ByVal No As String) As Integer
+        Return AddMaterial(No & "0", "Group " & No, AddMaterial(No, "Group " & No, 0, 0, 1), 0, 2)
+    End Function
+
+    Private Function AddMaterial(ByVal No As String, ByVal Name As String, ByVal Parent As Integer, ByVal Cost As Double, Optional ByVal Level As Integer = 3) As Integer
+        Return ClsDb.ExecuteQueryResultTable("INSERT INTO Tb_Material (MaterialNo, MaterialName, MaterialParent, MaterialLevel, MaterialUnit1, MaterialUnit1PriceCost) " &
+                                             "VALUES ('" & No & "', '" & Name & "', " & Parent & ", " & Level & ", 'Piece', " & Cost & ") RETURNING Id").Rows(0)(0)
+    End Function
+
+    Private Function Balance(ByVal Material As Integer) As Double
+        Return ClsDb.ExecuteQueryResultTable("SELECT dbo.F_GetBalanceMaterial(" & Material & ", 1, 0)").Rows(0)(0)
+    End Function
+
+    ' The chart measures itself against the main window's toolbar.
+    Private Function OpenChart() As Form
+        Dim MyForms As Object = GetType(FrmMain).Assembly.GetType("Super.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+        CType(MyForms.GetType.GetProperty("FrmMain").GetValue(MyForms), FrmMain).CreateControlsForToolsbar()
+        Dim Chart As New FrmMaterialsChart
+        Chart.Show()
+        Return Chart
+    End Function
+
+    ' A cash invoice of one line in the first store: the material found by typing its name, at its
+    ' cost price, then the count typed.
+    Private Function SaveInvoice(ByVal Code As Integer, ByVal Material As String, ByVal Count As Double) As String
+        Using Frm As New FrmMaterialsInvoice(0, Code, New ClsPermission(currentLoginUserId, 7003, currentLoginBranchId))
+            Frm.Show()
+            Dim Dgv As DataGridView = FirstLine(Frm)
+            TypeIn(Dgv, "ColMaterial", Material)
+            TypeIn(Dgv, "ColCount", Count)
+            Return Said(Sub() Click(Frm, "BtnSave"))
+        End Using
+    End Function
+
+    Private Function SaveAdjustment(ByVal Material As String, ByVal Counted As Double) As String
+        Using Frm As New FrmMaterialsAdjustment(0, 104, New ClsPermission(currentLoginUserId, 7006, currentLoginBranchId))
+            Frm.Show()
+            Dim Dgv As DataGridView = FirstLine(Frm)
+            TypeIn(Dgv, "ColMaterial", Material)
+            TypeIn(Dgv, "ColRealBalance", Counted)
+            Return Said(Sub() Click(Frm, "BtnSave"))
+        End Using
+    End Function
+
+    ' The first line, with the first store of the branch chosen.
+    Private Function FirstLine(ByVal Frm As Form) As DataGridView
+        Dim Dgv As DataGridView = C(Frm, "DgvDetails")
+        Dgv.Rows.Add()
+        Dgv.Rows(0).Cells("ColStore").Value = CType(Dgv.Columns("ColStore"), DataGridViewComboBoxColumn).DataSource.Rows(0)("Id")
+        Return Dgv
+    End Function
+
+    ' Puts the text into the cell of the first line and ends the edit as the grid does when the
+    ' text is typed, which runs the form's handlers.
+    Private Sub TypeIn(ByVal Dgv As DataGridView, ByVal Column As String, ByVal Text As String)
+        Dgv.CurrentCell = Dgv.Rows(0).Cells(Column)
+        Dgv.CurrentCell.Value = Text
+        GetType(DataGridView).GetMethod("OnCellEndEdit", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Dgv, {New DataGridViewCellEventArgs(Dgv.CurrentCell.ColumnIndex, 0)})
+    End Sub
+
+    Private Function N(ByVal Text As String) As Double
+        Return Val(Text.Replace(",", ""))
+    End Function
+
+    Private Function C(ByVal Frm As Form, ByVal Name As String) As Control
+        Return Frm.Controls.Find(Name, True)(0)
+    End Function
+
+    Private Sub Click(ByVal Frm As Form, ByVal Name As String)
+        CType(C(Frm, Name), Button).PerformClick()
+    End Sub
+
+    Private Function Said(ByVal Act As Action) As String
+        Return CompanyDatabase.Said(Act)
+    End Function
+End Class
