@@ -13,13 +13,13 @@ Public Class StoresTest
         Dim Kept As Integer = AddMaterial("C1", "Chart kept", Group, 0)
         Dim Gone As Integer = AddMaterial("C2", "Chart gone", Group, 0)
         Using Chart As Form = OpenChart()
-            Dim Tree As TreeView = C(Chart, "TreMaterials")
+            Dim Tree As TreeView = F(Of TreeView)(Chart, "TreMaterials")
             Dim Node As TreeNode = Tree.Nodes.Find(Gone, True)(0)
             Assert.AreEqual("C2 Chart gone", Node.Text)
             Assert.AreEqual(Group, Node.Parent.Tag)
             StringAssert.EndsWith("(" & ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Material WHERE MaterialLevel = 3").Rows(0)(0) & ")", Chart.Text)
             Tree.SelectedNode = Node
-            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Chart, "BtnDelete")))
+            StringAssert.Contains(getLanguage(170), Clicked(Chart, "BtnDelete"))
             Assert.AreEqual(0, Tree.Nodes.Find(Gone, True).Length)
             Assert.AreEqual(1, Tree.Nodes.Find(Kept, True).Length)
         End Using
@@ -35,21 +35,21 @@ Public Class StoresTest
         ' The sale reads back with its line; its entry takes the sales account against the cash account.
         Using Frm As New FrmMaterialsInvoice(0, 102, New ClsPermission(currentLoginUserId, 7004, currentLoginBranchId))
             Frm.Show()
-            Click(Frm, "BtnLast")
-            Dim Line As DataGridViewRow = CType(C(Frm, "DgvDetails"), DataGridView).Rows(0)
+            F(Of Button)(Frm, "BtnLast").PerformClick()
+            Dim Line As DataGridViewRow = F(Of DataGridView)(Frm, "DgvDetails").Rows(0)
             Assert.AreEqual("P1 Invoice water", Line.Cells("ColMaterial").Value)
-            Assert.AreEqual(3, N(Line.Cells("ColCount").Value))
-            Assert.AreEqual(12, N(C(Frm, "TxtNet").Text))
-            Dim Id As Integer = C(Frm, "BtnSave").Tag
+            Assert.AreEqual(3, Val(Line.Cells("ColCount").Value))
+            Assert.AreEqual(12, Val(F(Of TextBox)(Frm, "TxtNet").Text))
+            Dim Id As Integer = F(Of Button)(Frm, "BtnSave").Tag
             Assert.AreEqual({"209 0 12", "201 12 0"}, ClsDb.ExecuteQueryResultTable("SELECT d.Account_ID || ' ' || round(d.Debit) || ' ' || round(d.Credit) " &
                 "FROM Tb_AccEntry e JOIN Tb_AccEntry_Det d ON d.Entry_ID = e.ID WHERE e.KindEntry = 102 AND e.MoveID = " & Id & " ORDER BY d.Debit").
                 Rows.Cast(Of DataRow).Select(Function(r) r(0)))
         End Using
         ' A material a document uses is not deleted.
         Using Chart As Form = OpenChart()
-            Dim Tree As TreeView = C(Chart, "TreMaterials")
+            Dim Tree As TreeView = F(Of TreeView)(Chart, "TreMaterials")
             Tree.SelectedNode = Tree.Nodes.Find(Material, True)(0)
-            StringAssert.Contains(getLanguage(177), Said(Sub() Click(Chart, "BtnDelete")))
+            StringAssert.Contains(getLanguage(177), Clicked(Chart, "BtnDelete"))
             Assert.AreEqual(1, Tree.Nodes.Find(Material, True).Length)
         End Using
     End Sub
@@ -77,17 +77,17 @@ Public Class StoresTest
         ' Minimums of 5 set through the balance range of the group.
         Using Range As New FrmMaterialsBalanceRange(Group)
             Range.Show()
-            For Each Row As DataGridViewRow In CType(C(Range, "DgvDetails"), DataGridView).Rows
+            For Each Row As DataGridViewRow In F(Of DataGridView)(Range, "DgvDetails").Rows
                 Row.Cells("ColMin").Value = 5
             Next
-            StringAssert.Contains("2 " & getLanguage(734) & " 2", Said(Sub() Click(Range, "BtnSave")))
+            StringAssert.Contains("2 " & getLanguage(734) & " 2", Clicked(Range, "BtnSave"))
         End Using
 
         Using Frm As New FrmMaterialsExceededBalance(New ClsPermission(currentLoginUserId, 7107, currentLoginBranchId))
             Frm.Show()
-            CType(C(Frm, "OptLess"), RadioButton).Checked = True
-            Dim Dgv As DataGridView = C(Frm, "DgvDetails")
-            Click(Frm, "BtnDisplay")
+            F(Of RadioButton)(Frm, "OptLess").Checked = True
+            Dim Dgv As DataGridView = F(Of DataGridView)(Frm, "DgvDetails")
+            F(Of Button)(Frm, "BtnDisplay").PerformClick()
             Dim Until As Date = Now.AddSeconds(20)
             While Dgv.DataSource Is Nothing AndAlso Now < Until
                 Application.DoEvents()
@@ -95,9 +95,9 @@ Public Class StoresTest
             Dim Rows As DataTable = Dgv.DataSource
             Assert.AreEqual(2, Rows.Select("MaterialId = " & Low)(0)("BalanceUnit1"))
             Assert.AreEqual(0, Rows.Select("MaterialId = " & Enough).Length)
-            Click(Frm, "BtnPrint")
+            F(Of Button)(Frm, "BtnPrint").PerformClick()
             Dim Viewer As FrmPrintViewer = Application.OpenForms.OfType(Of FrmPrintViewer).Last
-            Dim Report As Microsoft.Reporting.WinForms.LocalReport = CType(C(Viewer, "RptViewer"), Microsoft.Reporting.WinForms.ReportViewer).LocalReport
+            Dim Report As Microsoft.Reporting.WinForms.LocalReport = F(Of Microsoft.Reporting.WinForms.ReportViewer)(Viewer, "RptViewer").LocalReport
             Assert.AreSame(Rows, Report.DataSources(0).Value)
             Viewer.Close()
         End Using
@@ -129,28 +129,26 @@ Public Class StoresTest
     ' A cash invoice of one line in the first store: the material found by typing its name, at its
     ' cost price, then the count typed.
     Private Function SaveInvoice(ByVal Code As Integer, ByVal Material As String, ByVal Count As Double) As String
-        Using Frm As New FrmMaterialsInvoice(0, Code, New ClsPermission(currentLoginUserId, 7003, currentLoginBranchId))
-            Frm.Show()
-            Dim Dgv As DataGridView = FirstLine(Frm)
-            TypeIn(Dgv, "ColMaterial", Material)
-            TypeIn(Dgv, "ColCount", Count)
-            Return Said(Sub() Click(Frm, "BtnSave"))
-        End Using
+        Return SaveLine(New FrmMaterialsInvoice(0, Code, New ClsPermission(currentLoginUserId, 7003, currentLoginBranchId)), Material, "ColCount", Count)
     End Function
 
     Private Function SaveAdjustment(ByVal Material As String, ByVal Counted As Double) As String
-        Using Frm As New FrmMaterialsAdjustment(0, 104, New ClsPermission(currentLoginUserId, 7006, currentLoginBranchId))
+        Return SaveLine(New FrmMaterialsAdjustment(0, 104, New ClsPermission(currentLoginUserId, 7006, currentLoginBranchId)), Material, "ColRealBalance", Counted)
+    End Function
+
+    Private Function SaveLine(ByVal Frm As Form, ByVal Material As String, ByVal Column As String, ByVal Value As Double) As String
+        Using Frm
             Frm.Show()
             Dim Dgv As DataGridView = FirstLine(Frm)
             TypeIn(Dgv, "ColMaterial", Material)
-            TypeIn(Dgv, "ColRealBalance", Counted)
-            Return Said(Sub() Click(Frm, "BtnSave"))
+            TypeIn(Dgv, Column, Value)
+            Return Clicked(Frm, "BtnSave")
         End Using
     End Function
 
     ' The first line, with the first store of the branch chosen.
     Private Function FirstLine(ByVal Frm As Form) As DataGridView
-        Dim Dgv As DataGridView = C(Frm, "DgvDetails")
+        Dim Dgv As DataGridView = F(Of DataGridView)(Frm, "DgvDetails")
         Dgv.Rows.Add()
         Dgv.Rows(0).Cells("ColStore").Value = CType(Dgv.Columns("ColStore"), DataGridViewComboBoxColumn).DataSource.Rows(0)("Id")
         Return Dgv
@@ -164,19 +162,13 @@ Public Class StoresTest
         GetType(DataGridView).GetMethod("OnCellEndEdit", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Dgv, {New DataGridViewCellEventArgs(Dgv.CurrentCell.ColumnIndex, 0)})
     End Sub
 
-    Private Function N(ByVal Text As String) As Double
-        Return Val(Text.Replace(",", ""))
-    End Function
-
-    Private Function C(ByVal Frm As Form, ByVal Name As String) As Control
+    ' The control of the form with that name.
+    Private Function F(Of T As Control)(ByVal Frm As Form, ByVal Name As String) As T
         Return Frm.Controls.Find(Name, True)(0)
     End Function
 
-    Private Sub Click(ByVal Frm As Form, ByVal Name As String)
-        CType(C(Frm, Name), Button).PerformClick()
-    End Sub
-
-    Private Function Said(ByVal Act As Action) As String
-        Return CompanyDatabase.Said(Act)
+    ' Clicks the button, closing the message boxes that come up; returns their texts.
+    Private Function Clicked(ByVal Frm As Form, ByVal Name As String) As String
+        Return CompanyDatabase.Said(AddressOf F(Of Button)(Frm, Name).PerformClick)
     End Function
 End Class
