@@ -17,7 +17,8 @@ Public Class StoresTest
             Dim Node As TreeNode = Tree.Nodes.Find(Gone, True)(0)
             Assert.AreEqual("C2 Chart gone", Node.Text)
             Assert.AreEqual(Group, Node.Parent.Tag)
-            StringAssert.EndsWith("(" & ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Material WHERE MaterialLevel = 3").Rows(0)(0) & ")", Chart.Text)
+            StringAssert.EndsWith("(" & ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Material m JOIN Tb_Material p ON p.Id = m.MaterialParent " &
+                "JOIN Tb_Material g ON g.Id = p.MaterialParent AND g.MaterialLevel = 1 WHERE m.MaterialLevel = 3").Rows(0)(0) & ")", Chart.Text)
             Tree.SelectedNode = Node
             StringAssert.Contains(getLanguage(170), Clicked(Chart, "BtnDelete"))
             Assert.AreEqual(0, Tree.Nodes.Find(Gone, True).Length)

@@ -92,7 +92,8 @@ $$;
 -- 10 sales, 17 inventory, 11 purchases return, 12 sales return) against the invoice account for
 -- the net of the lines; each discount or addition between its account and its contra account;
 -- the payment between the invoice account and the payment account. Purchases, first-time goods
--- and sales returns credit the invoice account, sales and purchases returns debit it.
+-- and sales returns credit the invoice account, sales and purchases returns debit it. First-time
+-- goods post no entry while the inventory role has no account (as a new file leaves it).
 CREATE OR REPLACE PROCEDURE dbo.P_Tb_Material_Invoice_Post(p_id int, p_details json, p_expenses json, p_check_no text, p_check_value numeric,
   p_check_date timestamp, p_maturity_date timestamp, p_bank_name text, p_bank_branch_name text, p_bank_address text, p_beneficiary_name text)
 LANGUAGE plpgsql AS $$
@@ -129,7 +130,10 @@ BEGIN
   END IF;
   g := (SELECT a.ID FROM F_LoadAccountsDefault((CASE h.InvoiceCode WHEN 101 THEN 9 WHEN 102 THEN 10 WHEN 103 THEN 17 WHEN 106 THEN 11 ELSE 12 END)::text,
     0, h.InvoiceBranchId, h.InvoiceUserId) a LIMIT 1);
-  IF g IS NULL THEN
+  IF g IS NULL AND h.InvoiceCode = 103 THEN
+    DELETE FROM Tb_AccEntry WHERE KindEntry = h.InvoiceCode AND MoveID = p_id;
+    RETURN;
+  ELSIF g IS NULL THEN
     RAISE EXCEPTION 'no account for the default role of document code %', h.InvoiceCode;
   END IF;
   r := COALESCE((SELECT Price FROM F_Get_Exchange_Rate(h.InvoiceCurrencyId, F_Main_Currency(h.InvoiceBranchId), 2, NULL, h.InvoiceBranchId, 0,
