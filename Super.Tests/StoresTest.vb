@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 ''' screens as a user does (lines entered by typing the material's name into the grid).
 ''' </summary>
 <TestFixture>
-Public Class StoresTest
+Partial Public Class StoresTest
     <Test>
     Public Sub MaterialsChartShowsTheMaterialsAndDeletesOne()
         Dim Group As Integer = AddGroup("C")

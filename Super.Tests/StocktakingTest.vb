@@ -1,0 +1,26 @@
+Imports System.Windows.Forms
+Imports Telerik.WinControls.UI
+
+Partial Public Class StoresTest
+    <Test>
+    Public Sub FinalAccountsCloseWithTheStockAtItsAveragePrice()
+        AddMaterial("F1", "Final tea", AddGroup("F"), 4)
+        StringAssert.Contains(getLanguage(170), SaveInvoice(101, "Final tea", 10))
+        Dim Before As Double = ClosingStock()
+        StringAssert.Contains(getLanguage(170), SaveInvoice(102, "Final tea", 3))
+        Assert.AreEqual(Before - 3 * 4, ClosingStock())
+    End Sub
+
+    ' The closing stock the profit and loss account (301) takes on its credit side, on the account
+    ' of the inventory role.
+    Private Function ClosingStock() As Double
+        Using Frm As New FrmFinalAccounts
+            Frm.Show()
+            F(Of ComboBox)(Frm, "CmbCurrency").SelectedValue = 1
+            F(Of ComboBox)(Frm, "CmbFinalAccount").SelectedValue = 301
+            F(Of Button)(Frm, "BtnPreview").PerformClick()
+            Return CType(F(Of RadGridView)(Frm, "DgvFinalCredit").DataSource, DataTable).Select("ID = " &
+                ClsDb.ExecuteQueryResultTable("SELECT Default_Acc_No FROM Tb_AccountsDefault WHERE Default_ID = 17").Rows(0)(0))(0)("Exch_Balance")
+        End Using
+    End Function
+End Class
