@@ -41,10 +41,7 @@ Partial Public Class StoresTest
             Assert.AreEqual("P1 Invoice water", Line.Cells("ColMaterial").Value)
             Assert.AreEqual(3, Val(Line.Cells("ColCount").Value))
             Assert.AreEqual(12, Val(F(Of TextBox)(Frm, "TxtNet").Text))
-            Dim Id As Integer = F(Of Button)(Frm, "BtnSave").Tag
-            Assert.AreEqual({"209 0 12", "201 12 0"}, ClsDb.ExecuteQueryResultTable("SELECT d.Account_ID || ' ' || round(d.Debit) || ' ' || round(d.Credit) " &
-                "FROM Tb_AccEntry e JOIN Tb_AccEntry_Det d ON d.Entry_ID = e.ID WHERE e.KindEntry = 102 AND e.MoveID = " & Id & " ORDER BY d.Debit").
-                Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+            Assert.AreEqual({"201 12 0", "209 0 12"}, EntryLines(102, F(Of Button)(Frm, "BtnSave").Tag))
         End Using
         ' A material a document uses is not deleted.
         Using Chart As Form = OpenChart()
@@ -66,6 +63,24 @@ Partial Public Class StoresTest
         Dim Count As Object = ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Material_Invoice").Rows(0)(0)
         StringAssert.Contains(getLanguage(192), SaveAdjustment("Counted salt", 5))
         Assert.AreEqual(Count, ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Material_Invoice").Rows(0)(0))
+    End Sub
+
+    <Test>
+    Public Sub ReturnsAndUnitsMoveTheStockAndASaleTakesTheLastPurchasePrice()
+        Dim Material As Integer = AddMaterial("R1", "Boxed soap", AddGroup("R"), 2)
+        ClsDb.ExecuteNonQuery("UPDATE Tb_Material SET MaterialUnit2 = 'Box', MaterialUnit2ToUnit1 = 12, MaterialUnit2PriceCost = 30, DefaultUnitOnPurchase = 2 WHERE Id = " & Material)
+        ' 2 boxes bought at 30, 1 box returned to the vendor, 5 pieces returned by a customer at 2.
+        StringAssert.Contains(getLanguage(170), SaveInvoice(101, "Boxed soap", 2))
+        StringAssert.Contains(getLanguage(170), SaveInvoice(106, "Boxed soap", 1))
+        StringAssert.Contains(getLanguage(170), SaveInvoice(107, "Boxed soap", 5))
+        Assert.AreEqual(24 - 12 + 5, Balance(Material))
+        Assert.AreEqual({"201 30 0", "221 0 30"}, EntryLines(106, ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Material_Invoice WHERE InvoiceCode = 106").Rows(0)(0)))
+        Assert.AreEqual({"222 10 0", "201 0 10"}, EntryLines(107, ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Material_Invoice WHERE InvoiceCode = 107").Rows(0)(0)))
+        ' Priced at the last purchase, a piece costs a twelfth of the box.
+        Using Frm As Form = Invoice(102, "MnuLastPurchase")
+            TypeIn(FirstLine(Frm), "ColMaterial", "Boxed soap")
+            Assert.AreEqual(2.5, Val(F(Of DataGridView)(Frm, "DgvDetails").Rows(0).Cells("ColPrice").Value))
+        End Using
     End Sub
 
     <Test>
@@ -130,7 +145,21 @@ Partial Public Class StoresTest
     ' A cash invoice of one line in the first store: the material found by typing its name, at its
     ' cost price, then the count typed.
     Private Function SaveInvoice(ByVal Code As Integer, ByVal Material As String, ByVal Count As Double) As String
-        Return SaveLine(New FrmMaterialsInvoice(0, Code, New ClsPermission(currentLoginUserId, 7003, currentLoginBranchId)), Material, "ColCount", Count)
+        Return SaveLine(Invoice(Code), Material, "ColCount", Count)
+    End Function
+
+    ' A new invoice of the code, its lines priced by the price menu's item.
+    Private Function Invoice(ByVal Code As Integer, Optional ByVal PriceType As String = "MnuCost") As Form
+        Dim Frm As New FrmMaterialsInvoice(0, Code, New ClsPermission(currentLoginUserId, 7003, currentLoginBranchId))
+        Frm.Show()
+        CType(GetType(FrmMaterialsInvoice).GetProperty(PriceType, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Frm), ToolStripMenuItem).PerformClick()
+        Return Frm
+    End Function
+
+    ' Account, debit and credit of each line of the document's entry, debits first.
+    Private Function EntryLines(ByVal Code As Integer, ByVal Id As Integer) As Object()
+        Return ClsDb.ExecuteQueryResultTable("SELECT d.Account_ID || ' ' || round(d.Debit) || ' ' || round(d.Credit) FROM Tb_AccEntry e JOIN Tb_AccEntry_Det d " &
+            "ON d.Entry_ID = e.ID WHERE e.KindEntry = " & Code & " AND e.MoveID = " & Id & " ORDER BY d.Debit DESC").Rows.Cast(Of DataRow).Select(Function(r) r(0)).ToArray
     End Function
 
     Private Function SaveAdjustment(ByVal Material As String, ByVal Counted As Double) As String
