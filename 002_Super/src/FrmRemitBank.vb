@@ -25,4 +25,76 @@ Partial Public Class FrmRemitBank
     Private WhereReadLock As String
     Private CheckData As ClsCheckData
     Private ReadMoveId As Long
+
+    Private WithEvents Remit As ClsRemit
+
+    Public Sub New(ByVal Id As Long, ByVal Perm As ClsPermission)
+        InitializeComponent()
+        ReadMoveId = Id
+        Permission = Perm
+        CheckData = New ClsCheckData
+    End Sub
+
+    Private Sub FrmRemitBank_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Me.Text = getLanguage(804)
+        BtnPrint.Text = getLanguage(250)
+        ClsDb.FillCombo(CmbCountry, "Tb_Countries", "Country_name", "ID", "(" & getLanguage(100) & ")", 0, "", "Country_name")
+        ClsDb.FillCombo(CmbIntermediaryBank, "Tb_Banks", "Bank_Name", "ID", "(" & getLanguage(100) & ")", 0, "", "Bank_Name")
+        Remit = New ClsRemit(Me, 74, ReadMoveId, Permission)
+        Remit.Start()
+    End Sub
+
+    ' The customer of the typed name; a beneficiary brings the address of the card.
+    Private Sub CmbSender_Leave(sender As Object, e As EventArgs) Handles CmbSender.Leave, CmbBeneficiary.Leave
+        ClsCustomer.SetCustomerInComboBox(sender)
+        If sender Is CmbBeneficiary AndAlso Val(CmbBeneficiary.SelectedValue) > 0 Then
+            TxtBeneficiaryAddress.Text = CType(CmbBeneficiary.SelectedItem, DataRowView).Row("Card_Address").ToString
+        End If
+    End Sub
+
+    ' Enter looks the typed bank up; the bank chosen brings its address and code.
+    Private Sub CmbBank_KeyDown(sender As Object, e As KeyEventArgs) Handles CmbBank.KeyDown
+        If e.KeyCode = Keys.Enter AndAlso CmbBank.Text.Trim.Length > 0 Then ClsDb.FillAccount(CmbBank, "Tb_Banks", "Bank_Name", "")
+    End Sub
+
+    Private Sub CmbBank_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbBank.SelectedIndexChanged, CmbIntermediaryBank.SelectedIndexChanged
+        Dim DT As DataTable = ClsDb.GetDataTable("Tb_Banks", "Bank_Address, Code_Type, Code_No", "ID = " & Val(sender.SelectedValue))
+        If sender Is CmbIntermediaryBank Then
+            TipBank.SetToolTip(CmbIntermediaryBank, If(DT.Rows.Count > 0, DT(0)("Code_Type") & " " & DT(0)("Code_No") & vbCrLf & DT(0)("Bank_Address"), ""))
+        ElseIf DT.Rows.Count > 0 Then
+            TxtBankAddress.Text = DT(0)("Bank_Address").ToString
+            TxtBankCode.Text = DT(0)("Code_No").ToString
+            LblCodeType.Text = DT(0)("Code_Type").ToString
+        End If
+    End Sub
+
+    Private Sub BtnBank_Click(sender As Object, e As EventArgs) Handles BtnBank.Click
+        Dim Banks As New FrmRemittanceBanksAddresses
+        Banks.ShowDialog()
+        CmbBank.Focus()
+    End Sub
+
+    Private Sub BtnSource_Click(sender As Object, e As EventArgs) Handles BtnSource.Click
+        If Val(BtnSave.Tag) > 0 Then OpenVoucherEntries(BtnSave.Tag, 74)
+    End Sub
+
+    Private Sub BtnPrint_Click(sender As Object, e As EventArgs) Handles BtnPrint.Click
+        If Not CheckActiveAndCountEntries() Then Exit Sub
+        If Not Permission.Print Then
+            MsgBox(getLanguage(364), MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161)) : Exit Sub
+        End If
+        Remit_PrintRequest(Val(BtnSave.Tag))
+    End Sub
+
+    Private Sub Remit_PrintRequest(ByVal Id As Integer) Handles Remit.PrintRequest
+        Dim Parameters() As Microsoft.Reporting.WinForms.ReportParameter = {New Microsoft.Reporting.WinForms.ReportParameter("ReportTitle", getLanguage(804)),
+            New Microsoft.Reporting.WinForms.ReportParameter("FormatNumber", getFormatNumber(False)), New Microsoft.Reporting.WinForms.ReportParameter("FormatDate", ClsSetting.DateFormat),
+            New Microsoft.Reporting.WinForms.ReportParameter("FormatTime", ClsSetting.TimeFormat), New Microsoft.Reporting.WinForms.ReportParameter("LoginName", currentLoginUserName)}
+        Dim Viewer As New FrmPrintViewer({New Microsoft.Reporting.WinForms.ReportDataSource("DataSet1", ClsDb.GetDataTable("Viw_Rem_Storage", "*", "ID = " & Id, ""))}, False)
+        Viewer.RptViewer.LocalReport.ReportPath = ClsReport.CreateReportWithFormat("RptRemitBank.rdlc", Application.StartupPath & "\report\", Parameters)
+        Viewer.RptViewer.RefreshReport()
+        If ClsOption.GetOptionScalar(IntOption.ShowDialog) Then Viewer.Show() Else ClsReport.PrintReport(Viewer.RptViewer.LocalReport, ClsSetting.PrinterName)
+    End Sub
+
+    Private TipBank As New ToolTip
 End Class
