@@ -68,6 +68,7 @@ Friend Class ClsRemit
     ''' Fills the lists, starts a new remittance and, when the screen was opened for one, reads it.
     ''' </summary>
     Public Sub Start()
+        Reading = True
         Frm.Icon = FrmMain.Icon
         BtnNew.Text = getLanguage(49)
         BtnDelete.Text = getLanguage(50)
@@ -427,7 +428,7 @@ Friend Class ClsRemit
                                   "s.*, sn.F_Name + ' ' + sn.L_Name AS SenderName, sn.Card_Address, bn.F_Name + ' ' + bn.L_Name AS BeneficiaryName, " &
                                   "bn.Card_Address AS BeneficiaryCardAddress, bn.Card_Mob1, ia.Acc_No + '-' + ia.Acc_Serial_No + ' ' + ia.Acc_Name AS InAccountName, " &
                                   "co.Country_name, bk.Bank_Address AS BankAddress, bk.Code_Type, bk.Code_No, " &
-                                  "Check_No, Check_Date, Maturity_Date, Bank_Name, Bank_Branch_Name, Bank_Address, Beneficiary_Name",
+                                  "c.Check_No, c.Check_Date, c.Maturity_Date, c.Bank_Name, c.Bank_Branch_Name, c.Bank_Address, c.Beneficiary_Name",
                                   "s.ID = " & ReadMoveId & " AND s.R_Kind = " & Kind, "")
         End If
         If DR IsNot Nothing AndAlso DR.HasRows Then
@@ -460,14 +461,14 @@ Friend Class ClsRemit
             If CmbCountry.DropDownStyle = ComboBoxStyle.DropDownList Then
                 CmbCountry.SelectedValue = Val(DR("Country_ID").ToString)
             Else
-                CmbCountry.DataSource = OneRow(DR("Country_ID"), DR("Country_name").ToString)
+                OneRow(CmbCountry, DR("Country_ID"), DR("Country_name").ToString)
                 If CmbCity IsNot Nothing Then
                     ClsDb.FillCombo(CmbCity, "Tb_Country_Cities", "City_Name", "ID", "", 0, "Parent_ID = " & Val(DR("Country_ID").ToString), "")
                     CmbCity.SelectedValue = Val(DR("City_ID").ToString)
                 End If
             End If
-            CmbSender.DataSource = OneRow(DR("Sender_ID"), DR("SenderName").ToString, DR("Card_Address").ToString, "")
-            CmbBeneficiary.DataSource = OneRow(DR("Beneficiary_ID"), DR("BeneficiaryName").ToString, DR("BeneficiaryCardAddress").ToString, DR("Card_Mob1").ToString)
+            OneRow(CmbSender, DR("Sender_ID"), DR("SenderName").ToString, DR("Card_Address").ToString, "")
+            OneRow(CmbBeneficiary, DR("Beneficiary_ID"), DR("BeneficiaryName").ToString, DR("BeneficiaryCardAddress").ToString, DR("Card_Mob1").ToString)
             If TxtSenderAddress IsNot Nothing Then TxtSenderAddress.Text = DR("Sender_Address").ToString
             TxtBeneficiaryAddress.Text = DR("Beneficiary_Address").ToString
             If TxtBeneficiaryPhone IsNot Nothing Then TxtBeneficiaryPhone.Text = DR("Beneficiary_Phones").ToString
@@ -481,7 +482,7 @@ Friend Class ClsRemit
             Reading = True
             If DR("Type_Move") = 2 Then
                 CmbRecAccount.Tag = 1
-                CmbRecAccount.DataSource = OneRow(DR("Account_ID_IN"), DR("InAccountName").ToString)
+                OneRow(CmbRecAccount, DR("Account_ID_IN"), DR("InAccountName").ToString)
                 CmbRecAccount.Tag = 0
             Else
                 CmbRecAccount.SelectedValue = DR("Account_ID_IN")
@@ -516,7 +517,7 @@ Friend Class ClsRemit
             TxtSenCommValue.Text = Format(DR("Commission_OF_Amount_Out"), getFormatNumber(False))
 
             If CmbBank IsNot Nothing Then
-                CmbBank.DataSource = OneRow(DR("Bank_ID"), DR("Full_BankName").ToString)
+                OneRow(CmbBank, DR("Bank_ID"), DR("Full_BankName").ToString)
                 TxtBankAddress.Text = DR("BankAddress").ToString
                 TxtBankCode.Text = DR("Code_No").ToString
                 CmbIntermediaryBank.SelectedValue = Val(DR("Intermediary_Bank_ID").ToString)
@@ -560,16 +561,18 @@ Friend Class ClsRemit
         CommPrice.Text = Format(DR("ExchangePrice" & Suffix & "_Comm"), getFormatNumber(True))
     End Sub
 
-    ' A list of the one row stored, for a box whose list is looked up by what is typed in it.
-    Private Function OneRow(ByVal Id As Object, ByVal Text As String, ByVal ParamArray Extra() As String) As DataTable
+    ' Binds the box to the one row stored (a bank typed without a card has id 0), for a box whose list is looked up by what is typed in it.
+    Private Sub OneRow(ByVal Cmb As ComboBox, ByVal Id As Object, ByVal Text As String, ByVal ParamArray Extra() As String)
         Dim DT As New DataTable("Table")
         DT.Columns.Add("id")
         DT.Columns.Add("value")
         DT.Columns.Add("Card_Address")
         DT.Columns.Add("Card_Mob1")
-        If Not IsDBNull(Id) Then DT.Rows.Add(Id, Text, If(Extra.Length > 0, Extra(0), ""), If(Extra.Length > 1, Extra(1), ""))
-        Return DT
-    End Function
+        If Not IsDBNull(Id) OrElse Text.Length > 0 Then DT.Rows.Add(If(IsDBNull(Id), 0, Id), Text, If(Extra.Length > 0, Extra(0), ""), If(Extra.Length > 1, Extra(1), ""))
+        Cmb.DataSource = DT
+        Cmb.DisplayMember = "value"
+        Cmb.ValueMember = "id"
+    End Sub
 
     Private Sub EnabledState()
         Dim CurrentCount As Integer = Mid(LblRecordCount.Text, 2, Len(LblRecordCount.Text))

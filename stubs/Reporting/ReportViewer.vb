@@ -1,5 +1,6 @@
 ' Stands in for Microsoft.Reporting.WinForms' ReportViewer: RefreshReport shows the local report's
-' name, its parameters and, one tab each, the rows of its data sources; Print prints them.
+' name, its parameters and, one tab each, the rows of its data sources and the images its definition
+' embeds (such as a QR code); Print prints the name, parameters and rows.
 
 Public Class ReportViewer
     Inherits UserControl
@@ -34,6 +35,19 @@ Public Class ReportViewer
         For Each Source In LocalReport.DataSources
             Dim Page As New TabPage(Source.Name)
             Page.Controls.Add(New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False, .DataSource = Source.Value})
+            TabDataSources.TabPages.Add(Page)
+        Next
+        If LocalReport.ReportPath = "" OrElse Not IO.File.Exists(LocalReport.ReportPath) Then Exit Sub
+        Dim Definition As Xml.Linq.XDocument
+        Using Stream = IO.File.OpenRead(LocalReport.ReportPath)
+            Definition = Xml.Linq.XDocument.Load(Stream)
+        End Using
+        For Each Embedded In Definition.Descendants().Where(Function(x) x.Name.LocalName = "EmbeddedImage")
+            Dim Data = Embedded.Elements().FirstOrDefault(Function(x) x.Name.LocalName = "ImageData")
+            If Data Is Nothing Then Continue For
+            Dim Page As New TabPage(CStr(Embedded.Attribute("Name")))
+            Page.Controls.Add(New PictureBox With {.Dock = DockStyle.Fill, .SizeMode = PictureBoxSizeMode.CenterImage,
+                                                   .Image = Image.FromStream(New IO.MemoryStream(Convert.FromBase64String(Data.Value)))})
             TabDataSources.TabPages.Add(Page)
         Next
     End Sub

@@ -1,0 +1,178 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+
+''' <summary>
+''' The sending side of remittances through its screens: a remittance received at the counter
+''' (FrmReceiptRemit) and a bank remittance (FrmRemitBank), on the company database of the tests,
+''' in a currency of their own (sold at 1320, bought at 1300 in the main currency).
+''' </summary>
+<TestFixture>
+Public Class RemitTest
+    Private Main As Integer
+    Private Usd As Integer
+    Private Perm As ClsPermission
+
+    <OneTimeSetUp>
+    Public Sub AddCurrency()
+        Main = ClsDb.ExecuteQueryResultTable("SELECT F_Main_Currency(" & currentLoginBranchId & ")").Rows(0)(0)
+        Usd = ClsDb.ExecuteQueryResultTable("INSERT INTO Tb_Currencies (currency_name, Currency_Method, Purchase_Price, Sale_Price) VALUES ('RemitTest', 0, 1300, 1320) RETURNING ID").Rows(0)(0)
+        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID) VALUES (" & currentLoginBranchId & ", " & Usd & "); " &
+                              "INSERT INTO Tb_AccountsChart_Currencies (Account_ID, Currency_ID) SELECT ID, " & Usd & " FROM Tb_AccountsChart WHERE Acc_Level = 4")
+        Perm = New ClsPermission(currentLoginUserId, 6505, currentLoginBranchId)
+    End Sub
+
+    <Test>
+    Public Sub ReceiptIsSavedFoundEditedLockedConfirmedPrintedAndDeleted()
+        Using Frm As New FrmReceiptRemit(0, Perm)
+            Frm.Show()
+            Fill(Frm, "Ali Hasan", "Omar Khalid", "1000")
+            C(Frm, "TxtRemitCommPercent").Text = "2"
+            CType(C(Frm, "CmbRecComm"), ComboBox).SelectedValue = 1
+            C(Frm, "TxtRecCommPercent").Text = "1"
+            Assert.AreEqual(20, N(C(Frm, "TxtRemitCommValue").Text))
+            Assert.AreEqual(1320000, N(C(Frm, "TxtRecAmount").Text))
+            Assert.AreEqual(1333200, N(C(Frm, "LblRecNet").Text))
+            Assert.AreEqual(980, N(C(Frm, "LblSenNet").Text))
+            Assert.AreEqual(ClsNumber.getWords(1333200, C(Frm, "CmbRecCurrency").Text), C(Frm, "LblRecNetWrite").Text)
+            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
+            Dim Id As Integer = ClsDb.ExecuteQueryResultTable("SELECT max(ID) FROM Tb_Rem_Storage WHERE R_Kind = 71").Rows(0)(0)
+            Assert.AreEqual(0, Unbalanced(71, Id))
+
+            ' Found again by its number, edited, locked, confirmed.
+            C(Frm, "TxtRecordNum").Text = Mid(C(Frm, "LblRecordCount").Text, 2)
+            KeyPress(C(Frm, "TxtRecordNum"), ChrW(13))
+            Assert.AreEqual("Ali Hasan", C(Frm, "CmbSender").Text)
+            Assert.AreEqual(1333200, N(C(Frm, "LblRecNet").Text))
+            C(Frm, "TxtRemitAmount").Text = "1500"
+            Said(Sub() Click(Frm, "BtnSave"))
+            Assert.AreEqual(1500, Value("R_Amount", Id))
+            Assert.AreEqual(1999800, Value("Net_Amount_In", Id))
+            Assert.AreEqual(0, Unbalanced(71, Id))
+            Said(Sub() Click(Frm, "BtnLock"))
+            Said(Sub() Click(Frm, "BtnConfirm"))
+            Assert.IsTrue(Value("Lock_Status", Id) And Value("Confirm_Status", Id))
+            Assert.IsFalse(C(Frm, "BtnDelete").Enabled)
+
+            ' The preview carries the remittance and its QR code.
+            Click(Frm, "BtnPrint")
+            Dim Viewer As FrmPrintViewer = Application.OpenForms.OfType(Of FrmPrintViewer).Last
+            Dim Report As Microsoft.Reporting.WinForms.LocalReport = CType(C(Viewer, "RptViewer"), Microsoft.Reporting.WinForms.ReportViewer).LocalReport
+            Assert.AreEqual(Id, Report.DataSources(0).Value.Rows(0)("ID"))
+            StringAssert.Contains("<EmbeddedImage Name=""QrCode"">", IO.File.ReadAllText(Report.ReportPath))
+            Viewer.Close()
+
+            Said(Sub() Click(Frm, "BtnLock"))
+            Said(Sub() Click(Frm, "BtnDelete"))
+            Assert.AreEqual(0, ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Rem_Storage WHERE ID = " & Id).Rows(0)(0))
+            Assert.AreEqual(0, ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_AccEntry WHERE KindEntry = 71 AND MoveID = " & Id).Rows(0)(0))
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub WithoutBeneficiaryOrAmountNothingIsSaved()
+        Dim Before As Object = ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Rem_Storage").Rows(0)(0)
+        Using Frm As New FrmReceiptRemit(0, Perm)
+            Frm.Show()
+            Fill(Frm, "Ali Hasan", "", "1000")
+            StringAssert.Contains(getLanguage(955), Said(Sub() Click(Frm, "BtnSave")))
+            Fill(Frm, "Ali Hasan", "Omar Khalid", "")
+            StringAssert.Contains(getLanguage(185), Said(Sub() Click(Frm, "BtnSave")))
+        End Using
+        Assert.AreEqual(Before, ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Rem_Storage").Rows(0)(0))
+    End Sub
+
+    <Test>
+    Public Sub BankRemittanceKeepsItsBankDataAndCancelsItsEntry()
+        Using Frm As New FrmRemitBank(0, New ClsPermission(currentLoginUserId, 6510, currentLoginBranchId))
+            Frm.Show()
+            Fill(Frm, "Sami Adel", "Nour Issa", "2000")
+            C(Frm, "CmbBank").Text = "Bank of Test"
+            C(Frm, "TxtIBANCode").Text = "DE89370400440532013000"
+            C(Frm, "TxtAccountNo").Text = "532013000"
+            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
+            Dim Id As Integer = ClsDb.ExecuteQueryResultTable("SELECT max(ID) FROM Tb_Rem_Storage WHERE R_Kind = 74").Rows(0)(0)
+            Assert.AreEqual("Bank of Test DE89370400440532013000 532013000", Value("Full_BankName || ' ' || IBANCode || ' ' || Beneficiary_AccNo", Id))
+            Assert.AreEqual(0, Unbalanced(74, Id))
+            ' Non-posting lists the remittances without an entry: none; a cancelled one is not looked for.
+            Dim NotPosted As String = "SELECT count(*) FROM Viw_Documents_Remittances d WHERE NOT EXISTS (SELECT 1 FROM Tb_AccEntry e " &
+                                      "WHERE e.KindEntry = d.KindEntry AND e.MoveID = d.ID AND NOT e.Cancel_Status)"
+            Assert.AreEqual(0, ClsDb.ExecuteQueryResultTable(NotPosted).Rows(0)(0))
+            C(Frm, "TxtRecordNum").Text = Mid(C(Frm, "LblRecordCount").Text, 2)
+            KeyPress(C(Frm, "TxtRecordNum"), ChrW(13))
+            Assert.AreEqual("DE89370400440532013000", C(Frm, "TxtIBANCode").Text)
+            Assert.AreEqual("Bank of Test", C(Frm, "CmbBank").Text)
+            Said(Sub() Click(Frm, "BtnCancel"))
+            Assert.IsTrue(ClsDb.ExecuteQueryResultTable("SELECT Cancel_Status FROM Tb_AccEntry WHERE KindEntry = 74 AND MoveID = " & Id).Rows(0)(0))
+            Assert.AreEqual(0, ClsDb.ExecuteQueryResultTable(NotPosted).Rows(0)(0))
+            Assert.IsFalse(C(Frm, "BtnSave").Enabled)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub ProfitIsWhatTheReceiptBringsLessWhatTheSendingCosts()
+        ' 1000 sold at 1320 with 1 % taken, 980 bought back at 1300 with 10 paid to the agent.
+        Using Frm As New FrmRemitProfitCalc(Usd, "RemitTest", 1000, 20, Main, "Main", 1320000, 1320, 13200, 1,
+                                            Usd, "RemitTest", 980, 1, 10, 2)
+            Dim Rows As ListView.ListViewItemCollection = CType(Frm.Controls(0), ListView).Items
+            Assert.AreEqual(1000 + 10 - 980 - 10, N(Rows(Rows.Count - 1).SubItems(3).Text))
+        End Using
+    End Sub
+
+    ' The remittance screens' common entries: the currencies, a cash receipt and the account of the remittances our branches pay.
+    Private Sub Fill(ByVal Frm As Form, ByVal Sender As String, ByVal Beneficiary As String, ByVal Amount As String)
+        CType(C(Frm, "CmbRemitCurrency"), ComboBox).SelectedValue = Usd
+        CType(C(Frm, "CmbRecCurrency"), ComboBox).SelectedValue = Main
+        CType(C(Frm, "CmbSenCurrency"), ComboBox).SelectedValue = Usd
+        CType(C(Frm, "CmbSenAccount"), ComboBox).SelectedIndex = 0
+        C(Frm, "CmbSender").Text = Sender
+        C(Frm, "CmbBeneficiary").Text = Beneficiary
+        C(Frm, "TxtRemitAmount").Text = Amount
+    End Sub
+
+    ' A number as the screens show it.
+    Private Function N(ByVal Text As String) As Double
+        Return Val(Text.Replace(",", ""))
+    End Function
+
+    Private Function C(ByVal Frm As Form, ByVal Name As String) As Control
+        Return Frm.Controls.Find(Name, True)(0)
+    End Function
+
+    Private Sub Click(ByVal Frm As Form, ByVal Name As String)
+        CType(C(Frm, Name), Button).PerformClick()
+    End Sub
+
+    Private Sub KeyPress(ByVal Ctl As Control, ByVal Key As Char)
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Ctl, {New KeyPressEventArgs(Key)})
+    End Sub
+
+    Private Function Value(ByVal Column As String, ByVal Id As Integer) As Object
+        Return ClsDb.ExecuteQueryResultTable("SELECT " & Column & " FROM Tb_Rem_Storage WHERE ID = " & Id).Rows(0)(0)
+    End Function
+
+    ' What the entry of the remittance leaves unbalanced in the main currency.
+    Private Function Unbalanced(ByVal Kind As Integer, ByVal Id As Integer) As Decimal
+        Return ClsDb.ExecuteQueryResultTable("SELECT COALESCE(sum(d.ExchangeValue), 0) FROM Tb_AccEntry e JOIN Tb_AccEntry_Det d ON d.Entry_ID = e.ID " &
+                                             "WHERE e.KindEntry = " & Kind & " AND e.MoveID = " & Id & " HAVING count(*) > 1").Rows(0)(0)
+    End Function
+
+    ''' <summary>
+    ''' Runs Act, closing each message box it shows; returns the texts they held.
+    ''' </summary>
+    Private Function Said(ByVal Act As Action) As String
+        Dim Texts As String = ""
+        Dim Tmr As New Timer With {.Interval = 100}
+        AddHandler Tmr.Tick, Sub()
+                                 For Each Box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToList
+                                     For Each Field As FieldInfo In Box.GetType.GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String))
+                                         Texts &= Field.GetValue(Box) & "|"
+                                     Next
+                                     Box.Close()
+                                 Next
+                             End Sub
+        Tmr.Start()
+        Act()
+        Tmr.Stop()
+        Return Texts
+    End Function
+End Class
