@@ -318,24 +318,21 @@ Friend Class ClsRemit
         e.Handled = True
     End Sub
 
-    Private Sub Control_GotFocus(sender As Object, e As EventArgs) Handles CmbSender.GotFocus, CmbBeneficiary.GotFocus, CmbCountry.GotFocus,
-        CmbRecAccount.GotFocus, CmbSenAccount.GotFocus, TxtBeneficiaryAddress.GotFocus, TxtBeneficiaryPhone.GotFocus, TxtSenderAddress.GotFocus,
-        TxtNote.GotFocus, TxtUIDIn.GotFocus, TxtRemitAmount.GotFocus, TxtRemitCommPercent.GotFocus, TxtRemitCommValue.GotFocus, TxtRecPrice.GotFocus,
-        TxtRecCommPercent.GotFocus, TxtRecCommValue.GotFocus, TxtRecCommPrice.GotFocus, TxtSenPrice.GotFocus, TxtSenCommPercent.GotFocus,
-        TxtSenCommValue.GotFocus, TxtSenCommPrice.GotFocus, CmbBank.GotFocus, TxtAccountNo.GotFocus, TxtIBANCode.GotFocus, TxtBankAddress.GotFocus,
-        TxtBankCode.GotFocus, TxtBankNote.GotFocus, TxtCountryOrigin.GotFocus, TxtInvoiceNo.GotFocus
-        colorText(sender, True)
-    End Sub
-
-    Private Sub Control_LostFocus(sender As Object, e As EventArgs) Handles CmbSender.LostFocus, CmbBeneficiary.LostFocus, CmbCountry.LostFocus,
-        CmbRecAccount.LostFocus, CmbSenAccount.LostFocus, TxtBeneficiaryAddress.LostFocus, TxtBeneficiaryPhone.LostFocus, TxtSenderAddress.LostFocus,
-        TxtNote.LostFocus, TxtUIDIn.LostFocus, TxtRemitAmount.LostFocus, TxtRemitCommPercent.LostFocus, TxtRemitCommValue.LostFocus, TxtRecPrice.LostFocus,
-        TxtRecCommPercent.LostFocus, TxtRecCommValue.LostFocus, TxtRecCommPrice.LostFocus, TxtSenPrice.LostFocus, TxtSenCommPercent.LostFocus,
-        TxtSenCommValue.LostFocus, TxtSenCommPrice.LostFocus, CmbBank.LostFocus, TxtAccountNo.LostFocus, TxtIBANCode.LostFocus, TxtBankAddress.LostFocus,
-        TxtBankCode.LostFocus, TxtBankNote.LostFocus, TxtCountryOrigin.LostFocus, TxtInvoiceNo.LostFocus
-        colorText(sender, False)
+    Private Sub Control_Focus(sender As Object, e As EventArgs) Handles CmbSender.GotFocus, CmbSender.LostFocus, CmbBeneficiary.GotFocus,
+        CmbBeneficiary.LostFocus, CmbCountry.GotFocus, CmbCountry.LostFocus, CmbRecAccount.GotFocus, CmbRecAccount.LostFocus, CmbSenAccount.GotFocus,
+        CmbSenAccount.LostFocus, TxtBeneficiaryAddress.GotFocus, TxtBeneficiaryAddress.LostFocus, TxtBeneficiaryPhone.GotFocus,
+        TxtBeneficiaryPhone.LostFocus, TxtSenderAddress.GotFocus, TxtSenderAddress.LostFocus, TxtNote.GotFocus, TxtNote.LostFocus, TxtUIDIn.GotFocus,
+        TxtUIDIn.LostFocus, TxtRemitAmount.GotFocus, TxtRemitAmount.LostFocus, TxtRemitCommPercent.GotFocus, TxtRemitCommPercent.LostFocus,
+        TxtRemitCommValue.GotFocus, TxtRemitCommValue.LostFocus, TxtRecPrice.GotFocus, TxtRecPrice.LostFocus, TxtRecCommPercent.GotFocus,
+        TxtRecCommPercent.LostFocus, TxtRecCommValue.GotFocus, TxtRecCommValue.LostFocus, TxtRecCommPrice.GotFocus, TxtRecCommPrice.LostFocus,
+        TxtSenPrice.GotFocus, TxtSenPrice.LostFocus, TxtSenCommPercent.GotFocus, TxtSenCommPercent.LostFocus, TxtSenCommValue.GotFocus,
+        TxtSenCommValue.LostFocus, TxtSenCommPrice.GotFocus, TxtSenCommPrice.LostFocus, CmbBank.GotFocus, CmbBank.LostFocus, TxtAccountNo.GotFocus,
+        TxtAccountNo.LostFocus, TxtIBANCode.GotFocus, TxtIBANCode.LostFocus, TxtBankAddress.GotFocus, TxtBankAddress.LostFocus, TxtBankCode.GotFocus,
+        TxtBankCode.LostFocus, TxtBankNote.GotFocus, TxtBankNote.LostFocus, TxtCountryOrigin.GotFocus, TxtCountryOrigin.LostFocus,
+        TxtInvoiceNo.GotFocus, TxtInvoiceNo.LostFocus
+        colorText(sender, sender.Focused)
         ' A typed account, customer or bank that was found is shown green.
-        If TypeOf sender Is ComboBox AndAlso CType(sender, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then
+        If Not sender.Focused AndAlso TypeOf sender Is ComboBox AndAlso CType(sender, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then
             If Val(CType(sender, ComboBox).SelectedValue) > 0 Then CType(sender, ComboBox).BackColor = Color.FromArgb(192, 233, 192)
         End If
     End Sub
@@ -736,19 +733,8 @@ Friend Class ClsRemit
         P.Add(New SqlParameter("@Notes", TxtNote.Text.Trim))
         P.Add(New SqlParameter("@Type_Move", CmbRecMethod.SelectedIndex))
         P.Add(New SqlParameter("@Bank_Type", IIf(OptCheck.Checked, 1, 0)))
-        P.Add(New SqlParameter("@Account_ID_IN", Val(CmbRecAccount.SelectedValue)))
-        P.Add(New SqlParameter("@Currency_ID_IN", Val(CmbRecCurrency.SelectedValue)))
-        P.Add(New SqlParameter("@Currency_Method_IN", CmbRecPriceMethod.SelectedIndex))
-        P.Add(New SqlParameter("@ExchangePrice_In", getNumber(TxtRecPrice.Text)))
-        P.Add(New SqlParameter("@Amount_In", getNumber(TxtRecAmount.Text)))
-        P.Add(New SqlParameter("@Comm_ID_In", Val(CmbRecComm.SelectedValue)))
-        P.Add(New SqlParameter("@Commission_P_In", getNumber(TxtRecCommPercent.Text)))
-        P.Add(New SqlParameter("@Commission_OF_Amount", getNumber(TxtRecCommValue.Text)))
-        P.Add(New SqlParameter("@Comm_Currency_ID_In", Val(CmbRecCommCurrency.SelectedValue)))
-        P.Add(New SqlParameter("@Comm_Method_In", CmbRecCommPriceMethod.SelectedIndex))
-        P.Add(New SqlParameter("@ExchangePrice_In_Comm", getNumber(TxtRecCommPrice.Text)))
-        P.Add(New SqlParameter("@Comm_Exch_Value_In", getNumber(TxtRecCommResult.Text)))
-        P.Add(New SqlParameter("@Net_Amount_In", getNumber(LblRecNet.Text)))
+        AddSide(P, "_In", CmbRecAccount, CmbRecCurrency, CmbRecPriceMethod, TxtRecPrice, TxtRecAmount, CmbRecComm, TxtRecCommPercent, TxtRecCommValue,
+                CmbRecCommCurrency, CmbRecCommPriceMethod, TxtRecCommPrice, TxtRecCommResult, LblRecNet)
         P.Add(New SqlParameter("@Check_No", CheckData.CheckNo))
         P.Add(New SqlParameter("@Check_Date", CheckData.DateCheck))
         P.Add(New SqlParameter("@Maturity_Date", CheckData.DateMaturity))
@@ -756,20 +742,9 @@ Friend Class ClsRemit
         P.Add(New SqlParameter("@Bank_Branch_Name", CheckData.BankBranch))
         P.Add(New SqlParameter("@Bank_Address", CheckData.BankAddress))
         P.Add(New SqlParameter("@Beneficiary_Name_Check", CheckData.BeneficiaryName))
-        P.Add(New SqlParameter("@Account_ID_Out", Val(CmbSenAccount.SelectedValue)))
         P.Add(New SqlParameter("@Agent_ID", Val(CmbSenAgentBranch?.SelectedValue)))
-        P.Add(New SqlParameter("@Currency_ID_Out", Val(CmbSenCurrency.SelectedValue)))
-        P.Add(New SqlParameter("@Currency_Method_Out", CmbSenPriceMethod.SelectedIndex))
-        P.Add(New SqlParameter("@ExchangePrice_Out", getNumber(TxtSenPrice.Text)))
-        P.Add(New SqlParameter("@Amount_Out", getNumber(TxtSenAmount.Text)))
-        P.Add(New SqlParameter("@Comm_ID_Out", Val(CmbSenComm.SelectedValue)))
-        P.Add(New SqlParameter("@Commission_P_Out", getNumber(TxtSenCommPercent.Text)))
-        P.Add(New SqlParameter("@Commission_OF_Amount_Out", getNumber(TxtSenCommValue.Text)))
-        P.Add(New SqlParameter("@Comm_Currency_ID_Out", Val(CmbSenCommCurrency.SelectedValue)))
-        P.Add(New SqlParameter("@Comm_Method_Out", CmbSenCommPriceMethod.SelectedIndex))
-        P.Add(New SqlParameter("@ExchangePrice_Out_Comm", getNumber(TxtSenCommPrice.Text)))
-        P.Add(New SqlParameter("@Comm_Exch_Value_Out", getNumber(TxtSenCommResult.Text)))
-        P.Add(New SqlParameter("@Net_Amount_Out", getNumber(LblSenNet.Text)))
+        AddSide(P, "_Out", CmbSenAccount, CmbSenCurrency, CmbSenPriceMethod, TxtSenPrice, TxtSenAmount, CmbSenComm, TxtSenCommPercent, TxtSenCommValue,
+                CmbSenCommCurrency, CmbSenCommPriceMethod, TxtSenCommPrice, TxtSenCommResult, LblSenNet)
         If CmbBank IsNot Nothing Then
             P.Add(New SqlParameter("@Bank_ID", Val(CmbBank.SelectedValue)))
             P.Add(New SqlParameter("@Full_BankName", CmbBank.Text.Trim))
@@ -820,6 +795,34 @@ Friend Class ClsRemit
                 End If
             End If
         End If
+    End Sub
+
+    ' The parameters of a side, named after its columns ending in Suffix.
+    Private Sub AddSide(ByVal P As List(Of SqlParameter), ByVal Suffix As String, ByVal Account As ComboBox, ByVal Currency As ComboBox,
+                        ByVal PriceMethod As ComboBox, ByVal Price As TextBox, ByVal Amount As TextBox, ByVal Comm As ComboBox, ByVal Percent As TextBox,
+                        ByVal Value As TextBox, ByVal CommCurrency As ComboBox, ByVal CommMethod As ComboBox, ByVal CommPrice As TextBox,
+                        ByVal CommResult As TextBox, ByVal Net As Label)
+        P.Add(New SqlParameter("@Account_ID" & Suffix, Val(Account.SelectedValue)))
+        P.Add(New SqlParameter("@Currency_ID" & Suffix, Val(Currency.SelectedValue)))
+        P.Add(New SqlParameter("@Currency_Method" & Suffix, PriceMethod.SelectedIndex))
+        P.Add(New SqlParameter("@ExchangePrice" & Suffix, getNumber(Price.Text)))
+        P.Add(New SqlParameter("@Amount" & Suffix, getNumber(Amount.Text)))
+        P.Add(New SqlParameter("@Comm_ID" & Suffix, Val(Comm.SelectedValue)))
+        P.Add(New SqlParameter("@Commission_P" & Suffix, getNumber(Percent.Text)))
+        P.Add(New SqlParameter("@Commission_OF_Amount" & IIf(Suffix = "_In", "", Suffix), getNumber(Value.Text)))
+        P.Add(New SqlParameter("@Comm_Currency_ID" & Suffix, Val(CommCurrency.SelectedValue)))
+        P.Add(New SqlParameter("@Comm_Method" & Suffix, CommMethod.SelectedIndex))
+        P.Add(New SqlParameter("@ExchangePrice" & Suffix & "_Comm", getNumber(CommPrice.Text)))
+        P.Add(New SqlParameter("@Comm_Exch_Value" & Suffix, getNumber(CommResult.Text)))
+        P.Add(New SqlParameter("@Net_Amount" & Suffix, getNumber(Net.Text)))
+    End Sub
+
+    Private Sub BtnPrint_Click(sender As Object, e As EventArgs) Handles BtnPrint.Click
+        If Not CheckActiveAndCountEntries() Then Exit Sub
+        If Not Permission.Print Then
+            MsgBox(getLanguage(364), vbExclamation + msgBoxAlignment(), getLanguage(161)) : Exit Sub
+        End If
+        RaiseEvent PrintRequest(Val(BtnSave.Tag))
     End Sub
 
     Private Sub BtnDelete_Click(sender As Object, e As EventArgs) Handles BtnDelete.Click

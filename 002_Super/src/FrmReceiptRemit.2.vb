@@ -10,14 +10,6 @@ Partial Public Class FrmReceiptRemit
         Remit.Start()
     End Sub
 
-    Private Sub BtnPrint_Click(sender As Object, e As EventArgs) Handles BtnPrint.Click
-        If Not CheckActiveAndCountEntries() Then Exit Sub
-        If Not Permission.Print Then
-            MsgBox(getLanguage(364), MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161)) : Exit Sub
-        End If
-        Remit_PrintRequest(Val(BtnSave.Tag))
-    End Sub
-
     Private Sub Remit_PrintRequest(ByVal Id As Integer) Handles Remit.PrintRequest
         MakeQrCode(Id)
         Print(Id)
@@ -46,7 +38,7 @@ Partial Public Class FrmReceiptRemit
         MakeQrCode(Val(BtnSave.Tag))
         Dim Picture As New PictureBox With {.Name = "PicQrCode", .Image = ImgQrCodeToForm, .SizeMode = PictureBoxSizeMode.AutoSize, .BorderStyle = BorderStyle.FixedSingle}
         Controls.Add(Picture)
-        Picture.Location = New Point(Math.Max(0, BtnQrCode.Right - Picture.Width), BtnQrCode.Bottom + 2)
+        Picture.Location = New Point(Math.Max(0, BtnQrCode.Right - Picture.Width), Math.Max(0, BtnQrCode.Top - Picture.Height - 2))
         Picture.BringToFront()
     End Sub
 

@@ -78,14 +78,6 @@ Partial Public Class FrmRemitBank
         If Val(BtnSave.Tag) > 0 Then OpenVoucherEntries(BtnSave.Tag, 74)
     End Sub
 
-    Private Sub BtnPrint_Click(sender As Object, e As EventArgs) Handles BtnPrint.Click
-        If Not CheckActiveAndCountEntries() Then Exit Sub
-        If Not Permission.Print Then
-            MsgBox(getLanguage(364), MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161)) : Exit Sub
-        End If
-        Remit_PrintRequest(Val(BtnSave.Tag))
-    End Sub
-
     Private Sub Remit_PrintRequest(ByVal Id As Integer) Handles Remit.PrintRequest
         Dim Parameters() As Microsoft.Reporting.WinForms.ReportParameter = {New Microsoft.Reporting.WinForms.ReportParameter("ReportTitle", getLanguage(804)),
             New Microsoft.Reporting.WinForms.ReportParameter("FormatNumber", getFormatNumber(False)), New Microsoft.Reporting.WinForms.ReportParameter("FormatDate", ClsSetting.DateFormat),
