@@ -141,15 +141,12 @@ Public Class FrmCreateFile
             Exit Sub
         End If
 
-        With ClsDb.ConnectionData
-            .Database = "master"
-            .ServerName = ServerName
-            .AuthentictionWindows = AuthentictionWindows
-            .UserName = UserName
-            .Password = Password
-        End With
+        ' The file open until now stays open when the new one is refused.
+        Dim OpenConnection As ClsConnectionData = ClsDb.ConnectionData
+        ClsDb.ConnectionData = New ClsConnectionData With {.Database = "master", .ServerName = ServerName, .AuthentictionWindows = AuthentictionWindows, .UserName = UserName, .Password = Password}
         Try
             If New Server(New ServerConnection(ClsDb.Connect)).Databases(DatabaseName) IsNot Nothing Then
+                ClsDb.ConnectionData = OpenConnection
                 MsgBox(getLanguage(6), 48 + msgBoxAlignment(), getLanguage(161))
                 TxtFileName.Focus()
                 Exit Sub
@@ -157,6 +154,7 @@ Public Class FrmCreateFile
             Dim Cmd As New SqlCommand("CREATE DATABASE [" & Replace(DatabaseName, "]", "]]") & "]", ClsDb.Connect)
             Cmd.ExecuteNonQuery()
         Catch ex As Exception
+            ClsDb.ConnectionData = OpenConnection
             MsgBox(getLanguage(578) & vbCrLf & ex.Message, 48 + msgBoxAlignment(), getLanguage(161))
             Exit Sub
         End Try
@@ -190,10 +188,12 @@ Public Class FrmCreateFile
         FrmOpenFile.LstFiles.Items.Insert(0, PathFile)
 
         MsgBox(getLanguage(170), MsgBoxStyle.Information + msgBoxAlignment(), getLanguage(114))
+        Me.Close()
         MyBase.Dispose()
     End Sub
 
     Private Sub BtnCancel_Click(sender As Object, e As EventArgs) Handles BtnCancel.Click
+        Me.Close()
         MyBase.Dispose()
     End Sub
 End Class

@@ -114,6 +114,8 @@ Public Class FrmInsertCountriesCurrencies
     End Sub
 
     Private Sub BtnCancel_Click(sender As Object, e As EventArgs) Handles BtnCancel.Click
+        ' Closed before it is disposed: Mono enables the windows a dialog disabled only when it closes.
+        Me.Close()
         MyBase.Dispose()
     End Sub
 

@@ -515,11 +515,13 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub MnuFileDb_Backup_Click(sender As Object, e As EventArgs) Handles MnuFileDb_Backup.Click
-        FrmBackup.ShowDialog()
+        FrmBackup.MdiParent = Me
+        FrmBackup.Show()
     End Sub
 
     Private Sub MnuFileDb_Restore_Click(sender As Object, e As EventArgs) Handles MnuFileDb_Restore.Click
-        FrmRetoreBackup.ShowDialog()
+        FrmRetoreBackup.MdiParent = Me
+        FrmRetoreBackup.Show()
     End Sub
 
     Private Sub MnuAccountsChartOfAccounts_Click(sender As Object, e As EventArgs) Handles MnuAccountsChartOfAccounts.Click
@@ -887,7 +889,8 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub MnuToolsLanguages_Click(sender As Object, e As EventArgs) Handles MnuToolsLanguages.Click
-        FrmSelectLanguage.ShowDialog()
+        FrmSelectLanguage.MdiParent = Me
+        FrmSelectLanguage.Show()
     End Sub
 
     Private Sub MnuToolsCustomize_Click(sender As Object, e As EventArgs) Handles MnuToolsCustomize.Click
@@ -911,7 +914,8 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub MnuHelpAbout_Click(sender As Object, e As EventArgs) Handles MnuHelpAbout.Click
-        FrmAbout.ShowDialog()
+        FrmAbout.MdiParent = Me
+        FrmAbout.Show()
     End Sub
 
 End Class

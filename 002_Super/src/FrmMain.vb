@@ -37,6 +37,13 @@ Partial Public Class FrmMain
 
 #End Region
 
+    ''' <summary>
+    ''' The bar of favourite commands is there from the first showing, whatever the menus.
+    ''' </summary>
+    Private Sub FrmMain_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        If Not Me.Controls.ContainsKey("ToolStripBar") Then CreateControlsForToolsbar()
+    End Sub
+
     Private Sub MnuFileExit_Click(sender As Object, e As EventArgs) Handles MnuFileExit.Click
         End
     End Sub

@@ -132,7 +132,7 @@ Public Class FrmMaterialsExceededBalance
             If GetOptionScalar(OptionRow.LocalPrinter) Then
                 printReport.Show()
             Else
-                PrintReport(printReport.RptViewer.LocalReport, PrinterName)
+                ClsReport.PrintReport(printReport.RptViewer.LocalReport, PrinterName)
             End If
             printReport = Nothing
             '-------------------------------------------------------------------------------------------

@@ -44,6 +44,8 @@ Public Class FrmOpenFile
                 sHistoryFile.WriteLine(_ListBrand.Item(i))
             Next
             sHistoryFile.Close()
+            ' Closed before it is disposed: Mono enables the windows a dialog disabled only when it closes.
+            Me.Close()
             MyBase.Dispose()
         Catch ex As Exception
             MsgBox(getLanguage(166) & vbCrLf & ex.Message, MsgBoxStyle.Critical + msgBoxAlignment, getLanguage(163))

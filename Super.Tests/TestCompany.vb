@@ -1,0 +1,86 @@
+Imports System.Windows.Forms
+Imports System.Linq
+Imports Microsoft.SqlServer.Management.Common
+Imports Microsoft.SqlServer.Management.Smo
+
+''' <summary>
+''' The company database the tests share, made once per run as a user makes one.
+''' TestCompany.Open(): on its first call drops a leftover "supertest" database, creates it through
+'''   FrmCreateFile's fields and ClsCreateFile.CreateFileDb (as FrmCreateFile.BtnCreate does) and logs
+'''   in to it through FrmLogin as its administrator (AdminName, AdminPassword); every call points
+'''   ClsDb.ConnectionData at it as FrmOpenFile.OpenFile does and sets currentLoginUserId,
+'''   currentLoginBranchId and currentLoginUserName.
+''' TestCompany.Forms: the program's default form instances (My.Forms), as its code uses them.
+''' TestCompany.ShowDialog(Frm, Edit, ButtonName): shows Frm modally, runs Edit, clicks the button,
+'''   closes the message boxes that come up and then Frm; returns the messages.
+''' </summary>
+Public Class TestCompany
+    Public Const Name As String = "supertest"
+    Public Const AdminName As String = "admin"
+    Public Const AdminPassword As String = "secret"
+    Private Shared UserId, BranchId As Integer
+
+    Friend Shared ReadOnly Property Forms As Super.My.MyProject.MyForms
+        Get
+            Return Super.My.MyProject.Forms
+        End Get
+    End Property
+
+    Public Shared Sub Open()
+        If UserId = 0 Then
+            ClsDb.ConnectionData = New ClsConnectionData With {.Database = "master", .ServerName = ".", .AuthentictionWindows = True}
+            Call New Server(New ServerConnection(ClsDb.Connect)).KillAllProcesses(Name)
+            ClsDb.ExecuteNonQuery("DROP DATABASE IF EXISTS " & Name)
+            ClsDb.ExecuteNonQuery("CREATE DATABASE [" & Name & "]")
+            Forms.FrmCreateFile.TxtBranch.Text = "Main"
+            Forms.FrmCreateFile.TxtBranchLatin.Text = "Main"
+            Forms.FrmCreateFile.TxtUserName.Text = AdminName
+            Forms.FrmCreateFile.TxtUserPassword.Text = AdminPassword
+            If Not ClsCreateFile.CreateFileDb(Name) Then
+                Throw New Exception("Create file failed: " & String.Join(", ", From Item As ListViewItem In Forms.FrmCreateFile.LstFiles.Items Where Item.ForeColor <> Drawing.Color.Green Select Item.Text))
+            End If
+            Forms.FrmCreateFile.Dispose()
+        End If
+        ClsDb.ConnectionData = New ClsConnectionData With {.Database = Name, .ServerName = ".", .AuthentictionWindows = True}
+        currentServer = "."
+        currentDatabase = Name
+        currentDatabaseStatus = 1
+        ClsDb.Connect()
+        If UserId = 0 Then
+            ShowDialog(Forms.FrmLogin, Sub()
+                                     Forms.FrmLogin.TxtLoginName.Text = AdminName
+                                     Forms.FrmLogin.TxtLoginPassword.Text = AdminPassword
+                                 End Sub, "BtnLogin")
+            UserId = currentLoginUserId
+            BranchId = currentLoginBranchId
+        End If
+        currentLoginUserId = UserId
+        currentLoginBranchId = BranchId
+        currentLoginUserName = AdminName
+    End Sub
+
+    Public Shared Function ShowDialog(ByVal Frm As Form, ByVal Edit As Action, ByVal ButtonName As String) As List(Of String)
+        Dim Messages As New List(Of String)
+        Dim Clicked As Boolean
+        Dim Tmr As New Timer With {.Interval = 50}
+        AddHandler Tmr.Tick, Sub()
+                                 Dim Box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "MessageBoxForm")
+                                 If Box IsNot Nothing Then
+                                     ' Mono's message box keeps its text in this field.
+                                     Messages.Add(Box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box))
+                                     Box.Close()
+                                 ElseIf Not Clicked Then
+                                     Clicked = True
+                                     Edit()
+                                     ' Clicked from the message loop, so that the timer goes on ticking while a message shows.
+                                     Frm.BeginInvoke(New Action(AddressOf CType(Frm.Controls(ButtonName), Button).PerformClick))
+                                 ElseIf Frm.Visible Then
+                                     Frm.Close()
+                                 End If
+                             End Sub
+        Tmr.Start()
+        Frm.ShowDialog()
+        Tmr.Dispose()
+        Return Messages
+    End Function
+End Class
