@@ -7,6 +7,11 @@ Imports System.Windows.Forms
 ''' </summary>
 <TestFixture>
 Partial Public Class StoresTest
+    <SetUp>
+    Public Sub Open()
+        TestCompany.Open()
+    End Sub
+
     <Test>
     Public Sub MaterialsChartShowsTheMaterialsAndDeletesOne()
         Dim Group As Integer = AddGroup("C")
@@ -74,8 +79,8 @@ Partial Public Class StoresTest
         StringAssert.Contains(getLanguage(170), SaveInvoice(106, "Boxed soap", 1))
         StringAssert.Contains(getLanguage(170), SaveInvoice(107, "Boxed soap", 5))
         Assert.AreEqual(24 - 12 + 5, Balance(Material))
-        Assert.AreEqual({"201 30 0", "221 0 30"}, EntryLines(106, ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Material_Invoice WHERE InvoiceCode = 106").Rows(0)(0)))
-        Assert.AreEqual({"222 10 0", "201 0 10"}, EntryLines(107, ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Material_Invoice WHERE InvoiceCode = 107").Rows(0)(0)))
+        Assert.AreEqual({"201 30 0", "251 0 30"}, EntryLines(106, ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Material_Invoice WHERE InvoiceCode = 106").Rows(0)(0)))
+        Assert.AreEqual({"252 10 0", "201 0 10"}, EntryLines(107, ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Material_Invoice WHERE InvoiceCode = 107").Rows(0)(0)))
         ' Priced at the last purchase, a piece costs a twelfth of the box.
         Using Frm As Form = Invoice(102, "MnuLastPurchase")
             TypeIn(FirstLine(Frm), "ColMaterial", "Boxed soap")
