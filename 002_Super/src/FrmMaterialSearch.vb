@@ -17,7 +17,9 @@ Public Class FrmMaterialSearch
 
         Select Case LstResult.Items.Count
             Case 0
-                Dispose()
+                ' Closed rather than disposed: Mono cannot show a dialog disposed while it loads, and
+                ' loads it again for the next search.
+                Close()
             Case 1
                 ' A single match confirms itself: setting DialogResult here closes the modal
                 ' dialog as soon as Load ends.
