@@ -49,7 +49,8 @@ Public Class FrmLogin
                 currentLoginUserId = Cmd.Parameters("@User_ID").Value
                 currentLoginBranchId = CmbBranch.SelectedValue
                 currentLoginUserName = TxtLoginName.Text.Trim.ToLower
-                Me.DialogResult = Windows.Forms.DialogResult.OK
+                Me.Close()
+                MyBase.Dispose()
 
             Case 1 'Password is wrong.
                 MsgBox(getLanguage(277), MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161))

@@ -99,9 +99,8 @@ Partial Public Class FrmMain
             If Source = "-" Then
                 If Bar.Items.Count > 0 AndAlso Not TypeOf Bar.Items(Bar.Items.Count - 1) Is ToolStripSeparator Then Bar.Items.Add(New ToolStripSeparator)
             ElseIf Source.Length > 0 Then
-                Dim Found() As ToolStripItem = Menu_Main.Items.Find(Source, True)
-                If Found.Length = 0 Then Continue For
-                Dim Item As ToolStripItem = Found(0)
+                Dim Item As ToolStripItem = FindMenuItem(Menu_Main.Items, Source)
+                If Item Is Nothing Then Continue For
                 Dim TopItem As ToolStripItem = Item
                 While TopItem.OwnerItem IsNot Nothing
                     TopItem = TopItem.OwnerItem
@@ -113,5 +112,16 @@ Partial Public Class FrmMain
             End If
         Next
     End Sub
+
+    Private Function FindMenuItem(ByVal Items As ToolStripItemCollection, ByVal Name As String) As ToolStripItem
+        For Each Item As ToolStripItem In Items
+            If Item.Name = Name Then Return Item
+            If TypeOf Item Is ToolStripMenuItem Then
+                Dim Found As ToolStripItem = FindMenuItem(CType(Item, ToolStripMenuItem).DropDownItems, Name)
+                If Found IsNot Nothing Then Return Found
+            End If
+        Next
+        Return Nothing
+    End Function
 
 End Class
