@@ -29,13 +29,13 @@ Public Class FrmCardSearch
         ' GalleryId wins when above zero; otherwise GalleryIds is joined as "1, 2, 5" for the IN
         ' list and must hold at least one id.
         If GalleryId > 0 Then _GalleryIds = GalleryId Else _GalleryIds = String.Join(", ", GalleryIds.ToList())
-        ' PIVOT turns property orders 1 to 3 into columns [1], [2], [3], bound to Column1 to
-        ' Column3; cards with none of these properties never appear. The outer filter keeps only
-        ' cards with stock above zero in the chosen galleries.
+        ' Grouping by card turns property orders 1 to 3 into columns [1], [2], [3], bound to
+        ' Column1 to Column3; cards with none of these properties never appear. The filter keeps
+        ' only cards with stock above zero in the chosen galleries.
         Dim query As String = "SELECT	Id, CarNo, CarName, CardId, " & _
               "		ROUND(dbo.F_GetCarPrice(CardId, 0, " & CurrencyId & ", " & currentLoginBranchId & ", 0), 0) AS PurchasePrice, " & _
               "		ROUND(dbo.F_GetCarExpenses(CardId, " & CurrencyId & ", " & currentLoginBranchId & ", 0), 0) AS SumExpense, " & _
-              "[1], [2], [3] " & _
+              "MAX(CASE PropertyOrder WHEN 1 THEN PropertyValue END) AS [1], MAX(CASE PropertyOrder WHEN 2 THEN PropertyValue END) AS [2], MAX(CASE PropertyOrder WHEN 3 THEN PropertyValue END) AS [3] " & _
               "FROM ( " & _
               "	SELECT	Tb_Car.Id, Tb_Car.CarNo, Tb_Car.CarName, Tb_Car_Card.Id AS CardId, " & _
               "			PropertyOrder, CONVERT(NVARCHAR(MAX), Value) AS PropertyValue " & _
@@ -44,8 +44,7 @@ Public Class FrmCardSearch
               "			Tb_Car_Data.PropertyId = Tb_Car_Property.Id INNER JOIN Tb_Car ON " & _
               "           Tb_Car_Card.CarId = Tb_Car.Id " & _
               "	WHERE	Tb_Car_Card.CarId = " & CarId & " AND Tb_Car_Property.PropertyType IN (0, 1, 2) AND Tb_Car_Property.PropertyOrder IN (1, 2, 3)) tab " & _
-              "PIVOT (MAX(PropertyValue) FOR PropertyOrder IN ([1], [2], [3])) piv " & _
-              "WHERE (SELECT SUM(InvoiceInput) - SUM(InvoiceOutput) FROM Tb_Car_Invoice_Det WHERE InvoiceCarId = CardId AND InvoiceGalleryId IN (" & _GalleryIds & ")) > 0"
+              "WHERE (SELECT SUM(InvoiceInput) - SUM(InvoiceOutput) FROM Tb_Car_Invoice_Det WHERE InvoiceCarId = CardId AND InvoiceGalleryId IN (" & _GalleryIds & ")) > 0 GROUP BY Id, CarNo, CarName, CardId"
         Dim DT As DataTable = ClsDb.ExecuteQueryResultTable(query)
         DgvData.DataSource = DT
 
