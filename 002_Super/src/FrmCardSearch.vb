@@ -18,9 +18,9 @@ Public Class FrmCardSearch
         Dim dtValues As DataTable = ClsDb.GetDataTable("Tb_Car_Property", "PropertyOrder, PropertyName", "PropertyOrder IN (1, 2, 3)", "PropertyOrder")
         ' Headers follow row position, not the PropertyOrder value; fewer than three properties
         ' leave the last headers empty.
-        Column1.HeaderText = IIf(dtValues.Rows.Count > 0, dtValues(0)("PropertyName"), "")
-        Column2.HeaderText = IIf(dtValues.Rows.Count > 1, dtValues(1)("PropertyName"), "")
-        Column3.HeaderText = IIf(dtValues.Rows.Count > 2, dtValues(2)("PropertyName"), "")
+        Column1.HeaderText = If(dtValues.Rows.Count > 0, dtValues(0)("PropertyName"), "")
+        Column2.HeaderText = If(dtValues.Rows.Count > 1, dtValues(1)("PropertyName"), "")
+        Column3.HeaderText = If(dtValues.Rows.Count > 2, dtValues(2)("PropertyName"), "")
         ColPurchasePrice.DefaultCellStyle.Format = getFormatNumber(False)
         ColSumExpense.DefaultCellStyle.Format = getFormatNumber(False)
         DgvData.AlternatingRowsDefaultCellStyle.BackColor = colorMaritalRowsDataGrid()

@@ -70,9 +70,9 @@ Public Class FrmCarsInventory
         ' The three property columns are bound to the fields "1", "2" and "3". They take their
         ' headers from properties with order 1 to 3, in that order. Headers stay empty when fewer
         ' properties are defined.
-        Column1.HeaderText = IIf(DtProperties.Rows.Count > 0, DtProperties(0)("PropertyName"), "")
-        Column2.HeaderText = IIf(DtProperties.Rows.Count > 1, DtProperties(1)("PropertyName"), "")
-        Column3.HeaderText = IIf(DtProperties.Rows.Count > 2, DtProperties(2)("PropertyName"), "")
+        Column1.HeaderText = If(DtProperties.Rows.Count > 0, DtProperties(0)("PropertyName"), "")
+        Column2.HeaderText = If(DtProperties.Rows.Count > 1, DtProperties(1)("PropertyName"), "")
+        Column3.HeaderText = If(DtProperties.Rows.Count > 2, DtProperties(2)("PropertyName"), "")
         DgvDetails.Refresh()
         DgvDetails.Rows.Add()
         DgvDetails.Rows.Clear()
