@@ -112,12 +112,14 @@ Public Module ClsDb
     End Sub
 
     ''' <summary>
-    ''' The search lists: each item is a row of id (0) and display text (1).
+    ''' The search lists: each item is a row of id (0) and display text (1); the first one is selected,
+    ''' as binding does under .NET (not under Mono), so a single match is taken as it is.
     ''' </summary>
     Public Sub FillAccount(ByVal Lst As ListBox, ByVal TextSearch As String, ByVal Table As String, ByVal DisplayMember As String, ByVal ValueMember As String, ByVal Where As String)
         Lst.DataSource = SearchTable(TextSearch, Table, DisplayMember, ValueMember, Where)
         Lst.DisplayMember = "value"
         Lst.ValueMember = "id"
+        If Lst.Items.Count > 0 Then Lst.SelectedIndex = 0
     End Sub
 
     ''' <summary>
