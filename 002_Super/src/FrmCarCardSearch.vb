@@ -31,7 +31,7 @@ Public Class FrmCarCardSearch
         ' close when the list is empty, accept when it has a single item
         Select Case LstResult.Items.Count
             Case 0
-                Dispose()
+                Close()
             Case 1
                 ' Setting DialogResult while loading closes the dialog with OK, so a single card
                 ' needs no click.

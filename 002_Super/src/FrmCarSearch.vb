@@ -27,7 +27,7 @@ Public Class FrmCarSearch
         End If
         Select Case LstResult.Items.Count
             Case 0
-                Me.Dispose()
+                Me.Close()
             Case 1
 
 

@@ -16,7 +16,7 @@ Public Class FrmGoldSearch
         ' No match closes the form; one match confirms at once, since setting DialogResult closes
         ' a modal dialog.
         Select Case LstResult.Items.Count
-            Case 0 : Me.Dispose()
+            Case 0 : Me.Close()
             Case 1 : DialogResult = DialogResult.OK
         End Select
         Text = getLanguage(46)

@@ -1,0 +1,255 @@
+Imports System.Windows.Forms
+
+''' <summary>
+''' Cars and gold through their screens, on rows entered in their tables: galleries, cars and
+''' cards with their purchase lines, expense types, gold items.
+''' </summary>
+<TestFixture>
+Public Class CarsGoldTest
+    Private Gallery, Group, Car, Card1, Card2, CarSold, Card3, Type1, Type2, Ring, Chain As Integer
+
+    <OneTimeSetUp>
+    Public Sub Rows()
+        TestCompany.Open()
+        If Not TestCompany.Forms.FrmMain.Controls.ContainsKey("ToolStripBar") Then TestCompany.Forms.FrmMain.CreateControlsForToolsbar()
+        Gallery = Id("INSERT INTO Tb_Gallery (GalleryName, BranchId) VALUES ('G1', " & currentLoginBranchId & ") RETURNING Id")
+        Group = Id("INSERT INTO Tb_Car (CarNo, CarName, CarParent, CarLevel) VALUES ('T', 'Toyota', 0, 1) RETURNING Id")
+        Car = Id("INSERT INTO Tb_Car (CarNo, CarName, CarParent, CarLevel) VALUES ('T1', 'Corolla', " & Group & ", 2) RETURNING Id")
+        CarSold = Id("INSERT INTO Tb_Car (CarNo, CarName, CarParent, CarLevel) VALUES ('T2', 'Camry', " & Group & ", 2) RETURNING Id")
+        Card1 = Id("INSERT INTO Tb_Car_Card (CarId) VALUES (" & Car & ") RETURNING Id")
+        Card2 = Id("INSERT INTO Tb_Car_Card (CarId) VALUES (" & Car & ") RETURNING Id")
+        Card3 = Id("INSERT INTO Tb_Car_Card (CarId) VALUES (" & CarSold & ") RETURNING Id")
+        Dim Colour As Integer = Id("INSERT INTO Tb_Car_Property (PropertyName, PropertyType, PropertyOrder) VALUES ('Colour', 0, 1) RETURNING Id")
+        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Car_Data VALUES (" & Card1 & ", " & Colour & ", 'White'), (" & Card2 & ", " & Colour & ", 'Black'), (" & Card3 & ", " & Colour & ", 'Red')")
+        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Car_Invoice_Det (InvoiceCarId, InvoiceGalleryId, InvoiceDate, InvoiceInput, InvoiceOutput, InvoicePrice, InvoiceCurrencyId) VALUES " &
+                              "(" & Card1 & ", " & Gallery & ", '2020-01-10', 1, 0, 20000, 1), (" & Card2 & ", " & Gallery & ", '2020-01-11', 1, 0, 15000, 1), " &
+                              "(" & Card3 & ", " & Gallery & ", '2020-01-12', 1, 0, 18000, 1), (" & Card3 & ", " & Gallery & ", '2020-02-01', 0, 1, 21000, 1)")
+        Type1 = Id("INSERT INTO Tb_Car_Expense_Type (ExpenseName, BranchId) VALUES ('Repair', " & currentLoginBranchId & ") RETURNING Id")
+        Type2 = Id("INSERT INTO Tb_Car_Expense_Type (ExpenseName, BranchId) VALUES ('Paint', " & currentLoginBranchId & ") RETURNING Id")
+        Dim GoldGroup As Integer = Id("INSERT INTO Tb_Gold (No, Name, Parent, Level) VALUES ('G', 'Gold', 0, 1) RETURNING Id")
+        Dim Karat As Integer = Id("INSERT INTO Tb_Gold (No, Name, Parent, Level) VALUES ('G21', '21 karat', " & GoldGroup & ", 2) RETURNING Id")
+        Ring = Id("INSERT INTO Tb_Gold (No, Name, Parent, Level, DefaultWeight) VALUES ('G211', 'Ring', " & Karat & ", 3, 5) RETURNING Id")
+        Chain = Id("INSERT INTO Tb_Gold (No, Name, Parent, Level, DefaultWeight) VALUES ('G212', 'Chain', " & Karat & ", 3, 10) RETURNING Id")
+    End Sub
+
+    <Test>
+    Public Sub CarsListShowsTheTreeAndDeletesACarWithoutCards()
+        Dim Lone As Integer = Id("INSERT INTO Tb_Car (CarNo, CarName, CarParent, CarLevel) VALUES ('T3', 'Yaris', " & Group & ", 2) RETURNING Id")
+        Using Frm As New FrmCarsChart, Msg As New Answers
+            Frm.Show()
+            Dim Tree As TreeView = Frm.TreCars
+            Dim Node As TreeNode = Tree.Nodes.Find(Group.ToString, False)(0)
+            Assert.AreEqual({"T1 Corolla", "T2 Camry", "T3 Yaris"}, Node.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
+            Tree.SelectedNode = Node.Nodes.Find(Lone.ToString, False)(0)
+            Frm.BtnDelete.PerformClick()
+            Assert.AreEqual(2, Node.Nodes.Count)
+            Assert.AreEqual(0, Count("Tb_Car", "Id = " & Lone))
+            ' A car with cards stays.
+            Tree.SelectedNode = Node.Nodes.Find(Car.ToString, False)(0)
+            Frm.BtnDelete.PerformClick()
+            Assert.AreEqual(getLanguage(177), Msg.Texts.Last)
+            Assert.AreEqual(2, Node.Nodes.Count)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub CardSearchListsTheCardsInStockWithPriceExpensesAndProperties()
+        Using Frm As New FrmCardSearch
+            Frm.CurrencyId = 1 : Frm.CarId = Car : Frm.GalleryIds = New List(Of Long) From {Gallery}
+            Frm.Show()
+            Dim Grid As DataGridView = Frm.DgvData
+            Assert.AreEqual(2, Grid.RowCount)
+            Assert.AreEqual("Colour", Grid.Columns("Column1").HeaderText)
+            Assert.AreEqual({"White", "Black"}, Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Column1").Value).ToArray)
+            Assert.AreEqual(20000, CDec(Grid("ColPurchasePrice", 0).Value))
+        End Using
+        ' The only card of the sold car is out of stock.
+        Using Frm As New FrmCardSearch, Msg As New Answers
+            Frm.CurrencyId = 1 : Frm.CarId = CarSold : Frm.GalleryIds = New List(Of Long) From {Gallery}
+            Frm.Show()
+            Assert.AreEqual(getLanguage(1001), Msg.Texts.Last)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub CarExpenseVoucherSavesBrowsesAndDeletes()
+        Using Frm As New FrmCarsExpense(0, New ClsPermission(currentLoginUserId, 7206, currentLoginBranchId)), Msg As New Answers
+            Frm.Show()
+            AddExpense(Frm, Type1, Card1, 150)
+            AddExpense(Frm, Type2, Card2, 50)
+            Frm.BtnSave.PerformClick()
+            Assert.AreEqual(getLanguage(170), Msg.Texts.Last)
+            Dim Voucher As Integer = Val(ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Car_Expense").Rows(0)(0))
+            Assert.AreEqual(2, Count("Tb_Car_Expense_Det", "ExpenseId = " & Voucher))
+            Assert.AreEqual("200|200", ClsDb.ExecuteQueryResultTable("SELECT sum(Debit) || '|' || sum(Credit) FROM Tb_AccEntry_Det d JOIN Tb_AccEntry e ON e.ID = d.Entry_ID WHERE e.KindEntry = 203 AND e.MoveID = " & Voucher).Rows(0)(0))
+
+            Frm.BtnLast.PerformClick()
+            Dim Grid As DataGridView = Frm.DgvDetails
+            Assert.AreEqual(2, Grid.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+            Assert.AreEqual(200, getNumber(Frm.TxtTotal.Text))
+            Assert.AreEqual(CStr(Card2), CStr(Grid("ColProperties", 1).Tag))
+
+            Frm.BtnDelete.PerformClick()
+            Assert.AreEqual(0, Count("Tb_Car_Expense", "Id = " & Voucher))
+            Assert.AreEqual(0, Count("Tb_AccEntry", "KindEntry = 203 AND MoveID = " & Voucher))
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub CarExpenseVoucherWithoutLineOrOnARefusedDateIsNotSaved()
+        Using Frm As New FrmCarsExpense(0, New ClsPermission(currentLoginUserId, 7206, currentLoginBranchId)), Msg As New Answers
+            Frm.Show()
+            Dim Before As Integer = Count("Tb_Car_Expense", "true")
+            Frm.BtnSave.PerformClick()
+            Assert.AreEqual(getLanguage(192), Msg.Texts.Last)
+            AddExpense(Frm, Type1, Card1, 10)
+            Frm.DtpDate.Value = Date.Today.AddDays(2)
+            Frm.BtnSave.PerformClick()
+            Assert.AreEqual(getLanguage(372), Msg.Texts.Last)
+            Assert.AreEqual(Before, Count("Tb_Car_Expense", "true"))
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub InventoryAndExpensesInquiryShowTheCarsInStockAndTheirExpenses()
+        Dim Voucher As Integer = SaveExpense(Card2, 40)
+        Using Frm As New FrmCarsInventory(New ClsPermission(currentLoginUserId, 7301, currentLoginBranchId))
+            Frm.Show()
+            Frm.BtnDisplay.PerformClick()
+            Dim Until As Date = Now.AddSeconds(20)
+            While Frm.Controls.ContainsKey("waitPanal") AndAlso Now < Until
+                Application.DoEvents()
+            End While
+            Dim Rows = CType(Frm.DgvDetails.DataSource, DataTable).Select("CardId IN (" & Card1 & ", " & Card2 & ", " & Card3 & ")", "CardId")
+            Assert.AreEqual({20000, 15040}, Rows.Select(Function(r) CDec(r("Total"))).ToArray)
+            Assert.AreEqual({"White", "Black"}, Rows.Select(Function(r) r("1")).ToArray)
+            StringAssert.Contains(ClsNumber.getWords(getNumber(CType(Frm.DgvDetails.DataSource, DataTable).Compute("SUM(Total)", "")), Frm.CmbCurrency.Text), Frm.LblWrite.Text)
+        End Using
+        Using Frm As New FrmCarsExpensesInquiry(New ClsPermission(currentLoginUserId, 7305, currentLoginBranchId))
+            Frm.Show()
+            Frm.TxtCard.Text = Card2
+            Frm.BtnDisplay.PerformClick()
+            Dim Table As DataTable = Frm.DgvDetails.DataSource
+            Assert.AreEqual(1, Table.Rows.Count)
+            Assert.AreEqual(Voucher, Table.Rows(0)("Id"))
+            Assert.AreEqual(40, getNumber(Frm.TxtSumTotal.Text))
+            Frm.BtnPrint.PerformClick()
+            Dim Viewer As FrmPrintViewer = Application.OpenForms.OfType(Of FrmPrintViewer).Last
+            Assert.AreSame(Table, Viewer.RptViewer.LocalReport.DataSources(0).Value)
+            Viewer.Dispose()
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub GoldListShowsTheTreeAndDeletesAnItem()
+        Dim Spare As Integer = Id("INSERT INTO Tb_Gold (No, Name, Parent, Level) SELECT 'G213', 'Bracelet', Parent, 3 FROM Tb_Gold WHERE Id = " & Ring & " RETURNING Id")
+        Using Frm As New FrmGoldChart, Msg As New Answers
+            Frm.Show()
+            Dim Tree As TreeView = Frm.TreItems
+            Dim Node As TreeNode = Tree.Nodes.Find(Spare.ToString, True)(0)
+            Assert.AreEqual(2, Node.Level)
+            Assert.AreEqual({"G211 Ring", "G212 Chain", "G213 Bracelet"}, Node.Parent.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
+            Tree.SelectedNode = Node
+            Frm.BtnDelete.PerformClick()
+            Assert.AreEqual(0, Count("Tb_Gold", "Id = " & Spare))
+            Assert.AreEqual(0, Tree.Nodes.Find(Spare.ToString, True).Length)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub GoldInvoiceWithAPurchaseAndASaleSavesReadsBackPrintsAndDeletes()
+        Using Frm As New FrmGoldInvoice(0, 221, New ClsPermission(currentLoginUserId, 7403, currentLoginBranchId)), Msg As New Answers
+            Frm.Show()
+            AddGold(Frm, 0, Ring, 20, 50)
+            AddGold(Frm, 1, Chain, 10, 60)
+            Frm.BtnSave.PerformClick()
+            Assert.AreEqual(getLanguage(170), Msg.Texts.Last)
+            Dim Invoice As Integer = Val(ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Gold_Invoice").Rows(0)(0))
+            Assert.AreEqual("1000|600|400", ClsDb.ExecuteQueryResultTable("SELECT PurchaseNet::int || '|' || SaleNet::int || '|' || Net::int FROM Tb_Gold_Invoice WHERE Id = " & Invoice).Rows(0)(0))
+            Assert.AreEqual(1, Count("Tb_Gold_Invoice", "Id = " & Invoice & " AND PurchaseAddedAccountId IS NULL AND SaleAddedAccountId IS NULL"))
+            Assert.AreEqual("1000|1000", ClsDb.ExecuteQueryResultTable("SELECT sum(Debit)::int || '|' || sum(Credit)::int FROM Tb_AccEntry_Det d JOIN Tb_AccEntry e ON e.ID = d.Entry_ID WHERE e.KindEntry = 221 AND e.MoveID = " & Invoice).Rows(0)(0))
+
+            Frm.BtnLast.PerformClick()
+            Dim Grid As DataGridView = Frm.DgvDetails
+            Assert.AreEqual({"G211 Ring", "G212 Chain"}, Grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("ColMaterial").Value).ToArray)
+            Assert.AreEqual(400, getNumber(Frm.TxtNet.Text))
+
+            Frm.BtnPrint.PerformClick()
+            Dim Viewer As FrmPrintViewer = Application.OpenForms.OfType(Of FrmPrintViewer).Last
+            Assert.AreEqual(2, CType(Viewer.RptViewer.LocalReport.DataSources(0).Value, DataTable).Rows.Count)
+            Viewer.Dispose()
+
+            Frm.DtpDate.Value = Date.Today.AddDays(2)
+            Frm.BtnSave.PerformClick()
+            Assert.AreEqual(getLanguage(372), Msg.Texts.Last)
+
+            Frm.BtnDelete.PerformClick()
+            Assert.AreEqual(0, Count("Tb_Gold_Invoice", "Id = " & Invoice))
+            Assert.AreEqual(0, Count("Tb_AccEntry", "KindEntry = 221 AND MoveID = " & Invoice))
+        End Using
+    End Sub
+
+    Private Function SaveExpense(ByVal Card As Integer, ByVal Amount As Double) As Integer
+        Using Frm As New FrmCarsExpense(0, New ClsPermission(currentLoginUserId, 7206, currentLoginBranchId)), Msg As New Answers
+            Frm.Show()
+            AddExpense(Frm, Type1, Card, Amount)
+            Frm.BtnSave.PerformClick()
+        End Using
+        Return Val(ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Car_Expense").Rows(0)(0))
+    End Function
+
+    ' A line as the car and card pickers leave it.
+    Private Sub AddExpense(ByVal Frm As FrmCarsExpense, ByVal Type As Integer, ByVal Card As Integer, ByVal Amount As Double)
+        Dim Grid As DataGridView = Frm.DgvDetails
+        Dim Row As DataGridViewRow = Grid.Rows(Grid.Rows.Add())
+        Row.Cells("ColType").Value = Type
+        Row.Cells("ColCar").Value = "T1 Corolla"
+        Row.Cells("ColCar").Tag = Car
+        Row.Cells("ColProperties").Tag = Card
+        Row.Cells("ColAmount").Value = Amount
+    End Sub
+
+    ' A purchase (kind 0) or sale (1) line as the item picker leaves it.
+    Private Sub AddGold(ByVal Frm As FrmGoldInvoice, ByVal Kind As Integer, ByVal Item As Integer, ByVal Weight As Double, ByVal Price As Double)
+        Dim Grid As DataGridView = Frm.DgvDetails
+        Dim Row As DataGridViewRow = Grid.Rows(Grid.Rows.Add())
+        Row.Cells("ColKind").Value = CType(Grid.Columns("ColKind"), DataGridViewComboBoxColumn).Items(Kind)
+        Row.Cells("ColGallery").Value = Gallery
+        Row.Cells("ColMaterial").Value = If(Item = Ring, "G211 Ring", "G212 Chain")
+        Row.Cells("ColMaterial").Tag = Item
+        Row.Cells("ColCount").Value = 1
+        Row.Cells("ColWeight").Value = Weight
+        Row.Cells("ColPrice").Value = Price
+        Grid.CurrentCell = Row.Cells("ColPrice")
+        Grid.BeginEdit(False)
+        Grid.EndEdit()
+    End Sub
+
+    Private Shared Function Id(ByVal Sql As String) As Integer
+        Return ClsDb.ExecuteQueryResultTable(Sql).Rows(0)(0)
+    End Function
+
+    Private Shared Function Count(ByVal Table As String, ByVal Where As String) As Integer
+        Return Val(ClsDb.GetDataTable(Table, "COUNT(*)", Where).Rows(0)(0))
+    End Function
+
+    ''' <summary>
+    ''' Answers every message box the screen shows while it lives (Yes or OK) and keeps its text.
+    ''' </summary>
+    Private Class Answers
+        Implements IDisposable
+        Public ReadOnly Texts As New List(Of String)
+        Private WithEvents Tmr As New Timer With {.Interval = 20, .Enabled = True}
+
+        Private Sub Tmr_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Tmr.Tick
+            For Each Box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToArray
+                Texts.Add(Box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box))
+                Box.DialogResult = DialogResult.Yes
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Tmr.Dispose()
+        End Sub
+    End Class
+End Class
