@@ -46,4 +46,19 @@ Partial Public Class FrmDepositRemit
     ''' </summary>
     Dim dateTime As Date
 
+    Private Pay As ClsRemitPay
+
+    Public Sub New(ByVal Id As Long, ByVal Perm As ClsPermission)
+
+        ' This call is required by the designer.
+        InitializeComponent()
+
+        ' Add any initialization after the InitializeComponent() call.
+        ReadMoveId = Id
+        Permission = Perm
+        Text = getLanguage(791)
+        Pay = New ClsRemitPay(Me, 77, ReadMoveId, Permission)
+        Pay.Start()
+    End Sub
+
 End Class

@@ -46,7 +46,6 @@ Partial Public Class FrmPaidRemit
     ''' This stays 0 when the form is opened by transfer number and branch.
     ''' </summary>
     Dim ReadMoveId As Integer = 0
-    Dim RemitId = 0
     ''' <summary>
     ''' This stays 0 when the form is opened by entry id.
     ''' </summary>
@@ -57,5 +56,32 @@ Partial Public Class FrmPaidRemit
     ''' branch passed in.
     ''' </summary>
     Dim RemittBranch As Integer = ModValues.currentLoginBranchId
+
+    Private WithEvents Pay As ClsRemitPay
+
+    Private Sub FrmPaidRemit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Me.Text = getLanguage(776)
+        Pay = New ClsRemitPay(Me, 76, ReadMoveId, Permission, "BtnPrint", "CMnuLedger", "CMnuBalance")
+        FillBaseData()
+        Pay.Start()
+        If ReadMoveId = 0 Then SearchRemitt()
+    End Sub
+
+    Private Sub Pay_SearchRequest() Handles Pay.SearchRequest
+        SearchRemitt()
+    End Sub
+
+    ' The accounts of the method, the price of the currency and the amounts are worked out by Pay.
+    Private Sub CmbPayMethod_SelectedIndexChanged(sender As Object, e As EventArgs)
+        Pay.CmbPayMethod_SelectedIndexChanged(sender, e)
+    End Sub
+
+    Private Sub CmbPayPriceMethod_SelectedIndexChanged(sender As Object, e As EventArgs)
+        Pay.CmbPayPriceMethod_SelectedIndexChanged(sender, e)
+    End Sub
+
+    Private Sub EnabledState()
+        Pay.EnabledState()
+    End Sub
 
 End Class

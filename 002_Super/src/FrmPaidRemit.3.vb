@@ -3,8 +3,6 @@ Imports Microsoft.Reporting.WinForms
 Partial Public Class FrmPaidRemit
     Inherits System.Windows.Forms.Form
 
-    Dim RemitId As Integer
-
     Private Sub CMnuLedger_Click(sender As Object, e As EventArgs) Handles CMnuLedger.Click
         ' The ledger opens only when the user has read permission under id 1003 for the login
         ' branch. Otherwise a warning is shown and nothing opens.
@@ -180,7 +178,7 @@ Partial Public Class FrmPaidRemit
             If CmbPayCurrency.SelectedValue = Val(LblRemitCurrency.Tag) Then
                 CmbPayPriceMethod_SelectedIndexChanged(CmbPayCurrency, Nothing)
             Else
-                CmbPayCurrency.SelectedValue = Val(LblRemitCurrency.Tag)
+                CmbPayCurrency.SelectedValue = CInt(Val(LblRemitCurrency.Tag))
             End If
 
             TxtPayDeserve.Tag = 0

@@ -102,4 +102,33 @@ Partial Public Class FrmRedirectRemit
     ''' field and not the type; write System.DateTime to reach the type.
     ''' </summary>
     Private dateTime As Date
+
+    Private WithEvents Pay As ClsRemitPay
+
+    Public Sub New(ByVal Id As Long, ByVal Perm As ClsPermission)
+
+        ' This call is required by the designer.
+        InitializeComponent()
+
+        ' Add any initialization after the InitializeComponent() call.
+        ReadMoveId = Id
+        Permission = Perm
+        Text = getLanguage(773)
+        ' The account menu and the wages of this screen have no handlers.
+        Pay = New ClsRemitPay(Me, 78, ReadMoveId, Permission, "CMnuAccount", "CMnuCard", "CMnuLedger", "CMnuBalance", "LnkPayWages")
+        Pay.Start()
+    End Sub
+
+    ' The remittance to redirect, chosen among those ready to pay.
+    Private Sub Pay_SearchRequest() Handles Pay.SearchRequest
+        Dim FrmSearch As New FrmSearchRemitToPaid()
+        FrmSearch.RemitGeneralNo = RemitGeneralNo
+        If FrmSearch.ShowDialog <> DialogResult.OK Then Exit Sub
+        RemitId = Val(FrmSearch.SelectedRow.Tag)
+        RemitGeneralNo = Val(FrmSearch.SelectedRow.Cells(FrmSearch.ColGeneralNo.Index).Value)
+        Pay.ShowRemit(RemitId)
+        Pay.EnabledState()
+        TxtRedDeserve.Focus()
+    End Sub
+
 End Class
