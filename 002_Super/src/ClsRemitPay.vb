@@ -458,8 +458,9 @@ Friend Class ClsRemitPay
     Private Sub BtnPaid_Click(sender As Object, e As EventArgs) Handles BtnPaid.Click, DgvResult.CellDoubleClick
         If DgvResult.CurrentRow Is Nothing OrElse TypeOf e Is DataGridViewCellEventArgs AndAlso CType(e, DataGridViewCellEventArgs).RowIndex < 0 Then Exit Sub
         If getNumber(DgvResult.CurrentRow.Cells("ColDeserve").Value) <= 0 Then Exit Sub
+        Dim RemitId As Integer = DgvResult.CurrentRow.Tag
         BtnNew_Click(Nothing, Nothing)
-        ShowRemit(DgvResult.CurrentRow.Tag)
+        ShowRemit(RemitId)
         TabPaid.SelectedTab = TabPagePaid
         EnabledState()
         TxtPayDeserve.Focus()
@@ -594,6 +595,7 @@ Friend Class ClsRemitPay
         Reading = False
         Calculate(Nothing)
         EnabledState()
+        If TabPaid IsNot Nothing Then TabPaid.SelectedTab = TabPagePaid
         DtpPayDate.Focus()
     End Sub
 
@@ -703,12 +705,19 @@ Friend Class ClsRemitPay
         Next
         If CmbReason IsNot Nothing Then CmbReason.SelectedIndex = 0
         If CmbPayComm IsNot Nothing Then CmbPayComm.SelectedIndex = 0
-        If OptCheck IsNot Nothing Then OptCheck.Checked = True
+        If OptCheck IsNot Nothing Then
+            OptCheck.Checked = True
+            OptPayment.Checked = False
+        End If
         Reading = False
         CmbPayCurrency_SelectedIndexChanged(CmbPayCurrency, Nothing)
         Calculate(Nothing)
         EnabledState()
-        If TabPaid IsNot Nothing Then TabPaid.SelectedTab = TabPageSearch
+        ' The search tab again, its list as it is now.
+        If TabPaid IsNot Nothing Then
+            TabPaid.SelectedTab = TabPageSearch
+            If DgvResult.Rows.Count > 0 Then BtnPreview_Click(BtnPreview, Nothing)
+        End If
         If sender IsNot Nothing Then RaiseEvent SearchRequest()
     End Sub
 
