@@ -181,30 +181,18 @@ Public Class RemitPayTest
         CType(C(Frm, Name), Button).PerformClick()
     End Sub
 
-    ''' <summary>
-    ''' Runs Act, closing each message box it shows and choosing the remittance No in the search for
-    ''' a remittance to pay; returns the texts of the message boxes.
-    ''' </summary>
+    ' Runs Act as CompanyDatabase.Said does, choosing the remittance No in the search for a remittance to pay.
     Private Function Said(ByVal Act As Action, Optional ByVal No As Long = 0) As String
-        Dim Texts As String = ""
         Dim Tmr As New Timer With {.Interval = 100}
         AddHandler Tmr.Tick, Sub()
-                                 For Each Box As Form In Application.OpenForms.Cast(Of Form).ToList
-                                     If Box.GetType.Name = "MessageBoxForm" Then
-                                         For Each Field As FieldInfo In Box.GetType.GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String))
-                                             Texts &= Field.GetValue(Box) & "|"
-                                         Next
-                                         Box.Close()
-                                     ElseIf TypeOf Box Is FrmSearchRemitToPaid AndAlso Box.Visible Then
-                                         C(Box, "TxtSearchGeneralNo").Text = No
-                                         Click(Box, "BtnPreview")
-                                         Click(Box, "BtnOk")
-                                     End If
+                                 For Each Search As Form In Application.OpenForms.OfType(Of FrmSearchRemitToPaid).Where(Function(f) f.Visible).ToList
+                                     C(Search, "TxtSearchGeneralNo").Text = No
+                                     Click(Search, "BtnPreview")
+                                     Click(Search, "BtnOk")
                                  Next
                              End Sub
         Tmr.Start()
-        Act()
+        Said = CompanyDatabase.Said(Act)
         Tmr.Stop()
-        Return Texts
     End Function
 End Class
