@@ -1,11 +1,9 @@
-Imports System.ComponentModel
 Imports System.Data.SqlClient
-Imports System.Reflection
 
 ''' <summary>
 ''' What the remittance screens FrmReceiptRemit (kind 71) and FrmRemitBank (kind 74) share: their
-''' controls of the same names are taken from the screen (those it lacks stay Nothing), so one handler
-''' serves both. The remittance amount less its commission is what the beneficiary is owed. The
+''' controls of the same names are taken from the screen (those it lacks stay Nothing, see
+''' ClsRemitScreen), so one handler serves both. The remittance amount less its commission is what the beneficiary is owed. The
 ''' receipt side (Rec) is the amount at its price in what the sender pays, the sending side (Sen) the
 ''' amount less the commission at its price in what the agent is owed; each side has a commission in
 ''' its own currency at its price to the side's currency, taken by us (Commision_Type 0: added on
@@ -13,15 +11,9 @@ Imports System.Reflection
 ''' 0) or divides (1).
 ''' </summary>
 Friend Class ClsRemit
+    Inherits ClsRemitScreen
 
-    Private WithEvents Frm As Form
-    Private Kind As Integer
-    Private Permission As ClsPermission
-    Private Identities As New List(Of Long)
-    Private WhereReadLock As String = ""
     Private CheckData As New ClsCheckData
-    Private ReadMoveId As Long
-    Private dateTime As Date
     Private CommKinds As DataTable
     ' Set while the controls are filled by the code, so their change handlers do not work again.
     Private Reading As Boolean
@@ -31,11 +23,10 @@ Friend Class ClsRemit
     Public Event PrintRequest(ByVal Id As Integer)
     Public Event RecordChanged()
 
-    Friend WithEvents BtnFirst, BtnBack, BtnNext, BtnLast, BtnNew, BtnSave, BtnDelete, BtnLock, BtnConfirm, BtnCancel, BtnInformation,
-        BtnSender, BtnBeneficiary, BtnPrint As Button
-    Friend WithEvents TxtRecordNum, TxtUID, TxtUIDIn, TxtNote, TxtRemitAmount, TxtRemitCommPercent, TxtRemitCommValue, TxtSenderAddress,
+    Friend WithEvents BtnNew, BtnInformation, BtnSender, BtnBeneficiary, BtnPrint As Button
+    Friend WithEvents TxtUID, TxtUIDIn, TxtNote, TxtRemitAmount, TxtRemitCommPercent, TxtRemitCommValue, TxtSenderAddress,
         TxtBeneficiaryAddress, TxtBeneficiaryPhone As TextBox
-    Friend WithEvents LblRecordCount, LblTitle, LblRecNet, LblRecNetWrite, LblSenNet, LblSenNetWrite As Label
+    Friend WithEvents LblTitle, LblRecNet, LblRecNetWrite, LblSenNet, LblSenNetWrite As Label
     Friend WithEvents DtpDate, DtpMaturityDate As DateTimePicker
     Friend WithEvents CmbRemitType, CmbRemitCurrency, CmbCountry, CmbCity, CmbDeliveryType, CmbService, CmbSender, CmbBeneficiary, CmbReason,
         CmbKind As ComboBox
@@ -46,22 +37,12 @@ Friend Class ClsRemit
     Friend WithEvents OptPayment, OptCheck As RadioButton
     Friend WithEvents LnkCheck, LnkRecWages, LnkSenWages As LinkLabel
     Friend WithEvents PnlBank As Panel
-    Friend WithEvents CMnuAccount As ContextMenuStrip
-    Friend WithEvents CMnuCard, CMnuLedger, CMnuBalance As ToolStripMenuItem
     Friend WithEvents CmbBank, CmbIntermediaryBank As ComboBox
     Friend WithEvents TxtBankAddress, TxtBankCode, TxtBankNote, TxtIBANCode, TxtAccountNo, TxtInvoiceNo, TxtCountryOrigin, TxtGoodsDescription,
         TxtShippingNo As TextBox
 
     Public Sub New(ByVal Screen As Form, ByVal RemitKind As Integer, ByVal Id As Long, ByVal Perm As ClsPermission)
-        For Each Field As FieldInfo In GetType(ClsRemit).GetFields(BindingFlags.Instance Or BindingFlags.NonPublic)
-            If Not Field.IsDefined(GetType(Runtime.CompilerServices.AccessedThroughPropertyAttribute), False) Then Continue For
-            Dim Source As PropertyInfo = Screen.GetType.GetProperty(Field.Name.TrimStart("_"c), BindingFlags.Instance Or BindingFlags.NonPublic)
-            If Source IsNot Nothing Then GetType(ClsRemit).GetProperty(Source.Name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Me, Source.GetValue(Screen))
-        Next
-        Frm = Screen
-        Kind = RemitKind
-        ReadMoveId = Id
-        Permission = Perm
+        MyBase.New(Screen, RemitKind, Id, Perm, "Tb_Rem_Storage")
     End Sub
 
     ''' <summary>
@@ -99,14 +80,6 @@ Friend Class ClsRemit
                         "IS_Active = 1 AND Display_Type IN (0, 1) AND Branch_id IN (0, " & Val(currentLoginBranchId) & ")", "Reason_Desc")
         BtnNew_Click(BtnNew, Nothing)
         If ReadMoveId > 0 Then ReadData()
-    End Sub
-
-    Private Sub SetItems(ByVal Cmb As ComboBox, ByVal ParamArray Texts() As Integer)
-        Cmb.Items.Clear()
-        For Each Text As Integer In Texts
-            Cmb.Items.Add(getLanguage(Text))
-        Next
-        Cmb.SelectedIndex = 0
     End Sub
 
 #Region "Amounts"
@@ -358,8 +331,7 @@ Friend Class ClsRemit
 
     ' The wages of remittances, which the commissions follow.
     Private Sub LnkWages_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LnkRecWages.LinkClicked, LnkSenWages.LinkClicked
-        Dim Wages As New FrmRemittanceWages
-        Wages.ShowDialog()
+        ShowWages()
     End Sub
 
     Private Sub BtnCustomer_Click(sender As Object, e As EventArgs) Handles BtnSender.Click, BtnBeneficiary.Click
@@ -368,54 +340,11 @@ Friend Class ClsRemit
         CType(IIf(sender Is BtnSender, CmbSender, CmbBeneficiary), ComboBox).Focus()
     End Sub
 
-    Private Sub CMnuAccount_Opening(sender As Object, e As CancelEventArgs) Handles CMnuAccount.Opening
-        CMnuCard.Enabled = Val(CType(CMnuAccount.SourceControl, ComboBox).SelectedValue) > 0
-        CMnuLedger.Enabled = CMnuCard.Enabled
-        CMnuBalance.Enabled = CMnuCard.Enabled
-    End Sub
-
-    Private Sub CMnuCard_Click(sender As Object, e As EventArgs) Handles CMnuCard.Click
-        Dim objPermission As New ClsPermission(Val(currentLoginUserId), FormTypeValue.To_Clients, Val(currentLoginBranchId))
-        If Not objPermission.Read Then
-            MsgBox(getLanguage(364), MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161)) : Exit Sub
-        End If
-        With New FrmAccountsCard
-            .AccountId = Val(CType(CMnuAccount.SourceControl, ComboBox).SelectedValue)
-            .ShowDialog()
-        End With
-    End Sub
-
-    Private Sub CMnuLedger_Click(sender As Object, e As EventArgs) Handles CMnuLedger.Click
-        Dim objPermission As New ClsPermission(Val(currentLoginUserId), FormTypeValue.Ledger_Clients, Val(currentLoginBranchId))
-        If Not objPermission.Read Then
-            MsgBox(getLanguage(364), MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161)) : Exit Sub
-        End If
-        With New FrmLedgerAccount(objPermission)
-            Dim dt As New DataTable
-            dt.Columns.Add("id")
-            dt.Columns.Add("value")
-            dt.Rows.Add(Val(CType(CMnuAccount.SourceControl, ComboBox).SelectedValue), CType(CMnuAccount.SourceControl, ComboBox).Text)
-            .CmbAccount.DataSource = dt
-            .CmbAccount.DisplayMember = "value"
-            .CmbAccount.ValueMember = "id"
-            .MdiParent = FrmMain
-            .Show()
-        End With
-    End Sub
-
-    Private Sub CMnuBalance_Click(sender As Object, e As EventArgs) Handles CMnuBalance.Click
-        With FrmBalance
-            .AccountId = Val(CType(CMnuAccount.SourceControl, ComboBox).SelectedValue)
-            .TxtAccount.Text = CType(CMnuAccount.SourceControl, ComboBox).Text
-            .ShowDialog()
-        End With
-    End Sub
-
 #End Region
 
 #Region "Record"
 
-    Private Sub ReadData()
+    Protected Overrides Sub ReadData()
         Dim DR As SqlDataReader = Nothing
         If Val(TxtRecordNum.Text) > 0 And Val(TxtRecordNum.Text) <= Identities.Count Or ReadMoveId > 0 Then
             If ReadMoveId = 0 Then ReadMoveId = Identities(Val(TxtRecordNum.Text) - 1)
@@ -531,15 +460,7 @@ Friend Class ClsRemit
             Reading = False
             Calculate(Nothing)
         Else
-            MsgBox(getLanguage(178), vbExclamation + msgBoxAlignment(), getLanguage(161))
-            Dim LastId As Integer = Val(TxtRecordNum.Text)
-            TxtRecordNum.Text = Mid(LblRecordCount.Text, 2, Len(LblRecordCount.Text))
-            If Val(TxtRecordNum.Text) > 0 And Not Val(TxtRecordNum.Text) = LastId Then
-                ReadMoveId = 0
-                ReadData()
-            Else
-                BtnNew_Click(Nothing, Nothing)
-            End If
+            NotFound()
         End If
         EnabledState()
         RaiseEvent RecordChanged()
@@ -558,93 +479,13 @@ Friend Class ClsRemit
         CommPrice.Text = Format(DR("ExchangePrice" & Suffix & "_Comm"), getFormatNumber(True))
     End Sub
 
-    ' Binds the box to the one row stored (a bank typed without a card has id 0), for a box whose list is looked up by what is typed in it.
-    Private Sub OneRow(ByVal Cmb As ComboBox, ByVal Id As Object, ByVal Text As String, ByVal ParamArray Extra() As String)
-        Dim DT As New DataTable("Table")
-        DT.Columns.Add("id")
-        DT.Columns.Add("value")
-        DT.Columns.Add("Card_Address")
-        DT.Columns.Add("Card_Mob1")
-        If Not IsDBNull(Id) OrElse Text.Length > 0 Then DT.Rows.Add(If(IsDBNull(Id), 0, Id), Text, If(Extra.Length > 0, Extra(0), ""), If(Extra.Length > 1, Extra(1), ""))
-        Cmb.DataSource = DT
-        Cmb.DisplayMember = "value"
-        Cmb.ValueMember = "id"
-    End Sub
-
     Private Sub EnabledState()
-        Dim CurrentCount As Integer = Mid(LblRecordCount.Text, 2, Len(LblRecordCount.Text))
-        BtnBack.Enabled = Not TxtRecordNum.Text = "1" Or CurrentCount = 0
-        BtnFirst.Enabled = BtnBack.Enabled
-        BtnNext.Enabled = Not Val(TxtRecordNum.Text) = CurrentCount Or CurrentCount = 0
-        BtnLast.Enabled = BtnNext.Enabled
-        BtnNew.Enabled = Not TxtRecordNum.Text = "+" AndAlso Val(TxtRecordNum.Text) <= CurrentCount
+        BtnNew.Enabled = RecordState()
         BtnPrint.Enabled = BtnNew.Enabled
-        BtnDelete.Enabled = BtnNew.Enabled And Not BtnLock.Tag
-        BtnLock.Enabled = BtnNew.Enabled
-        ' A cancelled remittance stays as it is; a confirmed one is not confirmed again.
-        BtnCancel.Enabled = BtnNew.Enabled And Not BtnCancel.Tag
-        BtnConfirm.Enabled = BtnCancel.Enabled And Not BtnConfirm.Tag
-        BtnSave.Enabled = Not BtnCancel.Tag
-        BtnSave.Text = IIf(BtnNew.Enabled, getLanguage(51), getLanguage(48))
-        BtnLock.Text = IIf(BtnLock.Tag, getLanguage(348), getLanguage(347))
-        Dim ToolTip As New ToolTip
-        ToolTip.RemoveAll()
-        ToolTip.SetToolTip(TxtRecordNum, BtnSave.Tag)
-    End Sub
-
-    Private Sub LblRecordCount_Resize(sender As Object, e As EventArgs) Handles LblRecordCount.Resize
-        If Frm.Visible Then
-            LblRecordCount.Left = BtnNext.Left - LblRecordCount.Width - 6
-            TxtRecordNum.Left = LblRecordCount.Left - TxtRecordNum.Width - 6
-            BtnBack.Left = TxtRecordNum.Left - BtnBack.Width - 6
-            BtnFirst.Left = BtnBack.Left - BtnFirst.Width - 6
-        End If
-    End Sub
-
-    Private Sub BtnBack_Click(sender As Object, e As EventArgs) Handles BtnBack.Click
-        If TxtRecordNum.Text = "+" Then
-            TxtRecordNum.Text = Mid(LblRecordCount.Text, 2, Len(LblRecordCount.Text))
-            ReadData()
-        ElseIf Val(TxtRecordNum.Text) > 1 Then
-            TxtRecordNum.Text = Val(TxtRecordNum.Text) - 1
-            ReadData()
-        End If
-    End Sub
-
-    Private Sub BtnFirst_Click(sender As Object, e As EventArgs) Handles BtnFirst.Click
-        If Val(Mid(LblRecordCount.Text, 2, Len(LblRecordCount.Text))) > 0 Then
-            TxtRecordNum.Text = 1
-            ReadData()
-        End If
-    End Sub
-
-    Private Sub BtnNext_Click(sender As Object, e As EventArgs) Handles BtnNext.Click
-        If Val(TxtRecordNum.Text) < Val(Mid(LblRecordCount.Text, 2, Len(LblRecordCount.Text))) Then
-            TxtRecordNum.Text = Val(TxtRecordNum.Text) + 1
-            ReadData()
-        End If
-    End Sub
-
-    Private Sub BtnLast_Click(sender As Object, e As EventArgs) Handles BtnLast.Click
-        If Val(Mid(LblRecordCount.Text, 2, Len(LblRecordCount.Text))) > 0 Then
-            TxtRecordNum.Text = Mid(LblRecordCount.Text, 2, Len(LblRecordCount.Text))
-            ReadData()
-        End If
-    End Sub
-
-    Private Sub TxtRecordNum_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxtRecordNum.KeyPress
-        filterNumberOnly(sender, e, False, "")
-        If Asc(e.KeyChar) = 13 AndAlso Val(TxtRecordNum.Text) > 0 Then ReadData()
     End Sub
 
     Private Sub BtnNew_Click(sender As Object, e As EventArgs) Handles BtnNew.Click
-        If Not Permission.GetPermissionScalar(currentLoginUserId, 2005, currentLoginBranchId) Then
-            WhereReadLock = "Lock_Status = 0"
-        Else
-            WhereReadLock = ""
-        End If
-        LblRecordCount.Text = "/" & getRecordCountTable("Tb_Rem_Storage", "ID", Identities, "Branch_ID = " & Val(currentLoginBranchId) & " AND R_Kind = " & Kind &
-                                                        IIf(WhereReadLock.Length > 0, " AND " & WhereReadLock, ""))
+        CountRecords("R_Kind")
         Reading = True
         BtnLock.Tag = False
         BtnConfirm.Tag = False
@@ -683,9 +524,7 @@ Friend Class ClsRemit
     End Sub
 
     Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles BtnSave.Click
-        If Not CheckActiveAndCountEntries() Then Exit Sub
-        If Not ClsOption.GetOptionScalar(OptionField.Allow_Change_Datime_Of_The_Payment_Entry) Then If Not dateTime = DtpDate.Value Then ClsDb.CheckLastTimeEntryOfDay(DtpDate.Value)
-        If Not Permission.GetPermissionExceedDateDaily(DtpDate.Value) Then Exit Sub
+        If Not DateAllowed() Then Exit Sub
         If CmbRecMethod.SelectedIndex = 1 AndAlso OptCheck.Checked AndAlso CheckData.CheckNo.Trim.Length = 0 Then
             MsgBox(getLanguage(357), vbExclamation + msgBoxAlignment(), getLanguage(161))
             Exit Sub
@@ -762,39 +601,7 @@ Friend Class ClsRemit
         P.Add(New SqlParameter("@UserId", Val(currentLoginUserId)))
         P.Add(New SqlParameter("@BranchId", Val(currentLoginBranchId)))
 
-        If Val(BtnSave.Tag) = 0 Then
-            If Not Permission.Insert Then
-                MsgBox(getLanguage(365), vbExclamation + msgBoxAlignment(), getLanguage(161)) : Exit Sub
-            End If
-            If MessageQuestionSave() = vbYes Then
-                P(0).Direction = ParameterDirection.Output
-                P.Insert(1, New SqlParameter("@R_Kind", Kind))
-                If executeProcedure("P_Tb_Rem_Storage_Ins", P.ToArray) Then
-                    MsgBox(getLanguage(170), vbInformation + msgBoxAlignment(), getLanguage(114))
-                    If Permission.Print AndAlso ClsOption.GetOptionScalar(OptionField.Print_Direct_After_Save) Then
-                        If Not ClsOption.GetOptionScalar(OptionField.Question_Message_If_Print_Direct) OrElse
-                           MsgBox(getLanguage(660), vbQuestion + vbYesNo + msgBoxAlignment(), getLanguage(162)) = vbYes Then RaiseEvent PrintRequest(P(0).Value)
-                    End If
-                    BtnNew_Click(Nothing, Nothing)
-                Else
-                    MsgBox(getLanguage(172), vbExclamation + msgBoxAlignment(), getLanguage(161))
-                    DtpDate.Focus()
-                End If
-            End If
-        Else
-            If Not Permission.Edit Then
-                MsgBox(getLanguage(366), vbExclamation + msgBoxAlignment(), getLanguage(161)) : Exit Sub
-            End If
-            If MessageQuestionUpdate() = vbYes Then
-                P(0).Value = Val(BtnSave.Tag)
-                If executeProcedure("P_Tb_Rem_Storage_Upd", P.ToArray) Then
-                    MsgBox(getLanguage(170), vbInformation + msgBoxAlignment(), getLanguage(114))
-                Else
-                    MsgBox(getLanguage(174), vbExclamation + msgBoxAlignment(), getLanguage(161))
-                    DtpDate.Focus()
-                End If
-            End If
-        End If
+        SaveDocument(P, "@R_Kind")
     End Sub
 
     ' The parameters of a side, named after its columns ending in Suffix.
@@ -825,83 +632,27 @@ Friend Class ClsRemit
         RaiseEvent PrintRequest(Val(BtnSave.Tag))
     End Sub
 
-    Private Sub BtnDelete_Click(sender As Object, e As EventArgs) Handles BtnDelete.Click
-        If Not Permission.Delete Then
-            MsgBox(getLanguage(367), vbExclamation + msgBoxAlignment(), getLanguage(161))
-        ElseIf MessageQuestionDelete() = vbYes Then
-            Dim Parameters(0) As SqlParameter
-            Parameters(0) = New SqlParameter("@Id", Val(BtnSave.Tag))
-            If executeProcedure("P_Tb_Rem_Storage_Del", Parameters) Then
-                MsgBox(getLanguage(170), vbInformation + msgBoxAlignment(), getLanguage(114))
-                BtnNew_Click(Nothing, Nothing)
-            Else
-                MsgBox(getLanguage(177), vbExclamation + msgBoxAlignment(), getLanguage(161))
-                DtpDate.Focus()
-            End If
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' Lock (and unlock), confirm and cancel each set one state of the remittance shown, kept in
-    ''' the Tag of its button; cancelling cancels its entry too.
-    ''' </summary>
-    Private Sub BtnState_Click(sender As Object, e As EventArgs) Handles BtnLock.Click, BtnConfirm.Click, BtnCancel.Click
-        Dim Allowed As Boolean = IIf(sender Is BtnLock, Permission.Edit, IIf(sender Is BtnConfirm, Permission.Other, Permission.Cancel))
-        If Not Allowed Then
-            MsgBox(getLanguage(364), vbExclamation + msgBoxAlignment(), getLanguage(161)) : Exit Sub
-        End If
-        If MessageQuestionUpdate() <> vbYes Then Exit Sub
-        Dim Column As String = IIf(sender Is BtnLock, "Lock_Status", IIf(sender Is BtnConfirm, "Confirm_Status", "Cancel_Status"))
-        If executeUpdateFieldProcedure(Val(BtnSave.Tag), "Tb_Rem_Storage", Column, Not CBool(sender.Tag)) Then
-            sender.Tag = Not CBool(sender.Tag)
-            MsgBox(getLanguage(170), vbInformation + msgBoxAlignment(), getLanguage(114))
-        Else
-            MsgBox(getLanguage(174), vbExclamation + msgBoxAlignment(), getLanguage(161))
-        End If
-        EnabledState()
-    End Sub
-
     Private Sub BtnInformation_Click(sender As Object, e As EventArgs) Handles BtnInformation.Click
-        If Val(BtnSave.Tag) = 0 Then Exit Sub
-        Dim Information As New FrmMovementInformation
-        With Information
-            .TableName = "(SELECT s.ID, s.R_Date, s.R_No, s.R_UID, s.Lock_Status, s.Cancel_Status, s.Confirm_Status, b.Branch_Name, u.Login_Name, e.ID AS Entry_ID " &
-                         "FROM Tb_Rem_Storage s JOIN Tb_Branches b ON b.ID = s.Branch_ID LEFT JOIN Tb_Users u ON u.ID = s.User_ID " &
-                         "LEFT JOIN Tb_AccEntry e ON e.KindEntry = s.R_Kind AND e.MoveID = s.ID) AS M"
-            .MovementId = Val(BtnSave.Tag)
-            .Fields.DateTime = "R_Date"
-            .Fields.No = "R_No"
-            .Fields.Branch = "Branch_Name"
-            .Fields.User = "Login_Name"
-            .Fields.Lock = "Lock_Status"
-            .Fields.Cancel = "Cancel_Status"
-            .Fields.Confirm = "Confirm_Status"
-            .Fields.Entry_ID = "Entry_ID"
-            .AddExtraField(getLanguage(707), "R_UID")
-            .ShowDialog()
-        End With
+        ShowInformation("Tb_Rem_Storage d", "R_Date", "R_No", "R_Kind")
     End Sub
 
-    Private Sub Frm_Activated(sender As Object, e As EventArgs) Handles Frm.Activated
-        normalFormWindowState()
+    Protected Overrides Sub PrintDocument(ByVal Id As Integer)
+        RaiseEvent PrintRequest(Id)
     End Sub
 
-    ' A remittance typed in and not saved is lost only when the user agrees.
-    Private Sub Frm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Frm.FormClosing
-        If Val(BtnSave.Tag) = 0 AndAlso getNumber(TxtRemitAmount.Text) > 0 Then
-            If MsgBox(getLanguage(936), vbYesNo + vbQuestion + msgBoxAlignment(), getLanguage(162)) = vbNo Then
-                If e IsNot Nothing Then e.Cancel = True
-                Exit Sub
-            End If
-        End If
-        Frm.Dispose()
+    Protected Overrides Sub NewRecord()
+        BtnNew_Click(Nothing, Nothing)
     End Sub
 
-    Private Sub Frm_KeyDown(sender As Object, e As KeyEventArgs) Handles Frm.KeyDown
-        If e.KeyCode = Keys.Escape Then
-            If MessageQuestionCloseWindows() = vbYes Then Frm_FormClosing(Nothing, Nothing)
-        End If
-    End Sub
+    Protected Overrides Function Unsaved() As Boolean
+        Return getNumber(TxtRemitAmount.Text) > 0
+    End Function
+
+    Protected Overrides ReadOnly Property DateBox As DateTimePicker
+        Get
+            Return DtpDate
+        End Get
+    End Property
 
 #End Region
 

@@ -1,4 +1,3 @@
-Imports System.ComponentModel
 Imports System.Data.SqlClient
 Imports System.Reflection
 
@@ -7,21 +6,13 @@ Imports System.Reflection
 ''' FrmDepositRemit (77) deposits it into an account, FrmRedirectRemit (78) sends it on to another
 ''' agent. Each settles part or all of what the remittance owes (in its own currency): that amount
 ''' at its price in the pay currency is the amount, which with the commission (taken by us,
-''' deducted; paid by us, added) is the net. The screen's controls of the same names are taken from
-''' it (on the redirect screen Red stands for Pay: TxtRedDeserve is TxtPayDeserve; its commission,
-''' in a currency of its own, is not taken); those named in Own are taken without their events, which
-''' the screen has for itself; those it lacks stay Nothing.
+''' deducted; paid by us, added) is the net. The screen's controls are taken as ClsRemitScreen does;
+''' on the redirect screen Red stands for Pay (TxtRedDeserve is TxtPayDeserve) and its commission,
+''' in a currency of its own, is not taken.
 ''' </summary>
 Friend Class ClsRemitPay
+    Inherits ClsRemitScreen
 
-    Private WithEvents Frm As Form
-    Private Kind As Integer
-    Private Permission As ClsPermission
-    Private Identities As New List(Of Long)
-    Private WhereReadLock As String = ""
-    Private ReadMoveId As Long
-    Private dateTime As Date
-    ' The cheque of the screen (the paying screen keeps its own in CheckData).
     Private CheckField As FieldInfo
     Private CommKinds As DataTable
     ' Set while the controls are filled by the code, so their change handlers do not work again.
@@ -31,44 +22,26 @@ Friend Class ClsRemitPay
 
     Public Event SearchRequest()
 
-    Friend WithEvents BtnFirst, BtnBack, BtnNext, BtnLast, BtnNew, BtnSave, BtnDelete, BtnLock, BtnConfirm, BtnInformation, BtnNotice,
-        BtnPaidMovements, BtnPrint, BtnReceiver, BtnBeneficiary, BtnBeneficiaryAlternative, BtnPaid, BtnPreview, BtnSearchSender,
+    Friend WithEvents BtnNew, BtnInformation, BtnNotice, BtnPaidMovements, BtnPrint, BtnReceiver, BtnBeneficiary, BtnBeneficiaryAlternative, BtnPaid, BtnPreview, BtnSearchSender,
         BtnSearchBeneficiary As Button
-    Friend WithEvents TxtRecordNum, TxtNote, TxtRelationship, TxtReceiverPhone, TxtReceiverAddress, TxtBeneficiaryPhone, TxtBeneficiaryAddress,
+    Friend WithEvents TxtNote, TxtRelationship, TxtReceiverPhone, TxtReceiverAddress, TxtBeneficiaryPhone, TxtBeneficiaryAddress,
         TxtPayDeserve, TxtPayPrice, TxtPayAmount, TxtPayCommPercent, TxtPayCommValue, TxtPayNet, TxtPayRemainder, TxtSearchGeneralNo,
         TxtSearchAmount, TxtSearchPhone, TxtSearchAddress As TextBox
-    Friend WithEvents LblRecordCount, LblTitle, LblRemitGeneralNo, LblRemitDate, LblRemitCurrency, LblRemitAmount, LblRemitTotalPaid,
+    Friend WithEvents LblTitle, LblRemitGeneralNo, LblRemitDate, LblRemitCurrency, LblRemitAmount, LblRemitTotalPaid,
         LblRemitReceiptAccount, LblRemitFromBranch, LblSender, LblPayNet As Label
     Friend WithEvents DtpPayDate As DateTimePicker
     Friend WithEvents CmbReceiver, CmbBeneficiary, CmbBeneficiaryAlternative, CmbReason, CmbPayMethod, CmbPayCurrency, CmbPayAccount,
         CmbPayPriceMethod, CmbPayComm, CmbPayAgent, CmbSearchCurrency, CmbSearchSender, CmbSearchBeneficiary As ComboBox
     Friend WithEvents OptPayment, OptCheck As RadioButton
     Friend WithEvents LnkCheck, LnkPayWages As LinkLabel
-    Friend WithEvents CMnuAccount As ContextMenuStrip
-    Friend WithEvents CMnuCard, CMnuLedger, CMnuBalance As ToolStripMenuItem
     Friend WithEvents TabPaid As TabControl
     Friend WithEvents TabPagePaid, TabPageSearch As TabPage
     Friend WithEvents DgvResult As DataGridView
     Friend WithEvents ChkShowShowRemittancesPaid As CheckBox
 
     Public Sub New(ByVal Screen As Form, ByVal PayKind As Integer, ByVal Id As Long, ByVal Perm As ClsPermission, ByVal ParamArray Own() As String)
-        For Each Field As FieldInfo In GetType(ClsRemitPay).GetFields(BindingFlags.Instance Or BindingFlags.NonPublic)
-            If Not Field.IsDefined(GetType(Runtime.CompilerServices.AccessedThroughPropertyAttribute), False) Then Continue For
-            Dim Name As String = Field.Name.TrimStart("_"c)
-            If PayKind = 78 AndAlso Name Like "*PayComm*" Then Continue For
-            Dim Source As PropertyInfo = Screen.GetType.GetProperty(IIf(PayKind = 78, Name.Replace("Pay", "Red"), Name), BindingFlags.Instance Or BindingFlags.NonPublic)
-            If Source Is Nothing Then Continue For
-            If Own.Contains(Name) Then
-                Field.SetValue(Me, Source.GetValue(Screen))
-            Else
-                GetType(ClsRemitPay).GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Me, Source.GetValue(Screen))
-            End If
-        Next
+        MyBase.New(Screen, PayKind, Id, Perm, "Tb_Rem_Paid", Own)
         CheckField = Screen.GetType.GetField("CheckData", BindingFlags.Instance Or BindingFlags.NonPublic)
-        Frm = Screen
-        Kind = PayKind
-        ReadMoveId = Id
-        Permission = Perm
         Reading = True
         If CmbPayMethod IsNot Nothing Then SetItems(CmbPayMethod, 143, 331)
         SetItems(CmbPayPriceMethod, 270, 271)
@@ -79,6 +52,11 @@ Friend Class ClsRemitPay
     ''' Fills the lists the screen has not filled, starts a new payment and, when the screen was
     ''' opened for one, reads it.
     ''' </summary>
+    Protected Overrides Function ScreenName(ByVal Name As String) As String
+        If Kind <> 78 Then Return Name
+        Return IIf(Name Like "*PayComm*", "", Name.Replace("Pay", "Red"))
+    End Function
+
     Public Sub Start()
         Frm.Icon = FrmMain.Icon
         BtnNew.Text = getLanguage(49)
@@ -99,14 +77,6 @@ Friend Class ClsRemitPay
         End If
         BtnNew_Click(Nothing, Nothing)
         If ReadMoveId > 0 Then ReadData()
-    End Sub
-
-    Private Sub SetItems(ByVal Cmb As ComboBox, ByVal ParamArray Texts() As Integer)
-        Cmb.Items.Clear()
-        For Each Text As Integer In Texts
-            Cmb.Items.Add(getLanguage(Text))
-        Next
-        Cmb.SelectedIndex = 0
     End Sub
 
     ' The net: a box on the paying screens, a label on the redirect one.
@@ -314,8 +284,7 @@ Friend Class ClsRemitPay
 
     ' The wages of remittances, which the commission follows.
     Private Sub LnkPayWages_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LnkPayWages.LinkClicked
-        Dim Wages As New FrmRemittanceWages
-        Wages.ShowDialog()
+        ShowWages()
     End Sub
 
     Private Sub BtnCustomer_Click(sender As Object, e As EventArgs) Handles BtnReceiver.Click, BtnBeneficiary.Click, BtnBeneficiaryAlternative.Click,
@@ -324,48 +293,6 @@ Friend Class ClsRemitPay
         Customers.ShowDialog()
         CType(IIf(sender Is BtnReceiver, CmbReceiver, IIf(sender Is BtnBeneficiary, CmbBeneficiary, IIf(sender Is BtnBeneficiaryAlternative, CmbBeneficiaryAlternative,
               IIf(sender Is BtnSearchSender, CmbSearchSender, CmbSearchBeneficiary)))), ComboBox).Focus()
-    End Sub
-
-    ' The account menu serves the pay account and the account the remittance was received in.
-    Private Function MenuAccount() As Integer
-        Return IIf(TypeOf CMnuAccount.SourceControl Is ComboBox, Val(CmbPayAccount.SelectedValue), Val(LblRemitReceiptAccount.Tag))
-    End Function
-
-    Private Sub CMnuAccount_Opening(sender As Object, e As CancelEventArgs) Handles CMnuAccount.Opening
-        CMnuCard.Enabled = MenuAccount() > 0
-        CMnuLedger.Enabled = CMnuCard.Enabled
-        CMnuBalance.Enabled = CMnuCard.Enabled
-    End Sub
-
-    Private Sub CMnuCard_Click(sender As Object, e As EventArgs) Handles CMnuCard.Click
-        Dim objPermission As New ClsPermission(Val(currentLoginUserId), FormTypeValue.To_Clients, Val(currentLoginBranchId))
-        If Not objPermission.Read Then
-            MsgBox(getLanguage(364), MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161)) : Exit Sub
-        End If
-        With New FrmAccountsCard
-            .AccountId = MenuAccount()
-            .ShowDialog()
-        End With
-    End Sub
-
-    Private Sub CMnuLedger_Click(sender As Object, e As EventArgs) Handles CMnuLedger.Click
-        Dim objPermission As New ClsPermission(Val(currentLoginUserId), FormTypeValue.Ledger_Clients, Val(currentLoginBranchId))
-        If Not objPermission.Read Then
-            MsgBox(getLanguage(364), MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161)) : Exit Sub
-        End If
-        With New FrmLedgerAccount(objPermission)
-            .CmbAccount.DataSource = OneRow(MenuAccount(), CMnuAccount.SourceControl.Text)
-            .CmbAccount.DisplayMember = "value"
-            .CmbAccount.ValueMember = "id"
-            .MdiParent = FrmMain
-            .Show()
-        End With
-    End Sub
-
-    Private Sub CMnuBalance_Click(sender As Object, e As EventArgs) Handles CMnuBalance.Click
-        FrmBalance.AccountId = MenuAccount()
-        FrmBalance.TxtAccount.Text = CMnuAccount.SourceControl.Text
-        FrmBalance.ShowDialog()
     End Sub
 
     ' The payments of the remittance shown.
@@ -500,9 +427,7 @@ Friend Class ClsRemitPay
         LblRemitFromBranch.Text = R("Branch_Name")
         LblSender.Tag = R("Sender_ID")
         LblSender.Text = R("SenderName").ToString
-        CmbBeneficiary.DataSource = OneRow(R("Beneficiary_ID"), R("BeneficiaryName").ToString)
-        CmbBeneficiary.DisplayMember = "value"
-        CmbBeneficiary.ValueMember = "id"
+        OneRow(CmbBeneficiary, R("Beneficiary_ID"), R("BeneficiaryName").ToString)
         If TxtBeneficiaryPhone IsNot Nothing Then TxtBeneficiaryPhone.Text = R("Beneficiary_Phones").ToString
         If TxtBeneficiaryAddress IsNot Nothing Then TxtBeneficiaryAddress.Text = R("Beneficiary_Address").ToString
         If Own = 0 Then
@@ -516,7 +441,7 @@ Friend Class ClsRemitPay
 
 #Region "Record"
 
-    Private Sub ReadData()
+    Protected Overrides Sub ReadData()
         Dim DT As DataTable = Nothing
         If Val(TxtRecordNum.Text) > 0 And Val(TxtRecordNum.Text) <= Identities.Count Or ReadMoveId > 0 Then
             If ReadMoveId = 0 Then ReadMoveId = Identities(Val(TxtRecordNum.Text) - 1)
@@ -527,15 +452,7 @@ Friend Class ClsRemitPay
                                     "p.ID = " & ReadMoveId & " AND p.P_Kind = " & Kind, "")
         End If
         If DT Is Nothing OrElse DT.Rows.Count = 0 Then
-            MsgBox(getLanguage(178), vbExclamation + msgBoxAlignment(), getLanguage(161))
-            Dim LastId As Integer = Val(TxtRecordNum.Text)
-            TxtRecordNum.Text = Mid(LblRecordCount.Text, 2, Len(LblRecordCount.Text))
-            If Val(TxtRecordNum.Text) > 0 And Not Val(TxtRecordNum.Text) = LastId Then
-                ReadMoveId = 0
-                ReadData()
-            Else
-                BtnNew_Click(Nothing, Nothing)
-            End If
+            NotFound()
             Exit Sub
         End If
         Dim R As DataRow = DT.Rows(0)
@@ -550,11 +467,7 @@ Friend Class ClsRemitPay
         If BtnConfirm IsNot Nothing Then BtnConfirm.Tag = R("Confirm_Status")
         ShowRemit(R("Rem_ID"), R("Amount_Owed"))
         Dim Receiver As ComboBox = If(CmbReceiver, CmbBeneficiaryAlternative)
-        If Receiver IsNot Nothing Then
-            Receiver.DataSource = OneRow(R("Receiver_ID"), R("ReceiverName").ToString)
-            Receiver.DisplayMember = "value"
-            Receiver.ValueMember = "id"
-        End If
+        If Receiver IsNot Nothing Then OneRow(Receiver, R("Receiver_ID"), R("ReceiverName").ToString)
         For Each Box As KeyValuePair(Of TextBox, String) In {New KeyValuePair(Of TextBox, String)(TxtReceiverPhone, "Receiver_Phones"),
             New KeyValuePair(Of TextBox, String)(TxtReceiverAddress, "Receiver_Address"), New KeyValuePair(Of TextBox, String)(TxtRelationship, "RelationShip"),
             New KeyValuePair(Of TextBox, String)(TxtBeneficiaryPhone, "Beneficiary_Phones"), New KeyValuePair(Of TextBox, String)(TxtBeneficiaryAddress, "Beneficiary_Address")}
@@ -575,9 +488,7 @@ Friend Class ClsRemitPay
         CmbPayCurrency.SelectedValue = R("Paid_Currency_ID")
         Reading = False
         If CmbPayMethod Is Nothing Then
-            CmbPayAccount.DataSource = OneRow(R("Paid_Account_ID"), R("AccountName").ToString)
-            CmbPayAccount.DisplayMember = "value"
-            CmbPayAccount.ValueMember = "id"
+            OneRow(CmbPayAccount, R("Paid_Account_ID"), R("AccountName").ToString)
             CmbPayAccount_SelectedIndexChanged(CmbPayAccount, Nothing)
         Else
             CmbPayAccount.SelectedValue = R("Paid_Account_ID")
@@ -599,80 +510,11 @@ Friend Class ClsRemitPay
         DtpPayDate.Focus()
     End Sub
 
-    ' A list of the one row stored, for a box whose list is looked up by what is typed in it.
-    Private Shared Function OneRow(ByVal Id As Object, ByVal Text As String) As DataTable
-        Dim DT As New DataTable("Table")
-        DT.Columns.Add("id")
-        DT.Columns.Add("value")
-        If Not IsDBNull(Id) AndAlso Val(Id) > 0 Then DT.Rows.Add(Id, Text)
-        Return DT
-    End Function
-
     Friend Sub EnabledState()
-        Dim CurrentCount As Integer = Mid(LblRecordCount.Text, 2, Len(LblRecordCount.Text))
-        Dim Saved As Boolean = Not TxtRecordNum.Text = "+" AndAlso Val(TxtRecordNum.Text) <= CurrentCount
-        BtnBack.Enabled = Not TxtRecordNum.Text = "1" Or CurrentCount = 0
-        BtnFirst.Enabled = BtnBack.Enabled
-        BtnNext.Enabled = Not Val(TxtRecordNum.Text) = CurrentCount Or CurrentCount = 0
-        BtnLast.Enabled = BtnNext.Enabled
-        BtnPrint.Enabled = Saved
-        BtnDelete.Enabled = Saved And Not BtnLock.Tag
-        BtnLock.Enabled = Saved
-        ' A confirmed payment is not confirmed again.
-        If BtnConfirm IsNot Nothing Then BtnConfirm.Enabled = Saved And Not BtnConfirm.Tag
+        BtnPrint.Enabled = RecordState()
         For Each Btn As Button In {BtnPaidMovements, BtnNotice}
             If Btn IsNot Nothing Then Btn.Enabled = Val(LblRemitGeneralNo.Tag) > 0
         Next
-        BtnSave.Text = IIf(Saved, getLanguage(51), getLanguage(48))
-        BtnLock.Text = IIf(BtnLock.Tag, getLanguage(348), getLanguage(347))
-        Dim ToolTip As New ToolTip
-        ToolTip.RemoveAll()
-        ToolTip.SetToolTip(TxtRecordNum, BtnSave.Tag)
-    End Sub
-
-    Private Sub LblRecordCount_Resize(sender As Object, e As EventArgs) Handles LblRecordCount.Resize
-        If Frm.Visible Then
-            LblRecordCount.Left = BtnNext.Left - LblRecordCount.Width - 6
-            TxtRecordNum.Left = LblRecordCount.Left - TxtRecordNum.Width - 6
-            BtnBack.Left = TxtRecordNum.Left - BtnBack.Width - 6
-            BtnFirst.Left = BtnBack.Left - BtnFirst.Width - 6
-        End If
-    End Sub
-
-    Private Sub BtnBack_Click(sender As Object, e As EventArgs) Handles BtnBack.Click
-        If TxtRecordNum.Text = "+" Then
-            TxtRecordNum.Text = Mid(LblRecordCount.Text, 2, Len(LblRecordCount.Text))
-            ReadData()
-        ElseIf Val(TxtRecordNum.Text) > 1 Then
-            TxtRecordNum.Text = Val(TxtRecordNum.Text) - 1
-            ReadData()
-        End If
-    End Sub
-
-    Private Sub BtnFirst_Click(sender As Object, e As EventArgs) Handles BtnFirst.Click
-        If Val(Mid(LblRecordCount.Text, 2, Len(LblRecordCount.Text))) > 0 Then
-            TxtRecordNum.Text = 1
-            ReadData()
-        End If
-    End Sub
-
-    Private Sub BtnNext_Click(sender As Object, e As EventArgs) Handles BtnNext.Click
-        If Val(TxtRecordNum.Text) < Val(Mid(LblRecordCount.Text, 2, Len(LblRecordCount.Text))) Then
-            TxtRecordNum.Text = Val(TxtRecordNum.Text) + 1
-            ReadData()
-        End If
-    End Sub
-
-    Private Sub BtnLast_Click(sender As Object, e As EventArgs) Handles BtnLast.Click
-        If Val(Mid(LblRecordCount.Text, 2, Len(LblRecordCount.Text))) > 0 Then
-            TxtRecordNum.Text = Mid(LblRecordCount.Text, 2, Len(LblRecordCount.Text))
-            ReadData()
-        End If
-    End Sub
-
-    Private Sub TxtRecordNum_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxtRecordNum.KeyPress
-        filterNumberOnly(sender, e, False, "")
-        If Asc(e.KeyChar) = 13 AndAlso Val(TxtRecordNum.Text) > 0 Then ReadData()
     End Sub
 
     ''' <summary>
@@ -680,8 +522,7 @@ Friend Class ClsRemitPay
     ''' screen chooses it on its search tab).
     ''' </summary>
     Private Sub BtnNew_Click(sender As Object, e As EventArgs) Handles BtnNew.Click
-        WhereReadLock = IIf(Permission.GetPermissionScalar(currentLoginUserId, 2005, currentLoginBranchId), "", " AND Lock_Status = 0")
-        LblRecordCount.Text = "/" & getRecordCountTable("Tb_Rem_Paid", "ID", Identities, "Branch_ID = " & Val(currentLoginBranchId) & " AND P_Kind = " & Kind & WhereReadLock)
+        CountRecords("P_Kind")
         Reading = True
         BtnLock.Tag = False
         If BtnConfirm IsNot Nothing Then BtnConfirm.Tag = False
@@ -722,9 +563,7 @@ Friend Class ClsRemitPay
     End Sub
 
     Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles BtnSave.Click
-        If Not CheckActiveAndCountEntries() Then Exit Sub
-        If Not ClsOption.GetOptionScalar(OptionField.Allow_Change_Datime_Of_The_Payment_Entry) Then If Not dateTime = DtpPayDate.Value Then ClsDb.CheckLastTimeEntryOfDay(DtpPayDate.Value)
-        If Not Permission.GetPermissionExceedDateDaily(DtpPayDate.Value) Then Exit Sub
+        If Not DateAllowed() Then Exit Sub
         Dim Cheque As ClsCheckData = CheckData
         If Val(LblRemitGeneralNo.Tag) = 0 OrElse CmbReceiver IsNot Nothing AndAlso CmbReceiver.Text.Trim.Length = 0 Then
             MsgBox(getLanguage(955), vbExclamation + msgBoxAlignment(), getLanguage(161))
@@ -790,116 +629,30 @@ Friend Class ClsRemitPay
         P.Add(New SqlParameter("@UserId", Val(currentLoginUserId)))
         P.Add(New SqlParameter("@BranchId", Val(currentLoginBranchId)))
 
-        If Val(BtnSave.Tag) = 0 Then
-            If Not Permission.Insert Then
-                MsgBox(getLanguage(365), vbExclamation + msgBoxAlignment(), getLanguage(161)) : Exit Sub
-            End If
-            If MessageQuestionSave() = vbYes Then
-                P(0).Direction = ParameterDirection.Output
-                P.Insert(1, New SqlParameter("@P_Kind", Kind))
-                If executeProcedure("P_Tb_Rem_Paid_Ins", P.ToArray) Then
-                    MsgBox(getLanguage(170), vbInformation + msgBoxAlignment(), getLanguage(114))
-                    If Permission.Print AndAlso ClsOption.GetOptionScalar(OptionField.Print_Direct_After_Save) Then
-                        If Not ClsOption.GetOptionScalar(OptionField.Question_Message_If_Print_Direct) OrElse
-                           MsgBox(getLanguage(660), vbQuestion + vbYesNo + msgBoxAlignment(), getLanguage(162)) = vbYes Then Print(P(0).Value)
-                    End If
-                    BtnNew_Click(Nothing, Nothing)
-                Else
-                    MsgBox(getLanguage(172), vbExclamation + msgBoxAlignment(), getLanguage(161))
-                    DtpPayDate.Focus()
-                End If
-            End If
-        Else
-            If Not Permission.Edit Then
-                MsgBox(getLanguage(366), vbExclamation + msgBoxAlignment(), getLanguage(161)) : Exit Sub
-            End If
-            If MessageQuestionUpdate() = vbYes Then
-                P(0).Value = Val(BtnSave.Tag)
-                If executeProcedure("P_Tb_Rem_Paid_Upd", P.ToArray) Then
-                    MsgBox(getLanguage(170), vbInformation + msgBoxAlignment(), getLanguage(114))
-                Else
-                    MsgBox(getLanguage(174), vbExclamation + msgBoxAlignment(), getLanguage(161))
-                    DtpPayDate.Focus()
-                End If
-            End If
-        End If
-    End Sub
-
-    Private Sub BtnDelete_Click(sender As Object, e As EventArgs) Handles BtnDelete.Click
-        If Not Permission.Delete Then
-            MsgBox(getLanguage(367), vbExclamation + msgBoxAlignment(), getLanguage(161))
-        ElseIf MessageQuestionDelete() = vbYes Then
-            Dim Parameters(0) As SqlParameter
-            Parameters(0) = New SqlParameter("@Id", Val(BtnSave.Tag))
-            If executeProcedure("P_Tb_Rem_Paid_Del", Parameters) Then
-                MsgBox(getLanguage(170), vbInformation + msgBoxAlignment(), getLanguage(114))
-                BtnNew_Click(Nothing, Nothing)
-            Else
-                MsgBox(getLanguage(177), vbExclamation + msgBoxAlignment(), getLanguage(161))
-                DtpPayDate.Focus()
-            End If
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' Lock (and unlock) and confirm each set one state of the payment shown, kept in the Tag of
-    ''' its button.
-    ''' </summary>
-    Private Sub BtnState_Click(sender As Object, e As EventArgs) Handles BtnLock.Click, BtnConfirm.Click
-        If Not IIf(sender Is BtnLock, Permission.Edit, Permission.Other) Then
-            MsgBox(getLanguage(364), vbExclamation + msgBoxAlignment(), getLanguage(161)) : Exit Sub
-        End If
-        If MessageQuestionUpdate() <> vbYes Then Exit Sub
-        If executeUpdateFieldProcedure(Val(BtnSave.Tag), "Tb_Rem_Paid", IIf(sender Is BtnLock, "Lock_Status", "Confirm_Status"), Not CBool(sender.Tag)) Then
-            sender.Tag = Not CBool(sender.Tag)
-            MsgBox(getLanguage(170), vbInformation + msgBoxAlignment(), getLanguage(114))
-        Else
-            MsgBox(getLanguage(174), vbExclamation + msgBoxAlignment(), getLanguage(161))
-        End If
-        EnabledState()
+        SaveDocument(P, "@P_Kind")
     End Sub
 
     Private Sub BtnInformation_Click(sender As Object, e As EventArgs) Handles BtnInformation.Click
-        If Val(BtnSave.Tag) = 0 Then Exit Sub
-        Dim Information As New FrmMovementInformation
-        With Information
-            .TableName = "(SELECT p.ID, p.Paid_Date, p.Paid_No, p.Lock_Status, p.Confirm_Status, b.Branch_Name, u.Login_Name, e.ID AS Entry_ID, s.R_UID " &
-                         "FROM Tb_Rem_Paid p JOIN Tb_Rem_Storage s ON s.ID = p.Rem_ID JOIN Tb_Branches b ON b.ID = p.Branch_ID LEFT JOIN Tb_Users u ON u.ID = p.User_ID " &
-                         "LEFT JOIN Tb_AccEntry e ON e.KindEntry = p.P_Kind AND e.MoveID = p.ID) AS M"
-            .MovementId = Val(BtnSave.Tag)
-            .Fields.DateTime = "Paid_Date"
-            .Fields.No = "Paid_No"
-            .Fields.Branch = "Branch_Name"
-            .Fields.User = "Login_Name"
-            .Fields.Lock = "Lock_Status"
-            .Fields.Cancel = ""
-            .Fields.Confirm = IIf(BtnConfirm Is Nothing, "", "Confirm_Status")
-            .Fields.Entry_ID = "Entry_ID"
-            .AddExtraField(getLanguage(707), "R_UID")
-            .ShowDialog()
-        End With
+        ShowInformation("(SELECT p.*, s.R_UID FROM Tb_Rem_Paid p JOIN Tb_Rem_Storage s ON s.ID = p.Rem_ID) d", "Paid_Date", "Paid_No", "P_Kind")
     End Sub
 
-    Private Sub Frm_Activated(sender As Object, e As EventArgs) Handles Frm.Activated
-        normalFormWindowState()
+    Protected Overrides Sub PrintDocument(ByVal Id As Integer)
+        Print(Id)
     End Sub
 
-    ' A payment typed in and not saved is lost only when the user agrees.
-    Private Sub Frm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Frm.FormClosing
-        If Val(BtnSave.Tag) = 0 AndAlso Val(LblRemitGeneralNo.Tag) > 0 Then
-            If MsgBox(getLanguage(936), vbYesNo + vbQuestion + msgBoxAlignment(), getLanguage(162)) = vbNo Then
-                If e IsNot Nothing Then e.Cancel = True
-                Exit Sub
-            End If
-        End If
-        Frm.Dispose()
+    Protected Overrides Sub NewRecord()
+        BtnNew_Click(Nothing, Nothing)
     End Sub
 
-    Private Sub Frm_KeyDown(sender As Object, e As KeyEventArgs) Handles Frm.KeyDown
-        If e.KeyCode = Keys.Escape Then
-            If MessageQuestionCloseWindows() = vbYes Then Frm_FormClosing(Nothing, Nothing)
-        End If
-    End Sub
+    Protected Overrides Function Unsaved() As Boolean
+        Return Val(LblRemitGeneralNo.Tag) > 0
+    End Function
+
+    Protected Overrides ReadOnly Property DateBox As DateTimePicker
+        Get
+            Return DtpPayDate
+        End Get
+    End Property
 
 #End Region
 
