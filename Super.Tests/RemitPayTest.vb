@@ -29,13 +29,18 @@ Public Class RemitPayTest
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
             Assert.AreEqual(480, Owed(No))
 
-            ' The next payment of the remittance settles what is left.
+            ' The next payment of the remittance settles what is left, by a bank cheque.
             Said(Sub() Click(Frm, "BtnNew"), No)
             Assert.AreEqual(480, N(C(Frm, "TxtPayDeserve").Text))
             Assert.AreEqual(500, N(C(Frm, "LblRemitTotalPaid").Text))
             C(Frm, "CmbReceiver").Text = "Rami Salem"
+            CType(C(Frm, "CmbPayMethod"), ComboBox).SelectedIndex = 1
+            Dim Lnk As LinkLabel = C(Frm, "LnkCheck")
+            Said(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Lnk, {New LinkLabelLinkClickedEventArgs(Lnk.Links(0))}))
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
             Assert.AreEqual(0, Owed(No))
+            Assert.AreEqual("CH-1 480", Scalar("SELECT c.Check_No || ' ' || c.Check_Value FROM Tb_Checks_Info c JOIN Tb_Rem_Paid p ON p.ID = c.Move_ID " &
+                                               "JOIN Tb_Rem_Storage s ON s.ID = p.Rem_ID WHERE s.R_UID = " & No))
             Assert.AreEqual(0, Scalar("SELECT count(*) FROM Tb_AccEntry e JOIN Tb_Rem_Paid p ON e.KindEntry = 76 AND e.MoveID = p.ID " &
                                       "JOIN Tb_Rem_Storage s ON s.ID = p.Rem_ID WHERE s.R_UID = " & No & " AND " & Unbalanced("e.ID") & " <> 0"))
 
@@ -61,7 +66,7 @@ Public Class RemitPayTest
     End Sub
 
     <Test>
-    Public Sub WithoutReceiverOrBeyondWhatIsOwedNothingIsPaid()
+    Public Sub WithoutReceiverBeyondWhatIsOwedOrWithoutChequeNoNothingIsPaid()
         Dim No As Long = Send(300, 0, Main, 0)
         Using Frm As New FrmPaidRemit(0, New ClsPermission(currentLoginUserId, 6507, currentLoginBranchId))
             Said(Sub() Frm.Show(), No)
@@ -69,6 +74,9 @@ Public Class RemitPayTest
             C(Frm, "CmbReceiver").Text = "Lina Haddad"
             C(Frm, "TxtPayDeserve").Text = "301"
             StringAssert.Contains(getLanguage(371), Said(Sub() Click(Frm, "BtnSave")))
+            C(Frm, "TxtPayDeserve").Text = "300"
+            CType(C(Frm, "CmbPayMethod"), ComboBox).SelectedIndex = 1
+            StringAssert.Contains(getLanguage(357), Said(Sub() Click(Frm, "BtnSave")))
         End Using
         Assert.AreEqual(300, Owed(No))
     End Sub
@@ -181,7 +189,7 @@ Public Class RemitPayTest
         CType(C(Frm, Name), Button).PerformClick()
     End Sub
 
-    ' Runs Act as CompanyDatabase.Said does, choosing the remittance No in the search for a remittance to pay.
+    ' Runs Act as CompanyDatabase.Said does, choosing the remittance No in the search for a remittance to pay and giving a cheque its number.
     Private Function Said(ByVal Act As Action, Optional ByVal No As Long = 0) As String
         Dim Tmr As New Timer With {.Interval = 100}
         AddHandler Tmr.Tick, Sub()
@@ -189,6 +197,10 @@ Public Class RemitPayTest
                                      C(Search, "TxtSearchGeneralNo").Text = No
                                      Click(Search, "BtnPreview")
                                      Click(Search, "BtnOk")
+                                 Next
+                                 For Each Cheque As Form In Application.OpenForms.OfType(Of FrmCheckData).Where(Function(f) f.Visible).ToList
+                                     C(Cheque, "TxtCheckNo").Text = "CH-1"
+                                     Click(Cheque, "BtnOk")
                                  Next
                              End Sub
         Tmr.Start()

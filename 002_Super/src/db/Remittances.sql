@@ -56,37 +56,48 @@ BEGIN
     RETURNING ID INTO i;
   RETURN i;
 END$$;
--- Writes the cheque of remittance p_id and posts its entry: the receipt account is debited and the
--- sending account credited with their nets, the commission of the remittance and the commissions
--- taken are credited to the first account of role 14, those paid by us debited to role 15; what
--- the prices leave over, in the main currency, goes to the cutting account (role 13).
-CREATE OR REPLACE PROCEDURE dbo.P_Tb_Rem_Storage_Post(p_id int, check_no text, check_date timestamp, maturity_date timestamp, bank_name text,
-  bank_branch_name text, bank_address text, beneficiary_name text) LANGUAGE plpgsql AS $$
-DECLARE r Tb_Rem_Storage; e int; main int; diff numeric;
+-- Posts the entry of remittance document p_id of kind p_kind: first its cheque (when p_cheque, of
+-- the value p_value), then its lines (account, currency, debit less credit; nil ones left out) at
+-- the break-even prices of the branch, and what the prices leave over, in the main currency, to
+-- the cutting account (role 13).
+CREATE OR REPLACE PROCEDURE dbo.P_Rem_Post(p_kind int, p_id int, p_date timestamp, p_branch int, p_user int, p_note text, p_cheque boolean,
+  p_value numeric, check_no text, check_date timestamp, maturity_date timestamp, bank_name text, bank_branch_name text, bank_address text,
+  beneficiary_name text, p_accounts int[], p_currencies int[], p_amounts numeric[]) LANGUAGE plpgsql AS $$
+DECLARE e int; main int := F_Main_Currency(p_branch); diff numeric;
 BEGIN
-  SELECT * INTO r FROM Tb_Rem_Storage WHERE ID = p_id;
-  main := F_Main_Currency(r.Branch_ID);
   DELETE FROM Tb_Checks_Info WHERE Move_ID = p_id;
-  IF r.Type_Move = 1 AND r.Bank_Type = 1 THEN
+  IF p_cheque THEN
     INSERT INTO Tb_Checks_Info (Move_ID, Check_No, Check_Value, Check_Date, Maturity_Date, Bank_Name, Bank_Branch_Name, Bank_Address, Beneficiary_Name)
-      VALUES (p_id, check_no, r.Net_Amount_In, check_date, maturity_date, bank_name, bank_branch_name, bank_address, beneficiary_name);
+      VALUES (p_id, check_no, p_value, check_date, maturity_date, bank_name, bank_branch_name, bank_address, beneficiary_name);
   END IF;
-  e := F_AccEntry_New(r.R_Kind, p_id, r.R_Date, r.Branch_ID, r.User_ID, r.Notes);
+  e := F_AccEntry_New(p_kind, p_id, p_date, p_branch, p_user, p_note);
   INSERT INTO Tb_AccEntry_Det (Entry_ID, Account_ID, Currency_ID, Debit, Credit, ExchangePrice, Notes)
     SELECT e, l.a, l.c, greatest(l.v, 0), greatest(-l.v, 0),
-      COALESCE((SELECT x.Price FROM F_Get_Exchange_Rate(l.c, main, 2, NULL, r.Branch_ID, 0, r.User_ID) x), 1), r.Notes
-    FROM (SELECT (SELECT Commision_Type FROM Tb_CommissionsDefined WHERE ID = r.Comm_ID_In) AS i,
-        (SELECT Commision_Type FROM Tb_CommissionsDefined WHERE ID = r.Comm_ID_Out) AS o) t
-      CROSS JOIN LATERAL (VALUES (r.Account_ID_IN, r.Currency_ID_IN, r.Net_Amount_In), (r.Account_ID_Out, r.Currency_ID_Out, -r.Net_Amount_Out),
-        (F_Rem_RoleAccount(14), r.R_Currency_ID, -r.R_Commission_V),
-        (F_Rem_RoleAccount(CASE t.i WHEN 0 THEN 14 ELSE 15 END), r.Comm_Currency_ID_In, CASE t.i WHEN 0 THEN -1 ELSE 1 END * r.Commission_OF_Amount),
-        (F_Rem_RoleAccount(CASE t.o WHEN 0 THEN 14 ELSE 15 END), r.Comm_Currency_ID_Out, CASE t.o WHEN 0 THEN -1 ELSE 1 END * r.Commission_OF_Amount_Out)) l(a, c, v)
-    WHERE l.v <> 0;
+      COALESCE((SELECT x.Price FROM F_Get_Exchange_Rate(l.c, main, 2, NULL, p_branch, 0, p_user) x), 1), p_note
+    FROM unnest(p_accounts, p_currencies, p_amounts) l(a, c, v) WHERE l.v <> 0;
   SELECT round(sum(ExchangeValue), 4) INTO diff FROM Tb_AccEntry_Det WHERE Entry_ID = e;
   IF diff <> 0 THEN
     INSERT INTO Tb_AccEntry_Det (Entry_ID, Account_ID, Currency_ID, Debit, Credit, ExchangePrice, Notes)
-      VALUES (e, F_Rem_RoleAccount(13), main, greatest(-diff, 0), greatest(diff, 0), 1, r.Notes);
+      VALUES (e, F_Rem_RoleAccount(13), main, greatest(-diff, 0), greatest(diff, 0), 1, p_note);
   END IF;
+END$$;
+-- Posts remittance p_id: the receipt account is debited and the sending account credited with their
+-- nets, the commission of the remittance and the commissions taken are credited to the first
+-- account of role 14, those paid by us debited to role 15.
+CREATE OR REPLACE PROCEDURE dbo.P_Tb_Rem_Storage_Post(p_id int, check_no text, check_date timestamp, maturity_date timestamp, bank_name text,
+  bank_branch_name text, bank_address text, beneficiary_name text) LANGUAGE plpgsql AS $$
+DECLARE r Tb_Rem_Storage; i int; o int;
+BEGIN
+  SELECT * INTO r FROM Tb_Rem_Storage WHERE ID = p_id;
+  i := (SELECT Commision_Type FROM Tb_CommissionsDefined WHERE ID = r.Comm_ID_In);
+  o := (SELECT Commision_Type FROM Tb_CommissionsDefined WHERE ID = r.Comm_ID_Out);
+  CALL P_Rem_Post(r.R_Kind, p_id, r.R_Date, r.Branch_ID, r.User_ID, r.Notes, r.Type_Move = 1 AND r.Bank_Type = 1, r.Net_Amount_In, check_no,
+    check_date, maturity_date, bank_name, bank_branch_name, bank_address, beneficiary_name,
+    ARRAY[r.Account_ID_IN, r.Account_ID_Out, F_Rem_RoleAccount(14), F_Rem_RoleAccount(CASE i WHEN 0 THEN 14 ELSE 15 END),
+      F_Rem_RoleAccount(CASE o WHEN 0 THEN 14 ELSE 15 END)],
+    ARRAY[r.Currency_ID_IN, r.Currency_ID_Out, r.R_Currency_ID, r.Comm_Currency_ID_In, r.Comm_Currency_ID_Out],
+    ARRAY[r.Net_Amount_In, -r.Net_Amount_Out, -r.R_Commission_V, CASE i WHEN 0 THEN -1 ELSE 1 END * r.Commission_OF_Amount,
+      CASE o WHEN 0 THEN -1 ELSE 1 END * r.Commission_OF_Amount_Out]);
 END$$;
 CREATE OR REPLACE PROCEDURE dbo.P_Tb_Rem_Storage_Upd(id int DEFAULT NULL, r_date timestamp DEFAULT NULL, r_method int DEFAULT NULL,
   delivery_option int DEFAULT NULL, optinminute int DEFAULT NULL, r_currency_id int DEFAULT NULL, r_amount numeric DEFAULT NULL,

@@ -21,37 +21,24 @@ CREATE TABLE dbo.Tb_Rem_Paid (ID int PRIMARY KEY DEFAULT nextval('Seq_Move'), P_
   Confirm_Status boolean NOT NULL DEFAULT false);
 CREATE INDEX ON dbo.Tb_Rem_Paid (Rem_ID);
 
--- Writes the cheque of payment p_id and posts its entry; refused when the remittance is cancelled
--- or its payments come to more than it owes.
+-- Posts payment p_id (see P_Rem_Post); refused when the remittance is cancelled or its payments come
+-- to more than it owes.
 CREATE OR REPLACE PROCEDURE dbo.P_Tb_Rem_Paid_Post(p_id int, check_no text, check_date timestamp, maturity_date timestamp, bank_name text,
   bank_branch_name text, bank_address text, beneficiary_name text) LANGUAGE plpgsql AS $$
-DECLARE p Tb_Rem_Paid; r Tb_Rem_Storage; e int; main int; t int; diff numeric;
+DECLARE p Tb_Rem_Paid; r Tb_Rem_Storage; t int;
 BEGIN
   SELECT * INTO p FROM Tb_Rem_Paid WHERE ID = p_id;
   SELECT * INTO r FROM Tb_Rem_Storage WHERE ID = p.Rem_ID;
   IF r.Cancel_Status OR p.Amount_Owed <= 0 OR (SELECT sum(Amount_Owed) FROM Tb_Rem_Paid WHERE Rem_ID = r.ID) > r.R_Amount - r.R_Commission_V THEN
     RAISE EXCEPTION 'remittance % owes less than its payments', r.R_UID;
   END IF;
-  main := F_Main_Currency(p.Branch_ID);
   t := (SELECT Commision_Type FROM Tb_CommissionsDefined WHERE ID = p.Comm_ID);
-  DELETE FROM Tb_Checks_Info WHERE Move_ID = p_id;
-  IF p.Type_Move = 1 AND p.Bank_Type = 1 THEN
-    INSERT INTO Tb_Checks_Info (Move_ID, Check_No, Check_Value, Check_Date, Maturity_Date, Bank_Name, Bank_Branch_Name, Bank_Address, Beneficiary_Name)
-      VALUES (p_id, check_no, p.Total_Paid_Amount, check_date, maturity_date, bank_name, bank_branch_name, bank_address, beneficiary_name);
-  END IF;
-  e := F_AccEntry_New(p.P_Kind, p_id, p.Paid_Date, p.Branch_ID, p.User_ID, p.Notes);
-  INSERT INTO Tb_AccEntry_Det (Entry_ID, Account_ID, Currency_ID, Debit, Credit, ExchangePrice, Notes)
-    SELECT e, l.a, l.c, greatest(l.v, 0), greatest(-l.v, 0),
-      COALESCE((SELECT x.Price FROM F_Get_Exchange_Rate(l.c, main, 2, NULL, p.Branch_ID, 0, p.User_ID) x), 1), p.Notes
-    FROM (VALUES (r.Account_ID_Out, r.Currency_ID_Out, r.Net_Amount_Out * p.Amount_Owed / (r.R_Amount - r.R_Commission_V)),
-      (p.Paid_Account_ID, p.Paid_Currency_ID, -p.Total_Paid_Amount),
-      (F_Rem_RoleAccount(CASE t WHEN 1 THEN 15 ELSE 14 END), p.Paid_Currency_ID, CASE t WHEN 1 THEN 1 ELSE -1 END * p.Commission_Of_Amount_out)) l(a, c, v)
-    WHERE l.v <> 0;
-  SELECT round(sum(ExchangeValue), 4) INTO diff FROM Tb_AccEntry_Det WHERE Entry_ID = e;
-  IF diff <> 0 THEN
-    INSERT INTO Tb_AccEntry_Det (Entry_ID, Account_ID, Currency_ID, Debit, Credit, ExchangePrice, Notes)
-      VALUES (e, F_Rem_RoleAccount(13), main, greatest(-diff, 0), greatest(diff, 0), 1, p.Notes);
-  END IF;
+  CALL P_Rem_Post(p.P_Kind, p_id, p.Paid_Date, p.Branch_ID, p.User_ID, p.Notes, p.Type_Move = 1 AND p.Bank_Type = 1, p.Total_Paid_Amount, check_no,
+    check_date, maturity_date, bank_name, bank_branch_name, bank_address, beneficiary_name,
+    ARRAY[r.Account_ID_Out, p.Paid_Account_ID, F_Rem_RoleAccount(CASE t WHEN 0 THEN 14 ELSE 15 END)],
+    ARRAY[r.Currency_ID_Out, p.Paid_Currency_ID, p.Paid_Currency_ID],
+    ARRAY[r.Net_Amount_Out * p.Amount_Owed / (r.R_Amount - r.R_Commission_V), -p.Total_Paid_Amount,
+      CASE t WHEN 0 THEN -1 ELSE 1 END * p.Commission_Of_Amount_out]);
 END$$;
 CREATE OR REPLACE PROCEDURE dbo.P_Tb_Rem_Paid_Upd(id int DEFAULT NULL, paid_date timestamp DEFAULT NULL, rem_id int DEFAULT NULL,
   receiver_id int DEFAULT NULL, receiver_name text DEFAULT NULL, receiver_phones text DEFAULT NULL, receiver_address text DEFAULT NULL,
