@@ -48,15 +48,15 @@ Friend Class ClsRemitPay
         Reading = False
     End Sub
 
-    ''' <summary>
-    ''' Fills the lists the screen has not filled, starts a new payment and, when the screen was
-    ''' opened for one, reads it.
-    ''' </summary>
     Protected Overrides Function ScreenName(ByVal Name As String) As String
         If Kind <> 78 Then Return Name
         Return IIf(Name Like "*PayComm*", "", Name.Replace("Pay", "Red"))
     End Function
 
+    ''' <summary>
+    ''' Fills the lists the screen has not filled, starts a new payment and, when the screen was
+    ''' opened for one, reads it.
+    ''' </summary>
     Public Sub Start()
         Frm.Icon = FrmMain.Icon
         BtnNew.Text = getLanguage(49)
