@@ -35,19 +35,18 @@ Public Class CarsGoldTest
     <Test>
     Public Sub CarsListShowsTheTreeAndDeletesACarWithoutCards()
         Dim Lone As Integer = Id("INSERT INTO Tb_Car (CarNo, CarName, CarParent, CarLevel) VALUES ('T3', 'Yaris', " & Group & ", 2) RETURNING Id")
-        Using Frm As New FrmCarsChart, Msg As New Answers
+        Using Frm As New FrmCarsChart
             Frm.Show()
             Dim Tree As TreeView = Frm.TreCars
             Dim Node As TreeNode = Tree.Nodes.Find(Group.ToString, False)(0)
             Assert.AreEqual({"T1 Corolla", "T2 Camry", "T3 Yaris"}, Node.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
             Tree.SelectedNode = Node.Nodes.Find(Lone.ToString, False)(0)
-            Frm.BtnDelete.PerformClick()
+            Said(Frm.BtnDelete)
             Assert.AreEqual(2, Node.Nodes.Count)
             Assert.AreEqual(0, Count("Tb_Car", "Id = " & Lone))
             ' A car with cards stays.
             Tree.SelectedNode = Node.Nodes.Find(Car.ToString, False)(0)
-            Frm.BtnDelete.PerformClick()
-            Assert.AreEqual(getLanguage(177), Msg.Texts.Last)
+            StringAssert.Contains(getLanguage(177), Said(Frm.BtnDelete))
             Assert.AreEqual(2, Node.Nodes.Count)
         End Using
     End Sub
@@ -64,21 +63,19 @@ Public Class CarsGoldTest
             Assert.AreEqual(20000, CDec(Grid("ColPurchasePrice", 0).Value))
         End Using
         ' The only card of the sold car is out of stock.
-        Using Frm As New FrmCardSearch, Msg As New Answers
+        Using Frm As New FrmCardSearch
             Frm.CurrencyId = 1 : Frm.CarId = CarSold : Frm.GalleryIds = New List(Of Long) From {Gallery}
-            Frm.Show()
-            Assert.AreEqual(getLanguage(1001), Msg.Texts.Last)
+            StringAssert.Contains(getLanguage(1001), CompanyDatabase.Said(AddressOf Frm.Show))
         End Using
     End Sub
 
     <Test>
     Public Sub CarExpenseVoucherSavesBrowsesAndDeletes()
-        Using Frm As New FrmCarsExpense(0, New ClsPermission(currentLoginUserId, 7206, currentLoginBranchId)), Msg As New Answers
+        Using Frm As New FrmCarsExpense(0, New ClsPermission(currentLoginUserId, 7206, currentLoginBranchId))
             Frm.Show()
             AddExpense(Frm, Type1, Card1, 150)
             AddExpense(Frm, Type2, Card2, 50)
-            Frm.BtnSave.PerformClick()
-            Assert.AreEqual(getLanguage(170), Msg.Texts.Last)
+            StringAssert.Contains(getLanguage(170), Said(Frm.BtnSave))
             Dim Voucher As Integer = Val(ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Car_Expense").Rows(0)(0))
             Assert.AreEqual(2, Count("Tb_Car_Expense_Det", "ExpenseId = " & Voucher))
             Assert.AreEqual("200|200", ClsDb.ExecuteQueryResultTable("SELECT sum(Debit) || '|' || sum(Credit) FROM Tb_AccEntry_Det d JOIN Tb_AccEntry e ON e.ID = d.Entry_ID WHERE e.KindEntry = 203 AND e.MoveID = " & Voucher).Rows(0)(0))
@@ -89,7 +86,7 @@ Public Class CarsGoldTest
             Assert.AreEqual(200, getNumber(Frm.TxtTotal.Text))
             Assert.AreEqual(CStr(Card2), CStr(Grid("ColProperties", 1).Tag))
 
-            Frm.BtnDelete.PerformClick()
+            Said(Frm.BtnDelete)
             Assert.AreEqual(0, Count("Tb_Car_Expense", "Id = " & Voucher))
             Assert.AreEqual(0, Count("Tb_AccEntry", "KindEntry = 203 AND MoveID = " & Voucher))
         End Using
@@ -97,15 +94,13 @@ Public Class CarsGoldTest
 
     <Test>
     Public Sub CarExpenseVoucherWithoutLineOrOnARefusedDateIsNotSaved()
-        Using Frm As New FrmCarsExpense(0, New ClsPermission(currentLoginUserId, 7206, currentLoginBranchId)), Msg As New Answers
+        Using Frm As New FrmCarsExpense(0, New ClsPermission(currentLoginUserId, 7206, currentLoginBranchId))
             Frm.Show()
             Dim Before As Integer = Count("Tb_Car_Expense", "true")
-            Frm.BtnSave.PerformClick()
-            Assert.AreEqual(getLanguage(192), Msg.Texts.Last)
+            StringAssert.Contains(getLanguage(192), Said(Frm.BtnSave))
             AddExpense(Frm, Type1, Card1, 10)
             Frm.DtpDate.Value = Date.Today.AddDays(2)
-            Frm.BtnSave.PerformClick()
-            Assert.AreEqual(getLanguage(372), Msg.Texts.Last)
+            StringAssert.Contains(getLanguage(372), Said(Frm.BtnSave))
             Assert.AreEqual(Before, Count("Tb_Car_Expense", "true"))
         End Using
     End Sub
@@ -143,57 +138,47 @@ Public Class CarsGoldTest
     <Test>
     Public Sub GoldListShowsTheTreeAndDeletesAnItem()
         Dim Spare As Integer = Id("INSERT INTO Tb_Gold (No, Name, Parent, Level) SELECT 'G213', 'Bracelet', Parent, 3 FROM Tb_Gold WHERE Id = " & Ring & " RETURNING Id")
-        Using Frm As New FrmGoldChart, Msg As New Answers
+        Using Frm As New FrmGoldChart
             Frm.Show()
             Dim Tree As TreeView = Frm.TreItems
             Dim Node As TreeNode = Tree.Nodes.Find(Spare.ToString, True)(0)
             Assert.AreEqual(2, Node.Level)
             Assert.AreEqual({"G211 Ring", "G212 Chain", "G213 Bracelet"}, Node.Parent.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
             Tree.SelectedNode = Node
-            Frm.BtnDelete.PerformClick()
+            Said(Frm.BtnDelete)
             Assert.AreEqual(0, Count("Tb_Gold", "Id = " & Spare))
             Assert.AreEqual(0, Tree.Nodes.Find(Spare.ToString, True).Length)
         End Using
     End Sub
 
+    ' Saving, reading back and printing are InvoicesTest's; here the entry, the accounts left empty,
+    ' the refused date and the delete.
     <Test>
-    Public Sub GoldInvoiceWithAPurchaseAndASaleSavesReadsBackPrintsAndDeletes()
-        Using Frm As New FrmGoldInvoice(0, 221, New ClsPermission(currentLoginUserId, 7403, currentLoginBranchId)), Msg As New Answers
+    Public Sub GoldInvoiceWithAPurchaseAndASalePostsItsEntryAndDeletes()
+        Using Frm As New FrmGoldInvoice(0, 221, New ClsPermission(currentLoginUserId, 7403, currentLoginBranchId))
             Frm.Show()
             AddGold(Frm, 0, Ring, 20, 50)
             AddGold(Frm, 1, Chain, 10, 60)
-            Frm.BtnSave.PerformClick()
-            Assert.AreEqual(getLanguage(170), Msg.Texts.Last)
+            StringAssert.Contains(getLanguage(170), Said(Frm.BtnSave))
             Dim Invoice As Integer = Val(ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Gold_Invoice").Rows(0)(0))
             Assert.AreEqual("1000|600|400", ClsDb.ExecuteQueryResultTable("SELECT PurchaseNet::int || '|' || SaleNet::int || '|' || Net::int FROM Tb_Gold_Invoice WHERE Id = " & Invoice).Rows(0)(0))
             Assert.AreEqual(1, Count("Tb_Gold_Invoice", "Id = " & Invoice & " AND PurchaseAddedAccountId IS NULL AND SaleAddedAccountId IS NULL"))
             Assert.AreEqual("1000|1000", ClsDb.ExecuteQueryResultTable("SELECT sum(Debit)::int || '|' || sum(Credit)::int FROM Tb_AccEntry_Det d JOIN Tb_AccEntry e ON e.ID = d.Entry_ID WHERE e.KindEntry = 221 AND e.MoveID = " & Invoice).Rows(0)(0))
 
             Frm.BtnLast.PerformClick()
-            Dim Grid As DataGridView = Frm.DgvDetails
-            Assert.AreEqual({"G211 Ring", "G212 Chain"}, Grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("ColMaterial").Value).ToArray)
-            Assert.AreEqual(400, getNumber(Frm.TxtNet.Text))
-
-            Frm.BtnPrint.PerformClick()
-            Dim Viewer As FrmPrintViewer = Application.OpenForms.OfType(Of FrmPrintViewer).Last
-            Assert.AreEqual(2, CType(Viewer.RptViewer.LocalReport.DataSources(0).Value, DataTable).Rows.Count)
-            Viewer.Dispose()
-
             Frm.DtpDate.Value = Date.Today.AddDays(2)
-            Frm.BtnSave.PerformClick()
-            Assert.AreEqual(getLanguage(372), Msg.Texts.Last)
-
-            Frm.BtnDelete.PerformClick()
+            StringAssert.Contains(getLanguage(372), Said(Frm.BtnSave))
+            Said(Frm.BtnDelete)
             Assert.AreEqual(0, Count("Tb_Gold_Invoice", "Id = " & Invoice))
             Assert.AreEqual(0, Count("Tb_AccEntry", "KindEntry = 221 AND MoveID = " & Invoice))
         End Using
     End Sub
 
     Private Function SaveExpense(ByVal Card As Integer, ByVal Amount As Double) As Integer
-        Using Frm As New FrmCarsExpense(0, New ClsPermission(currentLoginUserId, 7206, currentLoginBranchId)), Msg As New Answers
+        Using Frm As New FrmCarsExpense(0, New ClsPermission(currentLoginUserId, 7206, currentLoginBranchId))
             Frm.Show()
             AddExpense(Frm, Type1, Card, Amount)
-            Frm.BtnSave.PerformClick()
+            Said(Frm.BtnSave)
         End Using
         Return Val(ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Car_Expense").Rows(0)(0))
     End Function
@@ -225,6 +210,11 @@ Public Class CarsGoldTest
         Grid.EndEdit()
     End Sub
 
+    ' Clicks the button, answering the message boxes it shows; their texts.
+    Private Shared Function Said(ByVal Btn As Button) As String
+        Return CompanyDatabase.Said(AddressOf Btn.PerformClick)
+    End Function
+
     Private Shared Function Id(ByVal Sql As String) As Integer
         Return ClsDb.ExecuteQueryResultTable(Sql).Rows(0)(0)
     End Function
@@ -233,23 +223,4 @@ Public Class CarsGoldTest
         Return Val(ClsDb.GetDataTable(Table, "COUNT(*)", Where).Rows(0)(0))
     End Function
 
-    ''' <summary>
-    ''' Answers every message box the screen shows while it lives (Yes or OK) and keeps its text.
-    ''' </summary>
-    Private Class Answers
-        Implements IDisposable
-        Public ReadOnly Texts As New List(Of String)
-        Private WithEvents Tmr As New Timer With {.Interval = 20, .Enabled = True}
-
-        Private Sub Tmr_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Tmr.Tick
-            For Each Box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToArray
-                Texts.Add(Box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box))
-                Box.DialogResult = DialogResult.Yes
-            Next
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Tmr.Dispose()
-        End Sub
-    End Class
 End Class
