@@ -1,23 +1,21 @@
+Imports System.IO
+Imports System.Reflection
 Imports System.Windows.Forms
-Imports System.Linq
-Imports Microsoft.SqlServer.Management.Common
-Imports Microsoft.SqlServer.Management.Smo
 
 ''' <summary>
-''' The company database the tests share, made once per run as a user makes one.
-''' TestCompany.Open(): on its first call drops a leftover "supertest" database, creates it through
-'''   FrmCreateFile's fields and ClsCreateFile.CreateFileDb (as FrmCreateFile.BtnCreate does) and logs
-'''   in to it through FrmLogin as its administrator (AdminName, AdminPassword); every call points
-'''   ClsDb.ConnectionData at it as FrmOpenFile.OpenFile does and sets currentLoginUserId,
-'''   currentLoginBranchId and currentLoginUserName.
+''' The company database of the tests, made once per run as a user makes one (File > Create file:
+''' FrmCreateFile, ClsCreateFile.CreateFileDb), logged in through FrmLogin as its administrator in its
+''' first branch, and dropped at the end.
+''' TestCompany.Open(): points ClsDb.ConnectionData at it again as FrmOpenFile.OpenFile does, with the
+'''   administrator logged in (currentLoginUserId, currentLoginBranchId, currentLoginUserName).
+''' TestCompany.Said(Act): runs Act, closing each message box it shows; returns their texts, each
+'''   followed by "|".
+''' TestCompany.LogIn(UserName, Password): logs in through FrmLogin; returns what it said.
 ''' TestCompany.Forms: the program's default form instances (My.Forms), as its code uses them.
-''' TestCompany.ShowDialog(Frm, Edit, ButtonName): shows Frm modally, runs Edit, clicks the button,
-'''   closes the message boxes that come up and then Frm; returns the messages.
 ''' </summary>
+<SetUpFixture>
 Public Class TestCompany
-    Public Const Name As String = "supertest"
-    Public Const AdminName As String = "admin"
-    Public Const AdminPassword As String = "secret"
+    Private Shared ReadOnly Name As String = "supertest_" & Process.GetCurrentProcess.Id
     Private Shared UserId, BranchId As Integer
 
     Friend Shared ReadOnly Property Forms As Super.My.MyProject.MyForms
@@ -26,61 +24,67 @@ Public Class TestCompany
         End Get
     End Property
 
+    <OneTimeSetUp>
+    Public Sub Create()
+        Dim Frm As FrmCreateFile = Forms.FrmCreateFile
+        Frm.Show()
+        Frm.TxtFileName.Text = Name
+        Frm.TxtFilePath.Text = Path.GetTempPath
+        Frm.TxtBranch.Text = "Main"
+        Frm.TxtBranchLatin.Text = "Main"
+        Frm.TxtUserName.Text = "admin"
+        Frm.TxtUserPassword.Text = "admin"
+        StringAssert.Contains(getLanguage(170), Said(AddressOf Frm.BtnCreate.PerformClick))
+        Assert.IsEmpty(LogIn("admin", "admin"))
+        UserId = currentLoginUserId
+        BranchId = currentLoginBranchId
+    End Sub
+
     Public Shared Sub Open()
-        If UserId = 0 Then
-            ClsDb.ConnectionData = New ClsConnectionData With {.Database = "master", .ServerName = ".", .AuthentictionWindows = True}
-            Call New Server(New ServerConnection(ClsDb.Connect)).KillAllProcesses(Name)
-            ClsDb.ExecuteNonQuery("DROP DATABASE IF EXISTS " & Name)
-            ClsDb.ExecuteNonQuery("CREATE DATABASE [" & Name & "]")
-            Forms.FrmCreateFile.TxtBranch.Text = "Main"
-            Forms.FrmCreateFile.TxtBranchLatin.Text = "Main"
-            Forms.FrmCreateFile.TxtUserName.Text = AdminName
-            Forms.FrmCreateFile.TxtUserPassword.Text = AdminPassword
-            If Not ClsCreateFile.CreateFileDb(Name) Then
-                Throw New Exception("Create file failed: " & String.Join(", ", From Item As ListViewItem In Forms.FrmCreateFile.LstFiles.Items Where Item.ForeColor <> Drawing.Color.Green Select Item.Text))
-            End If
-            Forms.FrmCreateFile.Dispose()
-        End If
         ClsDb.ConnectionData = New ClsConnectionData With {.Database = Name, .ServerName = ".", .AuthentictionWindows = True}
         currentServer = "."
         currentDatabase = Name
         currentDatabaseStatus = 1
         ClsDb.Connect()
-        If UserId = 0 Then
-            ShowDialog(Forms.FrmLogin, Sub()
-                                     Forms.FrmLogin.TxtLoginName.Text = AdminName
-                                     Forms.FrmLogin.TxtLoginPassword.Text = AdminPassword
-                                 End Sub, "BtnLogin")
-            UserId = currentLoginUserId
-            BranchId = currentLoginBranchId
-        End If
         currentLoginUserId = UserId
         currentLoginBranchId = BranchId
-        currentLoginUserName = AdminName
+        currentLoginUserName = "admin"
     End Sub
 
-    Public Shared Function ShowDialog(ByVal Frm As Form, ByVal Edit As Action, ByVal ButtonName As String) As List(Of String)
-        Dim Messages As New List(Of String)
-        Dim Clicked As Boolean
-        Dim Tmr As New Timer With {.Interval = 50}
+    <OneTimeTearDown>
+    Public Sub Drop()
+        ClsDb.ConnectionData.Database = "master"
+        ClsDb.ExecuteNonQuery("DROP DATABASE " & Name & " WITH (FORCE)")
+        Dim Spr As String = Path.Combine(Path.GetTempPath, Name & ".spr")
+        File.Delete(Spr)
+        Dim Recent As String = Path.Combine(Application.StartupPath, "Recent.txt")
+        File.WriteAllLines(Recent, File.ReadAllLines(Recent).Where(Function(Line) Line <> Spr))
+    End Sub
+
+    Public Shared Function LogIn(ByVal UserName As String, ByVal Password As String) As String
+        Dim Frm As FrmLogin = Forms.FrmLogin
+        Frm.Show()
+        Frm.TxtLoginName.Text = UserName
+        Frm.TxtLoginPassword.Text = Password
+        LogIn = Said(AddressOf Frm.BtnLogin.PerformClick)
+        If Not Frm.IsDisposed Then Frm.Dispose()
+    End Function
+
+    Public Shared Function Said(ByVal Act As Action) As String
+        Dim Texts As String = ""
+        Dim Tmr As New Timer With {.Interval = 100}
         AddHandler Tmr.Tick, Sub()
-                                 Dim Box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "MessageBoxForm")
-                                 If Box IsNot Nothing Then
-                                     ' Mono's message box keeps its text in this field.
-                                     Messages.Add(Box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box))
+                                 For Each Box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToList
+                                     ' Mono's message box holds its text in a string field.
+                                     For Each Field As FieldInfo In Box.GetType.GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String))
+                                         Texts &= Field.GetValue(Box) & "|"
+                                     Next
                                      Box.Close()
-                                 ElseIf Not Clicked Then
-                                     Clicked = True
-                                     Edit()
-                                     ' Clicked from the message loop, so that the timer goes on ticking while a message shows.
-                                     Frm.BeginInvoke(New Action(AddressOf CType(Frm.Controls(ButtonName), Button).PerformClick))
-                                 ElseIf Frm.Visible Then
-                                     Frm.Close()
-                                 End If
+                                 Next
                              End Sub
         Tmr.Start()
-        Frm.ShowDialog()
-        Tmr.Dispose()
-        Return Messages
+        Act()
+        Tmr.Stop()
+        Return Texts
     End Function
 End Class

@@ -106,7 +106,7 @@ Partial Public Class FrmMain
                     TopItem = TopItem.OwnerItem
                 End While
                 If Not TopItem.Available Then Continue For
-                Dim Btn As New ToolStripButton(Item.Text.Replace(".", "").Trim, Item.Image, Sub() Item.PerformClick())
+                Dim Btn As New ToolStripButton((Item.Text & "").Replace(".", "").Trim, Item.Image, Sub() Item.PerformClick())
                 Btn.TextImageRelation = TextImageRelation.ImageAboveText
                 Bar.Items.Add(Btn)
             End If
