@@ -3,36 +3,19 @@ Imports System.Reflection
 Imports System.Windows.Forms
 
 ''' <summary>
-''' The company database of the tests: made through FrmCreateFile as File > Create file makes one,
-''' logged in as its first user in its first branch, and dropped at the end.
+''' Opens the company database of the tests (TestCompany) before any test runs.
 ''' </summary>
 <SetUpFixture>
 Public Class CompanyDatabase
-    Private ReadOnly Name As String = "super_test_" & Process.GetCurrentProcess.Id
-
     <OneTimeSetUp>
-    Public Sub Create()
-        Dim MyForms As Object = GetType(FrmCreateFile).Assembly.GetType("Super.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
-        Dim Frm As Form = MyForms.GetType.GetProperty("FrmCreateFile").GetValue(MyForms)
-        Frm.Show()
-        Dim Fields As New Dictionary(Of String, String) From {{"TxtFileName", Name}, {"TxtFilePath", Path.GetTempPath}, {"TxtBranch", "Main"},
-                                                             {"TxtBranchLatin", "Main"}, {"TxtUserName", "admin"}, {"TxtUserPassword", "admin"}}
-        For Each Field In Fields
-            Frm.Controls.Find(Field.Key, True)(0).Text = Field.Value
-        Next
-        StringAssert.Contains(getLanguage(170), Said(Sub() CType(Frm.Controls.Find("BtnCreate", True)(0), Button).PerformClick()))
-        currentLoginUserId = ClsDb.ExecuteQueryResultTable("SELECT min(ID) FROM Tb_Users").Rows(0)(0)
-        currentLoginBranchId = ClsDb.ExecuteQueryResultTable("SELECT min(ID) FROM Tb_Branches").Rows(0)(0)
+    Public Sub Open()
+        TestCompany.Open()
     End Sub
 
     <OneTimeTearDown>
     Public Sub Drop()
-        ClsDb.ConnectionData.Database = "master"
-        ClsDb.ExecuteNonQuery("DROP DATABASE " & Name & " WITH (FORCE)")
-        Dim Spr As String = Path.Combine(Path.GetTempPath, Name & ".spr")
-        File.Delete(Spr)
-        Dim Recent As String = Path.Combine(Application.StartupPath, "Recent.txt")
-        File.WriteAllLines(Recent, File.ReadAllLines(Recent).Where(Function(Line) Line <> Spr))
+        ClsDb.ConnectionData = New ClsConnectionData With {.Database = "master", .ServerName = ".", .AuthentictionWindows = True}
+        ClsDb.ExecuteNonQuery("DROP DATABASE IF EXISTS " & TestCompany.Name & " WITH (FORCE)")
     End Sub
 
     ''' <summary>

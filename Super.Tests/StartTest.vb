@@ -8,8 +8,10 @@ Public Class StartTest
         Assert.AreEqual(TestCompany.AdminName, ClsDb.GetDataTable("Tb_Users", "Login_Name", "ID = " & currentLoginUserId).Rows(0)(0))
         Assert.AreEqual("Main", ClsDb.GetDataTable("Tb_Branches", "Branch_Name", "ID = " & currentLoginBranchId).Rows(0)(0))
         ' Every currency of db\Currencies.xml, the main currency (the first one offered) first.
+        Dim Offered As New DataSet
+        Offered.ReadXml(Application.StartupPath & "\db\Currencies.xml")
         Dim Currencies As DataTable = ClsDb.GetDataTable("Tb_Currencies", "currency_name", "", "ID")
-        Assert.AreEqual(6, Currencies.Rows.Count)
+        CollectionAssert.IsSubsetOf(Offered.Tables(0).AsEnumerable.Select(Function(r) r("CurrencyName")).ToList, Currencies.AsEnumerable.Select(Function(r) r(0)).ToList)
         Assert.AreEqual(TestCompany.Forms.FrmCreateFile.CmbCurrency.Items(0), Currencies.Rows(0)(0))
         TestCompany.Forms.FrmCreateFile.Dispose()
         Assert.IsTrue(New ClsPermission(currentLoginUserId, 1001, currentLoginBranchId).Read)

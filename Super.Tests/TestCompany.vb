@@ -5,7 +5,7 @@ Imports Microsoft.SqlServer.Management.Smo
 
 ''' <summary>
 ''' The company database the tests share, made once per run as a user makes one.
-''' TestCompany.Open(): on its first call drops a leftover "supertest" database, creates it through
+''' TestCompany.Open(): on its first call creates the database "supertest<process id>" through
 '''   FrmCreateFile's fields and ClsCreateFile.CreateFileDb (as FrmCreateFile.BtnCreate does) and logs
 '''   in to it through FrmLogin as its administrator (AdminName, AdminPassword); every call points
 '''   ClsDb.ConnectionData at it as FrmOpenFile.OpenFile does and sets currentLoginUserId,
@@ -15,7 +15,8 @@ Imports Microsoft.SqlServer.Management.Smo
 '''   closes the message boxes that come up and then Frm; returns the messages.
 ''' </summary>
 Public Class TestCompany
-    Public Const Name As String = "supertest"
+    ' One database per test run, so that runs side by side do not meet.
+    Public Shared ReadOnly Name As String = "supertest" & Process.GetCurrentProcess.Id
     Public Const AdminName As String = "admin"
     Public Const AdminPassword As String = "secret"
     Private Shared UserId, BranchId As Integer
