@@ -7,6 +7,11 @@ Imports System.Windows.Forms
 ''' </summary>
 <TestFixture>
 Public Class ExchangeTest
+    <SetUp>
+    Public Sub Open()
+        TestCompany.Open()
+    End Sub
+
     <Test>
     Public Sub TellerIsAddedEditedAndDeleted()
         Using Frm As New FrmTellers
