@@ -28,7 +28,7 @@ Public Class ExchangeTest
             Available.Items(0).Selected = True
             Click(Frm, "BtnMove")
             C(Frm, "TxtMaximum").Text = "1500.5"
-            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
+            StringAssert.Contains(getLanguage(170), CompanyDatabase.Said(Sub() Click(Frm, "BtnSave")))
             Dim Id As Integer = Value("max(ID)", "Tb_ExcTeller WHERE Teller_Desc = 'Front desk'")
             Assert.AreEqual(202, Value("Account_ID", "Tb_ExcTeller WHERE ID = " & Id))
             Assert.AreEqual(1500.5D, Value("Teller_Limit", "Tb_ExcTeller WHERE ID = " & Id))
@@ -49,14 +49,14 @@ Public Class ExchangeTest
             C(Frm, "TxtName").Text = "Back desk"
             C(Frm, "TxtMaximum").Text = "200"
             CType(C(Frm, "ChkActivate"), CheckBox).Checked = False
-            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
+            StringAssert.Contains(getLanguage(170), CompanyDatabase.Said(Sub() Click(Frm, "BtnSave")))
             Assert.AreEqual("Back desk", Value("Teller_Desc", "Tb_ExcTeller WHERE ID = " & Id))
             Assert.AreEqual(200, Value("Teller_Limit", "Tb_ExcTeller WHERE ID = " & Id))
             Assert.IsFalse(Value("IS_Active", "Tb_ExcTeller WHERE ID = " & Id))
             Assert.AreEqual(First, Value("Currency_ID", "Viw_ExcTeller_Det WHERE Parent_ID = " & Id & " AND Currency_Order = 1"))
             Assert.AreEqual(2, Value("count(*)", "Viw_ExcTeller_Det WHERE Parent_ID = " & Id))
 
-            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnDelete")))
+            StringAssert.Contains(getLanguage(170), CompanyDatabase.Said(Sub() Click(Frm, "BtnDelete")))
             Assert.AreEqual(0, Value("count(*)", "Tb_ExcTeller WHERE ID = " & Id))
             Assert.AreEqual(0, Value("count(*)", "Tb_ExcTeller_Det WHERE Parent_ID = " & Id))
         End Using
@@ -68,7 +68,7 @@ Public Class ExchangeTest
         Using Frm As New FrmTellers
             Frm.Show()
             C(Frm, "TxtName").Text = " "
-            StringAssert.Contains(getLanguage(452), Said(Sub() Click(Frm, "BtnSave")))
+            StringAssert.Contains(getLanguage(452), CompanyDatabase.Said(Sub() Click(Frm, "BtnSave")))
         End Using
         Assert.AreEqual(Before, Value("count(*)", "Tb_ExcTeller"))
     End Sub
@@ -80,7 +80,7 @@ Public Class ExchangeTest
         Using Frm As New FrmTellers
             Frm.Show()
             CType(C(Frm, "LstTellers"), ListView).Items.Cast(Of ListViewItem).First(Function(x) Val(x.Tag) = Tellers(0)).Selected = True
-            StringAssert.Contains(getLanguage(177), Said(Sub() Click(Frm, "BtnDelete")))
+            StringAssert.Contains(getLanguage(177), CompanyDatabase.Said(Sub() Click(Frm, "BtnDelete")))
         End Using
         Assert.AreEqual(1, Value("count(*)", "Tb_ExcTeller WHERE ID = " & Tellers(0)))
     End Sub
@@ -138,24 +138,4 @@ Public Class ExchangeTest
     Private Sub KeyPress(ByVal Ctl As Control, ByVal Key As Char)
         GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Ctl, {New KeyPressEventArgs(Key)})
     End Sub
-
-    ''' <summary>
-    ''' The texts of the message boxes the action shows, each closed as it opens.
-    ''' </summary>
-    Private Function Said(ByVal Act As Action) As String
-        Dim Texts As String = ""
-        Dim Tmr As New Timer With {.Interval = 100}
-        AddHandler Tmr.Tick, Sub()
-                                 For Each Box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToList
-                                     For Each Field As FieldInfo In Box.GetType.GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String))
-                                         Texts &= Field.GetValue(Box) & "|"
-                                     Next
-                                     Box.Close()
-                                 Next
-                             End Sub
-        Tmr.Start()
-        Act()
-        Tmr.Stop()
-        Return Texts
-    End Function
 End Class
