@@ -65,7 +65,7 @@ Public Class CarsGoldTest
         ' The only card of the sold car is out of stock.
         Using Frm As New FrmCardSearch
             Frm.CurrencyId = 1 : Frm.CarId = CarSold : Frm.GalleryIds = New List(Of Long) From {Gallery}
-            StringAssert.Contains(getLanguage(1001), TestCompany.Said(AddressOf Frm.Show))
+            StringAssert.Contains(getLanguage(1001), CompanyDatabase.Said(AddressOf Frm.Show))
         End Using
     End Sub
 
@@ -212,7 +212,7 @@ Public Class CarsGoldTest
 
     ' Clicks the button, answering the message boxes it shows; their texts.
     Private Shared Function Said(ByVal Btn As Button) As String
-        Return TestCompany.Said(AddressOf Btn.PerformClick)
+        Return CompanyDatabase.Said(AddressOf Btn.PerformClick)
     End Function
 
     Private Shared Function Id(ByVal Sql As String) As Integer

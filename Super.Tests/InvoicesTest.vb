@@ -172,6 +172,6 @@ Public Class InvoicesTest
     End Sub
 
     Private Function Said(ByVal Act As Action) As String
-        Return TestCompany.Said(Act)
+        Return CompanyDatabase.Said(Act)
     End Function
 End Class

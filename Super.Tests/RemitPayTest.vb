@@ -189,7 +189,7 @@ Public Class RemitPayTest
         CType(C(Frm, Name), Button).PerformClick()
     End Sub
 
-    ' Runs Act as TestCompany.Said does, choosing the remittance No in the search for a remittance to pay and giving a cheque its number.
+    ' Runs Act as CompanyDatabase.Said does, choosing the remittance No in the search for a remittance to pay and giving a cheque its number.
     Private Function Said(ByVal Act As Action, Optional ByVal No As Long = 0) As String
         Dim Tmr As New Timer With {.Interval = 100}
         AddHandler Tmr.Tick, Sub()
@@ -204,7 +204,7 @@ Public Class RemitPayTest
                                  Next
                              End Sub
         Tmr.Start()
-        Said = TestCompany.Said(Act)
+        Said = CompanyDatabase.Said(Act)
         Tmr.Stop()
     End Function
 End Class
