@@ -1,4 +1,5 @@
 Imports System.Data.SqlClient
+Imports System.Windows.Forms.DialogResult
 Public Class FrmBalance
     Public AccountId As Integer
     Private Sub FrmBalance_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
