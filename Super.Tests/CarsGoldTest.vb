@@ -105,6 +105,25 @@ Public Class CarsGoldTest
         End Using
     End Sub
 
+    ' The type of a line picked in its list: the list opens at the line's type, the type picked is kept
+    ' as its id and shown by its name.
+    <Test>
+    Public Sub CarExpenseTypeIsPickedInTheLinesList()
+        Using Frm As New FrmCarsExpense(0, New ClsPermission(currentLoginUserId, 7206, currentLoginBranchId))
+            Frm.Show()
+            AddExpense(Frm, Type1, Card1, 30)
+            Dim Grid As DataGridView = Frm.DgvDetails
+            Grid.CurrentCell = Grid("ColType", 0)
+            Grid.BeginEdit(False)
+            Dim Cmb As ComboBox = Grid.EditingControl
+            Assert.AreEqual("Repair", Cmb.Text)
+            Cmb.SelectedIndex = Cmb.FindStringExact("Paint")
+            Grid.CurrentCell = Grid("ColAmount", 0)
+            Assert.AreEqual(Type2, Grid("ColType", 0).Value)
+            Assert.AreEqual("Paint", Grid("ColType", 0).FormattedValue)
+        End Using
+    End Sub
+
     <Test>
     Public Sub InventoryAndExpensesInquiryShowTheCarsInStockAndTheirExpenses()
         Dim Voucher As Integer = SaveExpense(Card2, 40)

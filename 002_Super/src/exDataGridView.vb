@@ -33,4 +33,58 @@ Public Class exDataGridView
         Dim Cells As DataGridViewCellCollection = sender
         If e.Action = CollectionChangeAction.Add AndAlso Cells.Count > ColumnCount Then Cells.RemoveAt(Cells.IndexOf(e.Element) + 1)
     End Sub
+
+    ' Mono's combo box cell bound to a list (DataSource, DisplayMember, ValueMember) shows its value
+    ' instead of the item's text, opens at whatever item the list was last at and parses the text
+    ' picked as a value (which fails on a number); a cell made before its column was bound keeps no
+    ' list. The combo box columns of this grid make their cells of the kind below, which does these
+    ' as .NET does.
+    Protected Overrides Sub OnColumnAdded(ByVal e As DataGridViewColumnEventArgs)
+        If TypeOf e.Column Is DataGridViewComboBoxColumn AndAlso Not TypeOf e.Column.CellTemplate Is ComboBoxCell Then e.Column.CellTemplate = New ComboBoxCell
+        MyBase.OnColumnAdded(e)
+    End Sub
+
+    Private Class ComboBoxCell
+        Inherits DataGridViewComboBoxCell
+
+        Protected Overrides Function GetFormattedValue(ByVal value As Object, ByVal rowIndex As Integer, ByRef cellStyle As DataGridViewCellStyle, ByVal valueTypeConverter As TypeConverter,
+                                                       ByVal formattedValueTypeConverter As TypeConverter, ByVal context As DataGridViewDataErrorContexts) As Object
+            Dim Index As Integer = If(List() Is Nothing, -1, IndexOf(ValueMember, value))
+            If Index < 0 Then Return MyBase.GetFormattedValue(value, rowIndex, cellStyle, valueTypeConverter, formattedValueTypeConverter, context)
+            Return Convert.ToString(Item(Index, DisplayMember))
+        End Function
+
+        Public Overrides Function ParseFormattedValue(ByVal formattedValue As Object, ByVal cellStyle As DataGridViewCellStyle, ByVal formattedValueTypeConverter As TypeConverter, ByVal valueTypeConverter As TypeConverter) As Object
+            If List() Is Nothing Then Return MyBase.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter)
+            Dim Index As Integer = IndexOf(DisplayMember, formattedValue)
+            Return If(Index < 0, Value, Item(Index, ValueMember))
+        End Function
+
+        Public Overrides Sub InitializeEditingControl(ByVal rowIndex As Integer, ByVal initialFormattedValue As Object, ByVal dataGridViewCellStyle As DataGridViewCellStyle)
+            Dim Bound As Boolean = List() IsNot Nothing
+            MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+            If Bound Then CType(DataGridView.EditingControl, ComboBox).SelectedIndex = IndexOf(ValueMember, Value)
+        End Sub
+
+        ' The list of the cell: its column's, as .NET's column gives it to every cell (Mono's only to the
+        ' cells made after); Nothing when none.
+        Private Function List() As CurrencyManager
+            Dim Column As DataGridViewComboBoxColumn = TryCast(OwningColumn, DataGridViewComboBoxColumn)
+            If Column IsNot Nothing AndAlso Column.DataSource IsNot Nothing Then DataSource = Column.DataSource : DisplayMember = Column.DisplayMember : ValueMember = Column.ValueMember
+            If DataSource Is Nothing OrElse DataGridView Is Nothing OrElse String.IsNullOrEmpty(ValueMember) Then Return Nothing
+            Return DataGridView.BindingContext(DataSource)
+        End Function
+
+        ' The position in the list of the item whose Member is Value (-1 when none).
+        Private Function IndexOf(ByVal Member As String, ByVal Value As Object) As Integer
+            For i As Integer = 0 To List.Count - 1
+                If Convert.ToString(Item(i, Member)) = Convert.ToString(Value) Then Return i
+            Next
+            Return -1
+        End Function
+
+        Private Function Item(ByVal Index As Integer, ByVal Member As String) As Object
+            Return List.GetItemProperties.Find(Member, True).GetValue(List.List(Index))
+        End Function
+    End Class
 End Class
