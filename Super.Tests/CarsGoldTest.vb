@@ -124,6 +124,22 @@ Public Class CarsGoldTest
         End Using
     End Sub
 
+    ' A cost center matching none: its picker closes at once and the line is left without one.
+    <Test>
+    Public Sub CostCenterMatchingNoneLeavesTheLineWithout()
+        Using Frm As New FrmCarsExpense(0, New ClsPermission(currentLoginUserId, 7206, currentLoginBranchId))
+            Frm.Show()
+            AddExpense(Frm, Type1, Card1, 30)
+            Dim Grid As DataGridView = Frm.DgvDetails
+            Grid.CurrentCell = Grid("ColCostCenter", 0)
+            Grid.BeginEdit(False)
+            Grid.EditingControl.Text = "none such"
+            Grid.EndEdit()
+            Assert.AreEqual("", Grid("ColCostCenter", 0).Value)
+            Assert.AreEqual(0, Grid("ColCostCenter", 0).Tag)
+        End Using
+    End Sub
+
     <Test>
     Public Sub InventoryAndExpensesInquiryShowTheCarsInStockAndTheirExpenses()
         Dim Voucher As Integer = SaveExpense(Card2, 40)

@@ -14,7 +14,7 @@ Public Class FrmAccountSearch
         ClsDb.FillAccount(LstResult, TextSearch, "F_LoadAccountSearchBy(" & Level & ", " & Currency & ", " & currentLoginBranchId & ", " & currentLoginUserId & ")", "CASE WHEN LEN(Acc_Serial_No) > 0 THEN + Acc_Serial_No ELSE Acc_No END + ' '+Acc_Name", "ID", WhereSearch)
         Select Case LstResult.Items.Count
             Case 0
-                Dispose()
+                Close()
             Case 1
                 DialogResult = Windows.Forms.DialogResult.OK
         End Select

@@ -20,7 +20,7 @@ Public Class FrmCostCentersSearch
         FillAccount(LstResult, TextSearch, "Tb_CostCenters", "CostCenter_Name", "ID", "IS_Active = 1")
         Select Case LstResult.Items.Count
             Case 0
-                Dispose()
+                Close()
             Case 1
                 ' Exactly one match is accepted without waiting for the user; setting DialogResult
                 ' closes a modal dialog.

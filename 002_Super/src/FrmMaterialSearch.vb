@@ -17,7 +17,7 @@ Public Class FrmMaterialSearch
 
         Select Case LstResult.Items.Count
             Case 0
-                Dispose()
+                Close()
             Case 1
                 ' A single match confirms itself: setting DialogResult here closes the modal
                 ' dialog as soon as Load ends.
