@@ -11,6 +11,7 @@ Public Class RemitTest
     Private Main As Integer
     Private Usd As Integer
     Private Perm As ClsPermission
+    Private Reason As Integer
 
     <OneTimeSetUp>
     Public Sub AddCurrency()
@@ -19,6 +20,7 @@ Public Class RemitTest
         ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID) VALUES (" & currentLoginBranchId & ", " & Usd & "); " &
                               "INSERT INTO Tb_AccountsChart_Currencies (Account_ID, Currency_ID) SELECT ID, " & Usd & " FROM Tb_AccountsChart WHERE Acc_Level = 4")
         Perm = New ClsPermission(currentLoginUserId, 6505, currentLoginBranchId)
+        Reason = ClsDb.ExecuteQueryResultTable("INSERT INTO Tb_ExcReasons (Reason_Desc) VALUES ('Family') RETURNING ID").Rows(0)(0)
     End Sub
 
     <Test>
@@ -29,6 +31,7 @@ Public Class RemitTest
             C(Frm, "TxtRemitCommPercent").Text = "2"
             CType(C(Frm, "CmbRecComm"), ComboBox).SelectedValue = 1
             C(Frm, "TxtRecCommPercent").Text = "1"
+            CType(C(Frm, "CmbReason"), ComboBox).SelectedValue = Reason
             Assert.AreEqual(20, N(C(Frm, "TxtRemitCommValue").Text))
             Assert.AreEqual(1320000, N(C(Frm, "TxtRecAmount").Text))
             Assert.AreEqual(1333200, N(C(Frm, "LblRecNet").Text))
@@ -42,10 +45,12 @@ Public Class RemitTest
             C(Frm, "TxtRecordNum").Text = Mid(C(Frm, "LblRecordCount").Text, 2)
             KeyPress(C(Frm, "TxtRecordNum"), ChrW(13))
             Assert.AreEqual("Ali Hasan", C(Frm, "CmbSender").Text)
+            Assert.AreEqual("Family", C(Frm, "CmbReason").Text)
             Assert.AreEqual(1333200, N(C(Frm, "LblRecNet").Text))
             C(Frm, "TxtRemitAmount").Text = "1500"
             Said(Sub() Click(Frm, "BtnSave"))
             Assert.AreEqual(1500, Value("R_Amount", Id))
+            Assert.AreEqual(Reason, Value("Reason_ID", Id))
             Assert.AreEqual(1999800, Value("Net_Amount_In", Id))
             Assert.AreEqual(0, Unbalanced(71, Id))
             Said(Sub() Click(Frm, "BtnLock"))

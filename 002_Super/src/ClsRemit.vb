@@ -385,12 +385,12 @@ Friend Class ClsRemit
             End If
             If CmbKind IsNot Nothing Then CmbKind.SelectedIndex = Val(DR("BankMethod").ToString)
             If CmbCountry.DropDownStyle = ComboBoxStyle.DropDownList Then
-                CmbCountry.SelectedValue = Val(DR("Country_ID").ToString)
+                CmbCountry.SelectedValue = CInt(Val(DR("Country_ID").ToString))
             Else
                 OneRow(CmbCountry, DR("Country_ID"), DR("Country_name").ToString)
                 If CmbCity IsNot Nothing Then
                     ClsDb.FillCombo(CmbCity, "Tb_Country_Cities", "City_Name", "ID", "", 0, "Parent_ID = " & Val(DR("Country_ID").ToString), "")
-                    CmbCity.SelectedValue = Val(DR("City_ID").ToString)
+                    CmbCity.SelectedValue = CInt(Val(DR("City_ID").ToString))
                 End If
             End If
             OneRow(CmbSender, DR("Sender_ID"), DR("SenderName").ToString, DR("Card_Address").ToString, "")
@@ -398,7 +398,7 @@ Friend Class ClsRemit
             If TxtSenderAddress IsNot Nothing Then TxtSenderAddress.Text = DR("Sender_Address").ToString
             TxtBeneficiaryAddress.Text = DR("Beneficiary_Address").ToString
             If TxtBeneficiaryPhone IsNot Nothing Then TxtBeneficiaryPhone.Text = DR("Beneficiary_Phones").ToString
-            CmbReason.SelectedValue = Val(DR("Reason_ID").ToString)
+            CmbReason.SelectedValue = CInt(Val(DR("Reason_ID").ToString))
             TxtNote.Text = DR("Notes").ToString
 
             CmbRecMethod.SelectedIndex = DR("Type_Move")
@@ -438,7 +438,7 @@ Friend Class ClsRemit
             Reading = False
             CmbSenAccount_SelectedIndexChanged(CmbSenAccount, Nothing)
             Reading = True
-            If CmbSenAgentBranch IsNot Nothing Then CmbSenAgentBranch.SelectedValue = Val(DR("Agent_ID").ToString)
+            If CmbSenAgentBranch IsNot Nothing Then CmbSenAgentBranch.SelectedValue = CInt(Val(DR("Agent_ID").ToString))
             ReadSide(DR, "_Out", CmbSenPriceMethod, TxtSenPrice, CmbSenComm, TxtSenCommPercent, CmbSenCommCurrency, CmbSenCommPriceMethod, TxtSenCommPrice)
             TxtSenCommValue.Text = Format(DR("Commission_OF_Amount_Out"), getFormatNumber(False))
 
@@ -446,7 +446,7 @@ Friend Class ClsRemit
                 OneRow(CmbBank, DR("Bank_ID"), DR("Full_BankName").ToString)
                 TxtBankAddress.Text = DR("BankAddress").ToString
                 TxtBankCode.Text = DR("Code_No").ToString
-                CmbIntermediaryBank.SelectedValue = Val(DR("Intermediary_Bank_ID").ToString)
+                CmbIntermediaryBank.SelectedValue = CInt(Val(DR("Intermediary_Bank_ID").ToString))
                 TxtIBANCode.Text = DR("IBANCode").ToString
                 TxtAccountNo.Text = DR("Beneficiary_AccNo").ToString
                 If Not IsDBNull(DR("Value_Date")) Then DtpMaturityDate.Value = DR("Value_Date")
