@@ -85,7 +85,7 @@ Partial Class FrmCustomize
         Me.TabPageToolsbar = New System.Windows.Forms.TabPage()
         Me.BtnMoveUpFunction = New System.Windows.Forms.Button()
         Me.BtnMoveDownFunction = New System.Windows.Forms.Button()
-        Me.DgvFunctions = New System.Windows.Forms.DataGridView()
+        Me.DgvFunctions = New Super.exDataGridView()
         Me.ColFunction = New System.Windows.Forms.DataGridViewComboBoxColumn()
         Me.ImgTab = New System.Windows.Forms.ImageList(Me.components)
         Me.BtnCancel = New System.Windows.Forms.Button()
