@@ -6,19 +6,27 @@ Imports System.ComponentModel
 Public Class exDataGridView
     Inherits DataGridView
 
+    ' Mono ends an edit in the new row before it adds that row, so the edited cell still reads
+    ' empty: the handlers then run once the row is in, on the edited cell, as under .NET.
+    Protected Overrides Sub OnCellEndEdit(ByVal e As DataGridViewCellEventArgs)
+        If AllowUserToAddRows AndAlso e.RowIndex = NewRowIndex AndAlso IsHandleCreated Then
+            BeginInvoke(Sub()
+                            CurrentCell = Me(e.ColumnIndex, e.RowIndex)
+                            MyBase.OnCellEndEdit(e)
+                        End Sub)
+        Else
+            MyBase.OnCellEndEdit(e)
+        End If
+    End Sub
+
     ' The documents give a line its own unit list with Cells("ColUnit") = a new cell. Mono inserts
     ' such a cell instead of putting it in the old one's place, which pushes every later cell one
     ' column on; the cell pushed aside is taken out again.
     Protected Overrides Sub OnRowsAdded(ByVal e As DataGridViewRowsAddedEventArgs)
         For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
-            Watch(Rows(i))
+            AddHandler Rows(i).Cells.CollectionChanged, AddressOf Cells_CollectionChanged
         Next
         MyBase.OnRowsAdded(e)
-    End Sub
-
-    Private Sub Watch(ByVal Row As DataGridViewRow)
-        RemoveHandler Row.Cells.CollectionChanged, AddressOf Cells_CollectionChanged
-        AddHandler Row.Cells.CollectionChanged, AddressOf Cells_CollectionChanged
     End Sub
 
     Private Sub Cells_CollectionChanged(ByVal sender As Object, ByVal e As CollectionChangeEventArgs)
@@ -26,69 +34,57 @@ Public Class exDataGridView
         If e.Action = CollectionChangeAction.Add AndAlso Cells.Count > ColumnCount Then Cells.RemoveAt(Cells.IndexOf(e.Element) + 1)
     End Sub
 
-    ' Mono's combo cells keep the text (or the list row) of the item chosen and show their value as
-    ' it is; the value of the item is kept and its text shown, as under .NET.
-    Protected Overrides Sub OnCellValueChanged(ByVal e As DataGridViewCellEventArgs)
-        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 AndAlso KeepValue(Rows(e.RowIndex).Cells(e.ColumnIndex)) Then Return
-        MyBase.OnCellValueChanged(e)
+    ' Mono's combo box cell bound to a list (DataSource, DisplayMember, ValueMember) shows its value
+    ' instead of the item's text, opens at whatever item the list was last at and parses the text
+    ' picked as a value (which fails on a number); a cell made before its column was bound keeps no
+    ' list. The combo box columns of this grid make their cells of the kind below, which does these
+    ' as .NET does.
+    Protected Overrides Sub OnColumnAdded(ByVal e As DataGridViewColumnEventArgs)
+        If TypeOf e.Column Is DataGridViewComboBoxColumn AndAlso Not TypeOf e.Column.CellTemplate Is ComboBoxCell Then e.Column.CellTemplate = New ComboBoxCell
+        MyBase.OnColumnAdded(e)
     End Sub
 
-    ' Puts the value of the item in a combo cell that holds its text; False when there is nothing to do.
-    Private Function KeepValue(ByVal Cell As DataGridViewCell) As Boolean
-        Dim Item As DataRow = If(TypeOf Cell.Value Is DataRowView, CType(Cell.Value, DataRowView).Row, ListItem(Cell, False, Cell.Value))
-        If Item Is Nothing OrElse ListItem(Cell, True, Cell.Value) IsNot Nothing Then Return False
-        Cell.Value = Item(CType(Columns(Cell.ColumnIndex), DataGridViewComboBoxColumn).ValueMember)
-        Return True
-    End Function
+    Private Class ComboBoxCell
+        Inherits DataGridViewComboBoxCell
 
-    Protected Overrides Sub OnCellFormatting(ByVal e As DataGridViewCellFormattingEventArgs)
-        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
-            Dim Item As DataRow = ListItem(Rows(e.RowIndex).Cells(e.ColumnIndex), True, e.Value)
-            If Item IsNot Nothing Then
-                e.Value = Item(CType(Columns(e.ColumnIndex), DataGridViewComboBoxColumn).DisplayMember)
-                e.FormattingApplied = True
-            End If
-        End If
-        MyBase.OnCellFormatting(e)
-    End Sub
+        Protected Overrides Function GetFormattedValue(ByVal value As Object, ByVal rowIndex As Integer, ByRef cellStyle As DataGridViewCellStyle, ByVal valueTypeConverter As TypeConverter,
+                                                       ByVal formattedValueTypeConverter As TypeConverter, ByVal context As DataGridViewDataErrorContexts) As Object
+            Dim Index As Integer = If(List() Is Nothing, -1, IndexOf(ValueMember, value))
+            If Index < 0 Then Return MyBase.GetFormattedValue(value, rowIndex, cellStyle, valueTypeConverter, formattedValueTypeConverter, context)
+            Return Convert.ToString(Item(Index, DisplayMember))
+        End Function
 
-    ' The item of the list of the cell's combo column whose value (ByValue) or text is Value.
-    Private Function ListItem(ByVal Cell As DataGridViewCell, ByVal ByValue As Boolean, ByVal Value As Object) As DataRow
-        Dim Column As DataGridViewComboBoxColumn = TryCast(Columns(Cell.ColumnIndex), DataGridViewComboBoxColumn)
-        If Column Is Nothing OrElse Not TypeOf Cell Is DataGridViewComboBoxCell OrElse Not TypeOf Column.DataSource Is DataTable OrElse Value Is Nothing Then Return Nothing
-        Dim Member As String = IIf(ByValue, Column.ValueMember, Column.DisplayMember)
-        Return CType(Column.DataSource, DataTable).Rows.Cast(Of DataRow).FirstOrDefault(Function(r) r(Member).ToString = Value.ToString)
-    End Function
+        Public Overrides Function ParseFormattedValue(ByVal formattedValue As Object, ByVal cellStyle As DataGridViewCellStyle, ByVal formattedValueTypeConverter As TypeConverter, ByVal valueTypeConverter As TypeConverter) As Object
+            If List() Is Nothing Then Return MyBase.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter)
+            Dim Index As Integer = IndexOf(DisplayMember, formattedValue)
+            Return If(Index < 0, Value, Item(Index, ValueMember))
+        End Function
 
-    ' Mono leaves the combo cells of a row made before their column got its list (the new row of a
-    ' document) without that list; the cell takes it when it is edited.
-    Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
-        Dim Column As DataGridViewComboBoxColumn = TryCast(Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
-        Dim Cell As DataGridViewComboBoxCell = TryCast(Rows(e.RowIndex).Cells(e.ColumnIndex), DataGridViewComboBoxCell)
-        If Column IsNot Nothing AndAlso Cell IsNot Nothing AndAlso Cell.DataSource Is Nothing AndAlso Column.DataSource IsNot Nothing Then
-            Cell.DisplayMember = Column.DisplayMember
-            Cell.ValueMember = Column.ValueMember
-            Cell.DataSource = Column.DataSource
-        End If
-        MyBase.OnCellBeginEdit(e)
-    End Sub
+        Public Overrides Sub InitializeEditingControl(ByVal rowIndex As Integer, ByVal initialFormattedValue As Object, ByVal dataGridViewCellStyle As DataGridViewCellStyle)
+            Dim Bound As Boolean = List() IsNot Nothing
+            MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+            If Bound Then CType(DataGridView.EditingControl, ComboBox).SelectedIndex = IndexOf(ValueMember, Value)
+        End Sub
 
-    ' Mono ends the edit of the new row before the typed value is in it and the row is added (as
-    ' a row of its own, not yet watched); the handlers are run once that is done, on the cell that
-    ' was edited, as under .NET.
-    Protected Overrides Sub OnCellEndEdit(ByVal e As DataGridViewCellEventArgs)
-        If e.RowIndex >= 0 AndAlso Rows(e.RowIndex).IsNewRow Then
-            BeginInvoke(New MethodInvoker(Sub()
-                                              If e.RowIndex < NewRowIndex Then
-                                                  Watch(Rows(e.RowIndex))
-                                                  CurrentCell = Rows(e.RowIndex).Cells(e.ColumnIndex)
-                                                  KeepValue(CurrentCell)
-                                              End If
-                                              MyBase.OnCellEndEdit(e)
-                                          End Sub))
-        Else
-            If e.RowIndex >= 0 Then KeepValue(Rows(e.RowIndex).Cells(e.ColumnIndex))
-            MyBase.OnCellEndEdit(e)
-        End If
-    End Sub
+        ' The list of the cell: its column's, as .NET's column gives it to every cell (Mono's only to the
+        ' cells made after); Nothing when none.
+        Private Function List() As CurrencyManager
+            Dim Column As DataGridViewComboBoxColumn = TryCast(OwningColumn, DataGridViewComboBoxColumn)
+            If Column IsNot Nothing AndAlso Column.DataSource IsNot Nothing Then DataSource = Column.DataSource : DisplayMember = Column.DisplayMember : ValueMember = Column.ValueMember
+            If DataSource Is Nothing OrElse DataGridView Is Nothing OrElse String.IsNullOrEmpty(ValueMember) Then Return Nothing
+            Return DataGridView.BindingContext(DataSource)
+        End Function
+
+        ' The position in the list of the item whose Member is Value (-1 when none).
+        Private Function IndexOf(ByVal Member As String, ByVal Value As Object) As Integer
+            For i As Integer = 0 To List.Count - 1
+                If Convert.ToString(Item(i, Member)) = Convert.ToString(Value) Then Return i
+            Next
+            Return -1
+        End Function
+
+        Private Function Item(ByVal Index As Integer, ByVal Member As String) As Object
+            Return List.GetItemProperties.Find(Member, True).GetValue(List.List(Index))
+        End Function
+    End Class
 End Class
