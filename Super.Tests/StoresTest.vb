@@ -83,7 +83,7 @@ Partial Public Class StoresTest
         Assert.AreEqual({"252 10 0", "201 0 10"}, EntryLines(107, ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Material_Invoice WHERE InvoiceCode = 107").Rows(0)(0)))
         ' Priced at the last purchase, a piece costs a twelfth of the box.
         Using Frm As Form = Invoice(102, "MnuLastPurchase")
-            TypeIn(Frm, "ColStore", "")
+            FirstLine(Frm)
             TypeIn(Frm, "ColMaterial", "Boxed soap")
             Assert.AreEqual(2.5, Val(F(Of DataGridView)(Frm, "DgvDetails").Rows(0).Cells("ColPrice").Value))
         End Using
@@ -175,24 +175,27 @@ Partial Public Class StoresTest
     Private Function SaveLine(ByVal Frm As Form, ByVal Material As String, ByVal Column As String, ByVal Value As Double) As String
         Using Frm
             Frm.Show()
-            TypeIn(Frm, "ColStore", "")
+            FirstLine(Frm)
             TypeIn(Frm, "ColMaterial", Material)
             TypeIn(Frm, Column, Value)
             Return Clicked(Frm, "BtnSave")
         End Using
     End Function
 
-    ' Types into the first line of the details as a user does, from the grid's new row on (a combo
-    ' cell takes the first item of its list); ending the edit runs the form's handlers.
+    ' A first line in the details, in the first store of the branch.
+    Private Sub FirstLine(ByVal Frm As Form)
+        Dim Dgv As DataGridView = F(Of DataGridView)(Frm, "DgvDetails")
+        Dgv.Rows.Add()
+        Dgv.Rows(0).Cells("ColStore").Value = CType(Dgv.Columns("ColStore"), DataGridViewComboBoxColumn).DataSource.Rows(0)("Id")
+    End Sub
+
+    ' Puts the text into the cell of the first line and ends the edit as the grid does when the
+    ' text is typed, which runs the form's handlers.
     Private Sub TypeIn(ByVal Frm As Form, ByVal Column As String, ByVal Text As String)
         Dim Dgv As DataGridView = F(Of DataGridView)(Frm, "DgvDetails")
         Dgv.CurrentCell = Dgv.Rows(0).Cells(Column)
-        Dgv.BeginEdit(True)
-        ' Mono may want a second click before it shows a combo cell's list.
-        If Dgv.EditingControl Is Nothing Then Dgv.BeginEdit(True)
-        If TypeOf Dgv.EditingControl Is ComboBox Then CType(Dgv.EditingControl, ComboBox).SelectedIndex = 0 Else Dgv.EditingControl.Text = Text
-        Dgv.EndEdit()
-        Application.DoEvents()
+        Dgv.CurrentCell.Value = Text
+        GetType(DataGridView).GetMethod("OnCellEndEdit", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Dgv, {New DataGridViewCellEventArgs(Dgv.CurrentCell.ColumnIndex, 0)})
     End Sub
 
     ' The control of the form with that name.

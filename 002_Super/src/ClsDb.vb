@@ -126,7 +126,7 @@ Public Module ClsDb
     ''' Material search (level 3 of the tree). The text is first taken as a unit barcode
     ''' (MaterialBarcode1..3 give the unit), then as a scale label: the material barcode and the
     ''' weight are cut from it at the positions set in ClsSetting, the weight becoming Qty. Any
-    ''' other text is searched in the display text.
+    ''' other text is searched in the display text. The first match is selected, as in the search lists.
     ''' </summary>
     Public Sub FillMaterial(ByVal Lst As ListBox, ByVal TextSearch As String, ByVal Table As String, ByVal DisplayMember As String, ByVal ValueMember As String,
                             ByRef MaterialUnit As Byte, ByRef IsBarcode As Boolean, ByRef Qty As Double)
@@ -153,6 +153,7 @@ Public Module ClsDb
         Lst.DataSource = Dt
         Lst.DisplayMember = "value"
         Lst.ValueMember = "id"
+        If Lst.Items.Count > 0 Then Lst.SelectedIndex = 0
     End Sub
 
     Private Function FindBarcode(ByVal Barcode As String, ByVal Table As String, ByVal DisplayMember As String, ByVal ValueMember As String) As DataTable

@@ -7,10 +7,12 @@ Public Class exDataGridView
     Inherits DataGridView
 
     ' Mono ends an edit in the new row before it adds that row, so the edited cell still reads
-    ' empty: the handlers then run once the row is in, on the edited cell, as under .NET.
+    ' empty: the handlers then run once the row is in (a row of its own, watched as below), on the
+    ' edited cell, as under .NET.
     Protected Overrides Sub OnCellEndEdit(ByVal e As DataGridViewCellEventArgs)
         If AllowUserToAddRows AndAlso e.RowIndex = NewRowIndex AndAlso IsHandleCreated Then
             BeginInvoke(Sub()
+                            Watch(Rows(e.RowIndex))
                             CurrentCell = Me(e.ColumnIndex, e.RowIndex)
                             MyBase.OnCellEndEdit(e)
                         End Sub)
@@ -24,9 +26,14 @@ Public Class exDataGridView
     ' column on; the cell pushed aside is taken out again.
     Protected Overrides Sub OnRowsAdded(ByVal e As DataGridViewRowsAddedEventArgs)
         For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
-            AddHandler Rows(i).Cells.CollectionChanged, AddressOf Cells_CollectionChanged
+            Watch(Rows(i))
         Next
         MyBase.OnRowsAdded(e)
+    End Sub
+
+    Private Sub Watch(ByVal Row As DataGridViewRow)
+        RemoveHandler Row.Cells.CollectionChanged, AddressOf Cells_CollectionChanged
+        AddHandler Row.Cells.CollectionChanged, AddressOf Cells_CollectionChanged
     End Sub
 
     Private Sub Cells_CollectionChanged(ByVal sender As Object, ByVal e As CollectionChangeEventArgs)
@@ -63,28 +70,31 @@ Public Class exDataGridView
         Public Overrides Sub InitializeEditingControl(ByVal rowIndex As Integer, ByVal initialFormattedValue As Object, ByVal dataGridViewCellStyle As DataGridViewCellStyle)
             Dim Bound As Boolean = List() IsNot Nothing
             MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
-            If Bound Then CType(DataGridView.EditingControl, ComboBox).SelectedIndex = IndexOf(ValueMember, Value)
+            If Bound AndAlso TypeOf DataGridView.EditingControl Is ComboBox Then CType(DataGridView.EditingControl, ComboBox).SelectedIndex = IndexOf(ValueMember, Value)
         End Sub
 
         ' The list of the cell: its column's, as .NET's column gives it to every cell (Mono's only to the
-        ' cells made after); Nothing when none.
-        Private Function List() As CurrencyManager
+        ' cells made after); Nothing when none. Read from the source itself: the grid's binding context,
+        ' made at the first paint of a window without bound controls, would rebind the grid as it paints.
+        Private Function List() As IList
             Dim Column As DataGridViewComboBoxColumn = TryCast(OwningColumn, DataGridViewComboBoxColumn)
             If Column IsNot Nothing AndAlso Column.DataSource IsNot Nothing Then DataSource = Column.DataSource : DisplayMember = Column.DisplayMember : ValueMember = Column.ValueMember
             If DataSource Is Nothing OrElse DataGridView Is Nothing OrElse String.IsNullOrEmpty(ValueMember) Then Return Nothing
-            Return DataGridView.BindingContext(DataSource)
+            Return If(TypeOf DataSource Is IListSource, CType(DataSource, IListSource).GetList(), TryCast(DataSource, IList))
         End Function
 
-        ' The position in the list of the item whose Member is Value (-1 when none).
+        ' The position in the list of the item whose Member is Value (-1 when none, or no list).
         Private Function IndexOf(ByVal Member As String, ByVal Value As Object) As Integer
-            For i As Integer = 0 To List.Count - 1
+            Dim Items As IList = List()
+            For i As Integer = 0 To If(Items Is Nothing, 0, Items.Count) - 1
                 If Convert.ToString(Item(i, Member)) = Convert.ToString(Value) Then Return i
             Next
             Return -1
         End Function
 
         Private Function Item(ByVal Index As Integer, ByVal Member As String) As Object
-            Return List.GetItemProperties.Find(Member, True).GetValue(List.List(Index))
+            Dim Row As Object = List()(Index)
+            Return TypeDescriptor.GetProperties(Row).Find(Member, True).GetValue(Row)
         End Function
     End Class
 End Class
