@@ -47,13 +47,15 @@ RETURNS TABLE (ID int, Acc_No text, Acc_Serial_No text, Acc_Name text, Branch_ID
 $$;
 
 -- Rows of the table named by the root element, one child element each, its attributes named as the
--- columns in lower case; a serial ID given in the file moves the sequence past it.
+-- columns in lower case (a row without one of them takes the column's default); a serial ID given in
+-- the file moves the sequence past it.
 CREATE OR REPLACE PROCEDURE dbo.P_XML_Insert(xmlfile xml DEFAULT NULL, INOUT returnsuccess boolean DEFAULT NULL) LANGUAGE plpgsql AS $$
 DECLARE t text := lower(array_to_string(xpath('name(/*)', xmlfile), '')); cols text; defs text; s text;
 BEGIN
   SELECT string_agg(a.attname, ', ' ORDER BY a.attnum),
-    string_agg(format('%I %s PATH %L', a.attname, format_type(a.atttypid, a.atttypmod), '@' || a.attname), ', ' ORDER BY a.attnum)
-    INTO cols, defs FROM pg_attribute a
+    string_agg(format('%I %s PATH %L', a.attname, format_type(a.atttypid, a.atttypmod), '@' || a.attname)
+      || COALESCE(' DEFAULT ' || pg_get_expr(d.adbin, d.adrelid), ''), ', ' ORDER BY a.attnum)
+    INTO cols, defs FROM pg_attribute a LEFT JOIN pg_attrdef d ON d.adrelid = a.attrelid AND d.adnum = a.attnum
     WHERE a.attrelid = t::regclass AND a.attnum > 0 AND NOT a.attisdropped AND xpath_exists('/*/*/@' || a.attname, xmlfile);
   EXECUTE format('INSERT INTO %I (%s) SELECT %s FROM xmltable(%L PASSING $1 COLUMNS %s)', t, cols, cols, '/*/*', defs) USING xmlfile;
   s := pg_get_serial_sequence(t, 'id') FROM pg_attribute WHERE attrelid = t::regclass AND attname = 'id';

@@ -137,21 +137,37 @@ END$$;
 -- year go, and per branch an opening entry (kind 1, the title as its note, dated DateEnrty) takes
 -- the balances of the old database per account and currency at the break-even price; the balances
 -- of the income accounts go to the capital account and what leaves a currency unbalanced to the
--- cutting account (by default the first accounts of the roles 26 and 13).
+-- cutting account (by default the first accounts of the roles 26 and 13). With stores, the stock of
+-- each store of the old database, at its average price in the main currency of the branch, is
+-- posted as first-time goods (103) against the capital account, in place of the store documents
+-- and of the balances of the store materials accounts (role 17 and AccountStoreMaterials).
 CREATE OR REPLACE PROCEDURE dbo.P_NewYearFileDatabase(olddatabasename text DEFAULT NULL, dateenrty timestamp DEFAULT NULL, userid int DEFAULT NULL,
   user_id int DEFAULT NULL, openingentrytitle text DEFAULT NULL, firsttimegoodstitle text DEFAULT NULL, maincurrencyid int DEFAULT NULL,
   accountcapital int DEFAULT NULL, accountcutting int DEFAULT NULL, accountstorematerials int DEFAULT NULL, INOUT returnsuccess boolean DEFAULT NULL)
 LANGUAGE plpgsql AS $$
 #variable_conflict use_column
-DECLARE usr int := COALESCE(userid, user_id);
+DECLARE usr int := COALESCE(userid, user_id); old text := F_DbConnection(lower(olddatabasename));
   title text := COALESCE(NULLIF(trim(openingentrytitle), ''), (SELECT o.Operate_Title FROM Tb_Operations_Acc o WHERE o.Operate_No = 1));
   capital int := COALESCE(NULLIF(accountcapital, 0), (SELECT F_RoleAccounts(26) LIMIT 1));
-  cutting int := COALESCE(NULLIF(accountcutting, 0), (SELECT F_RoleAccounts(13) LIMIT 1)); t record; e int;
+  cutting int := COALESCE(NULLIF(accountcutting, 0), (SELECT F_RoleAccounts(13) LIMIT 1));
+  goods text := COALESCE(NULLIF(trim(firsttimegoodstitle), ''), (SELECT o.Operate_Title FROM Tb_Operations_Acc o WHERE o.Operate_No = 103));
+  stores boolean := to_regclass('dbo.tb_material_invoice') IS NOT NULL; t record; e int; g int; ok boolean;
 BEGIN
   DROP TABLE IF EXISTS t_opening;
-  CREATE TEMP TABLE t_opening ON COMMIT DROP AS SELECT * FROM dblink(F_DbConnection(lower(olddatabasename)),
+  CREATE TEMP TABLE t_opening ON COMMIT DROP AS SELECT * FROM dblink(old,
     'SELECT e.Branch_ID, d.Account_ID, d.Currency_ID, sum(d.Debit - d.Credit) FROM dbo.Tb_AccEntry_Det d JOIN dbo.Tb_AccEntry e ON e.ID = d.Entry_ID '
     'WHERE NOT e.Cancel_Status GROUP BY 1, 2, 3 HAVING sum(d.Debit - d.Credit) <> 0') AS x(Branch_ID int, Account_ID int, Currency_ID int, bal numeric);
+  DROP TABLE IF EXISTS t_goods;
+  CREATE TEMP TABLE t_goods (Branch_ID int, Store_ID int, Material_ID int, qty numeric, price numeric) ON COMMIT DROP;
+  IF stores THEN
+    INSERT INTO t_goods SELECT * FROM dblink(old, 'SELECT s.BranchId, d.InvoiceStoreId, d.InvoiceMaterialId, '
+      'sum((d.InvoiceInput - d.InvoiceOutput) * dbo.F_MaterialUnitFactor(d.InvoiceMaterialId, d.InvoiceMaterialUnit)), '
+      'dbo.F_GetAveragePriceMaterial(d.InvoiceMaterialId, 1, 0, dbo.F_Main_Currency(s.BranchId), s.BranchId, NULL) '
+      'FROM dbo.Tb_Material_Invoice_Det d JOIN dbo.Tb_Store s ON s.Id = d.InvoiceStoreId GROUP BY 1, 2, 3 '
+      'HAVING sum((d.InvoiceInput - d.InvoiceOutput) * dbo.F_MaterialUnitFactor(d.InvoiceMaterialId, d.InvoiceMaterialUnit)) > 0')
+      AS x(Branch_ID int, Store_ID int, Material_ID int, qty numeric, price numeric);
+    DELETE FROM Tb_Material_Invoice;
+  END IF;
   FOR t IN SELECT DISTINCT c.oid::regclass AS tb FROM pg_class v JOIN pg_rewrite r ON r.ev_class = v.oid
       JOIN pg_depend dep ON dep.classid = 'pg_rewrite'::regclass AND dep.objid = r.oid AND dep.refclassid = 'pg_class'::regclass
       JOIN pg_class c ON c.oid = dep.refobjid AND c.relkind = 'r'
@@ -166,10 +182,17 @@ BEGIN
     INSERT INTO Tb_AccEntry_Det (Entry_ID, Account_ID, Currency_ID, Debit, Credit, ExchangePrice, Notes)
       SELECT e, x.a, x.c, greatest(sum(x.bal), 0), greatest(-sum(x.bal), 0),
         COALESCE((SELECT r.Price FROM F_Get_Exchange_Rate(x.c, F_Main_Currency(t.Branch_ID), 2, NULL, t.Branch_ID, 0, usr) r), 1), title
-      FROM (SELECT CASE WHEN o.Account_ID IN (SELECT ID FROM Viw_AccountsIncome) THEN capital ELSE o.Account_ID END AS a, o.Currency_ID AS c, o.bal
+      FROM (SELECT CASE WHEN o.Account_ID IN (SELECT ID FROM Viw_AccountsIncome) OR stores
+            AND (o.Account_ID IN (SELECT F_RoleAccounts(17)) OR o.Account_ID = accountstorematerials) THEN capital ELSE o.Account_ID END AS a,
+          o.Currency_ID AS c, o.bal
           FROM t_opening o WHERE o.Branch_ID = t.Branch_ID
         UNION ALL SELECT cutting, o.Currency_ID, -sum(o.bal) FROM t_opening o WHERE o.Branch_ID = t.Branch_ID GROUP BY o.Currency_ID) x
       GROUP BY x.a, x.c HAVING sum(x.bal) <> 0;
+  END LOOP;
+  FOR t IN SELECT o.Branch_ID, json_agg(json_build_object('invoicestoreid', o.Store_ID, 'invoicematerialid', o.Material_ID, 'invoiceinput', o.qty,
+      'invoiceprice', round(o.price, 4), 'invoicetotal', round(o.qty * o.price, 4))) AS lines FROM t_goods o GROUP BY o.Branch_ID ORDER BY 1 LOOP
+    CALL P_Tb_Material_Invoice_Ins(g, 103, dateenrty, 0, capital, F_Main_Currency(t.Branch_ID), invoicenote => goods, invoiceuserid => usr,
+      invoicebranchid => t.Branch_ID, invoicedetails => t.lines, returnsuccess => ok);
   END LOOP;
   returnsuccess := true;
 END$$;
