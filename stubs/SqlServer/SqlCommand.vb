@@ -1,7 +1,8 @@
 ' Stands in for System.Data.SqlClient.SqlCommand (System.Data.dll), on PostgreSQL through Npgsql.
 ' Text: the T-SQL rewrites of TSql.vb, @name parameters sent untyped. The T-SQL
 ' "RESTORE DATABASE x FROM DISK = file ..." (ClsDbManagement.RestoreDataBase) restores that pg_dump
-' file into database x with pg_restore instead (MOVE and the other options have no meaning here).
+' file into database x with pg_restore instead (MOVE and the other options have no meaning here), then
+' runs db\Compatibility.sql beside the program in it again (catalog rows a dump does not carry).
 ' CommandType.StoredProcedure: in one transaction, CALL name(p1 => v1, ...) with each parameter's
 ' name without @ and lower-cased and its value untyped (Output ones NULL); Output/InputOutput
 ' parameters are filled from the CALL's row, and each refcursor in that row, in order, is one
@@ -145,6 +146,8 @@ Namespace Global.System.Data.SqlClient
             Execute("ALTER DATABASE " & Temporary & " SET search_path = dbo, public")
             Try
                 SqlConnection.Tool("pg_restore", "--exit-on-error", "--no-owner", "--dbname=" & SqlConnection.MapDatabase(Name) & "_restore", SqlConnection.ToolPath(File))
+                SqlConnection.Tool("psql", "--no-psqlrc", "--quiet", "--set=ON_ERROR_STOP=1", "--dbname=" & SqlConnection.MapDatabase(Name) & "_restore",
+                                   "--file=" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "db", "Compatibility.sql"))
             Catch
                 Execute("DROP DATABASE " & Temporary)
                 Throw
