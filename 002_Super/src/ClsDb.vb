@@ -20,8 +20,9 @@ Public Module ClsDb
     <ThreadStatic> Private Con As SqlConnection
 
     ''' <summary>
-    ''' The open connection of this thread, made anew when ConnectionData has changed and opened
-    ''' again when a caller has closed it. A reader may still be open on it while other commands run.
+    ''' The open connection of this thread, made anew when ConnectionData has changed or a caller has
+    ''' moved it to another database (the restore does), and opened again when a caller has closed
+    ''' it. A reader may still be open on it while other commands run.
     ''' </summary>
     Public Function Connect() As SqlConnection
         Dim ConnectionString As String = "Data Source=" & ConnectionData.ServerName & ";Initial Catalog=" & ConnectionData.Database
@@ -31,7 +32,7 @@ Public Module ClsDb
             ConnectionString &= ";User ID=" & ConnectionData.UserName & ";Password=" & ConnectionData.Password
         End If
         ConnectionString &= ";MultipleActiveResultSets=True"
-        If Con Is Nothing OrElse Con.ConnectionString <> ConnectionString Then
+        If Con Is Nothing OrElse Con.ConnectionString <> ConnectionString OrElse String.Compare(Con.Database, ConnectionData.Database.Trim, True) <> 0 Then
             If Con IsNot Nothing Then Con.Close()
             Con = New SqlConnection(ConnectionString)
         End If

@@ -52,6 +52,13 @@ Namespace Global.System.Data.SqlClient
             Pg.Close()
         End Sub
 
+        ''' <summary>The database it is on, "master" for postgres.</summary>
+        Public ReadOnly Property Database As String
+            Get
+                Return If(Pg.Database = "postgres", "master", Pg.Database)
+            End Get
+        End Property
+
         Public Sub ChangeDatabase(ByVal Database As String)
             Pg.ChangeDatabase(MapDatabase(Database))
         End Sub
