@@ -1,0 +1,160 @@
+Imports System.Linq
+Imports System.Windows.Forms
+Imports Telerik.WinControls.UI
+
+''' <summary>
+''' The accounting reports through their screens, on entries of the year 2001 (no other test dates
+''' entries then) in the main currency and a currency of their own (bought at 1500, sold at 1600):
+''' capital 100000 into the cash, 10 of the currency bought for 15000 through the cutting account,
+''' a sale of 5000 and a purchase of 2000.
+''' </summary>
+<TestFixture>
+Public Class AccountsReportsTest
+    Private Main, Usd As Integer
+
+    <OneTimeSetUp>
+    Public Sub PostEntries()
+        Main = Sql("SELECT F_Main_Currency(" & currentLoginBranchId & ")")
+        Usd = Sql("INSERT INTO Tb_Currencies (currency_name, Currency_Method, Purchase_Price, Sale_Price) VALUES ('ReportsTest', 0, 1500, 1600) RETURNING ID")
+        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID, Currecny_Order) VALUES (" & currentLoginBranchId & ", " & Usd & ", 99); " &
+                              "INSERT INTO Tb_AccountsChart_Currencies (Account_ID, Currency_ID) SELECT ID, " & Usd & " FROM Tb_AccountsChart WHERE Acc_Level = 4")
+        Post("2001-03-01", "(201, " & Main & ", 100000, 0, 1), (205, " & Main & ", 0, 100000, 1)")
+        Post("2001-04-01", "(202, " & Usd & ", 10, 0, 1500), (207, " & Usd & ", 0, 10, 1500), (207, " & Main & ", 15000, 0, 1), (201, " & Main & ", 0, 15000, 1)")
+        Post("2001-05-01", "(201, " & Main & ", 5000, 0, 1), (209, " & Main & ", 0, 5000, 1)")
+        Post("2001-06-01", "(208, " & Main & ", 2000, 0, 1), (201, " & Main & ", 0, 2000, 1)")
+    End Sub
+
+    <Test>
+    Public Sub TrialBalanceShowsEachAccountPerCurrencyAndTotalsThatAgreeWithTheEntries()
+        Using Frm As FrmTrailBalance = TrialBalance(Nothing)
+            Dim Accounts As DataTable = Grid(Frm).DataSource
+            Assert.AreEqual({105000, 17000, 88000, 0}, Amounts(Accounts, 201))
+            Assert.AreEqual({15000, 0, 15000, 0}, Amounts(Accounts, 202))
+            Assert.AreEqual({15000, 15000, 0, 0}, Amounts(Accounts, 207))
+            Assert.AreEqual({0, 100000, 0, 100000}, Amounts(Accounts, 205))
+            Assert.AreEqual(Main, Accounts.Select("Account_ID = 201")(0)("CurrencyIdAdjust"))
+            ' Per currency in that currency: the cutting account holds 15000 of the main currency and 10 of the other.
+            Dim Lines As DataTable = Grid(Frm).Templates(0).DataSource
+            Assert.AreEqual({15000, 0, 15000, 0}, Amounts(Lines, 207, Main))
+            Assert.AreEqual({0, 10, 0, 10}, Amounts(Lines, 207, Usd))
+            Assert.AreEqual({137000, 137000, 105000, 105000, 0}, Array.ConvertAll({"LblTotalDebit", "LblTotalCredit", "LblDebitBalance", "LblCreditBalance", "LblDifference"},
+                                                                               Function(l) N(C(Frm, l).Text)))
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub OneCurrencyIsShownInItselfAndALevelSumsTheAccountsUnderIt()
+        Using Frm As FrmTrailBalance = TrialBalance(Sub(f)
+                                                        Dim Currencies As ListView = C(f, "LstCurrency")
+                                                        For Each Item As ListViewItem In Currencies.Items
+                                                            Item.Checked = Item.Tag = Usd
+                                                        Next
+                                                        CType(C(f, "CmbLevelAccount"), ComboBox).SelectedIndex = 2
+                                                    End Sub)
+            Dim Accounts As DataTable = Grid(Frm).DataSource
+            Assert.IsNull(Grid(Frm).Templates(0).DataSource)
+            ' The level 3 parents of the cash and cutting accounts, in the currency itself.
+            Assert.AreEqual({10, 0, 10, 0}, Amounts(Accounts, 68))
+            Assert.AreEqual({0, 10, 0, 10}, Amounts(Accounts, 89))
+            Assert.AreEqual(Usd, Accounts.Select("Account_ID = 68")(0)("CurrencyIdAdjust"))
+            Assert.AreEqual(2, Accounts.Rows.Count)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub WithoutACurrencyTheTrialBalanceIsRefused()
+        Using Frm As New FrmTrailBalance(New ClsPermission(currentLoginUserId, 1001, currentLoginBranchId))
+            Frm.Show()
+            For Each Item As ListViewItem In CType(C(Frm, "LstCurrency"), ListView).Items
+                Item.Checked = False
+            Next
+            StringAssert.Contains(getLanguage(389), CompanyDatabase.Said(Sub() Click(Frm, "BtnDisplay")))
+            Assert.IsNull(Grid(Frm).DataSource)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub FundsShowTheCashPerCurrencyAndTheirTotalInTheAdjustingCurrency()
+        Using Frm As New FrmFunds(New ClsPermission(currentLoginUserId, 1007, currentLoginBranchId))
+            Frm.Show()
+            Wait(Frm)
+            Dates(Frm, 2001)
+            CType(C(Frm, "CmbAdjustingCurrency"), ComboBox).SelectedValue = Main
+            Click(Frm, "BtnPreview")
+            Wait(Frm)
+            Dim Rows = CType(C(Frm, "DgvCurrencies"), DataGridView).Rows.Cast(Of DataGridViewRow)
+            Dim Cash = Rows.First(Function(r) Convert.ToString(r.Cells("ColAccount").Value).StartsWith("110101 "))
+            Assert.AreEqual({105000, 17000, -88000}, {Cash.Cells("ColSumDebit").Value, Cash.Cells("ColSumCredit").Value, Cash.Cells("ColBalance").Value})
+            Dim Foreign = Rows.First(Function(r) Convert.ToString(r.Cells("ColAccount").Value).StartsWith("110201 "))
+            Assert.AreEqual({-10, -15500}, {Foreign.Cells("ColBalance").Value, Foreign.Cells("ColExchangeBalance").Value})
+            ' The last row: a debit of 103500 in all.
+            Assert.AreEqual({getLanguage(54), 103500}, {Rows.Last.Cells("ColBalance").Value, N(Rows.Last.Cells("ColExchangeBalance").Value)})
+        End Using
+    End Sub
+
+    Private Function TrialBalance(ByVal Choose As Action(Of Form)) As FrmTrailBalance
+        Dim Frm As New FrmTrailBalance(New ClsPermission(currentLoginUserId, 1001, currentLoginBranchId))
+        Frm.Show()
+        Dates(Frm, 2001)
+        If Choose IsNot Nothing Then Choose(Frm)
+        Click(Frm, "BtnDisplay")
+        While Not Frm.Text.Contains("::")
+            Application.DoEvents()
+        End While
+        Return Frm
+    End Function
+
+
+    ' Until the wait panel of the preview's thread is gone.
+    Private Sub Wait(ByVal Frm As Form)
+        While Frm.Controls.ContainsKey("waitPanal")
+            Application.DoEvents()
+        End While
+    End Sub
+
+    Private Function Grid(ByVal Frm As Form) As RadGridView
+        Return C(Frm, "DgvAccounts")
+    End Function
+
+    ' Total debit, total credit, debit balance and credit balance of the account's row (in the currency given).
+    Private Function Amounts(ByVal Table As DataTable, ByVal Account As Integer, Optional ByVal Currency As Integer = 0) As Double()
+        Dim Row As DataRow = Table.Select("Account_ID = " & Account & IIf(Currency = 0, "", " AND Currency_ID = " & Currency))(0)
+        Return Array.ConvertAll({"Total_Debt", "Total_Credit", "DebtBalance", "CreditBalance"}, Function(c) CDbl(Row(c)))
+    End Function
+
+End Class
+
+' What the accounting tests share.
+Friend Module AccountsTestHelpers
+    ' A number as the screens show it.
+    Function N(ByVal Text As Object) As Double
+        Return Val(Convert.ToString(Text).Replace(",", ""))
+    End Function
+
+    ' An entry (kind 2) through the journal function, its lines (account, currency, debit, credit, price).
+    Function Post(ByVal EntryDate As String, ByVal Lines As String) As Integer
+        Return Sql("WITH e AS (SELECT F_AccEntry_New(2, NULL, '" & EntryDate & "', " & currentLoginBranchId & ", " & currentLoginUserId & ", 'test') AS ID) " &
+                   "INSERT INTO Tb_AccEntry_Det (Entry_ID, Account_ID, Currency_ID, Debit, Credit, ExchangePrice) SELECT e.ID, l.* FROM e, (VALUES " & Lines & ") l " &
+                   "RETURNING Entry_ID")
+    End Function
+
+    ' The whole year, the from-date checked.
+    Sub Dates(ByVal Frm As Form, ByVal Year As Integer)
+        Dim From As DateTimePicker = C(Frm, "DtpFromDate")
+        From.Checked = True
+        From.Value = New Date(Year, 1, 1)
+        CType(C(Frm, "DtpToDate"), DateTimePicker).Value = New Date(Year, 12, 31)
+    End Sub
+
+    Function Sql(ByVal Text As String) As Object
+        Return ClsDb.ExecuteQueryResultTable(Text).Rows(0)(0)
+    End Function
+
+    Function C(ByVal Frm As Form, ByVal Name As String) As Control
+        Return Frm.Controls.Find(Name, True)(0)
+    End Function
+
+    Sub Click(ByVal Frm As Form, ByVal Name As String)
+        CType(C(Frm, Name), Button).PerformClick()
+    End Sub
+End Module

@@ -1,0 +1,170 @@
+Imports System.IO
+Imports System.Linq
+Imports System.Reflection
+Imports System.Windows.Forms
+
+''' <summary>
+''' Backup and restore and the year-end rotation through their screens. They replace or add
+''' databases, so each works on a copy of the company file of the tests, made by P_CopyDatabase, in
+''' a folder the server may write to.
+''' </summary>
+<TestFixture>
+Public Class YearEndTest
+    Private Company As String
+    Private Folder As String = Path.Combine(Path.GetTempPath(), "yearend_test")
+    Private Made As New List(Of String)
+
+    <SetUp>
+    Public Sub CopyCompany()
+        Company = currentDatabase
+        If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
+        Directory.CreateDirectory(Folder)
+        Process.Start("chmod", "777 " & Folder).WaitForExit()
+        Open(Sql("CALL P_CopyDatabase(olddatabase => '" & Company & "', newfilepath => '" & Folder & "/" & Company & "_" & Made.Count & "')"))
+    End Sub
+
+    <TearDown>
+    Public Sub DropCopies()
+        Open(Company)
+        For Each Name As String In Made
+            ClsDb.ExecuteNonQuery("DROP DATABASE IF EXISTS " & Name & " WITH (FORCE)")
+        Next
+        Directory.Delete(Folder, True)
+    End Sub
+
+    <Test>
+    Public Sub BackupWritesAFileThatRestoreVerifiesAndBringsBack()
+        Dim Entries As Object = Sql("SELECT count(*) FROM Tb_AccEntry")
+        Using Frm As New FrmBackup
+            Frm.Show()
+            C(Frm, "txtFileName").Text = Folder
+            C(Frm, "BtnBackup").Enabled = True
+            StringAssert.Contains(getLanguage(698), CompanyDatabase.Said(Sub() Click(Frm, "BtnBackup")))
+        End Using
+        Dim Backup As String = Directory.GetFiles(Folder, "*.bak").Single
+        Assert.AreEqual(Folder, Sql("SELECT BackupPath_1 FROM Tb_Options LIMIT 1"))
+        Post("2002-01-01", "(201, 1, 7, 0, 1), (205, 1, 0, 7, 1)")
+
+        Assert.Greater(ClsDbManagement.VerifybackupToDataTable(Backup).Rows.Count, 0)
+        Using Frm As New FrmRetoreBackup
+            Frm.Show()
+            C(Frm, "txtFileName").Text = Backup
+            C(Frm, "BtnRestore").Enabled = True
+            StringAssert.Contains(getLanguage(699), CompanyDatabase.Said(Sub() Click(Frm, "BtnRestore")))
+        End Using
+        Assert.AreEqual(Entries, Sql("SELECT count(*) FROM Tb_AccEntry"))
+        ' What Compatibility.sql sets and a dump does not carry: an integer stored into a boolean column.
+        Assert.IsTrue(Sql("SELECT 1 = 1"))
+        Assert.AreEqual("i", CStr(Sql("SELECT castcontext FROM pg_cast WHERE castsource = 'int4'::regtype AND casttarget = 'bool'::regtype")))
+    End Sub
+
+    <Test>
+    Public Sub RotationClosesTheYearAndCarriesTheBalancesIntoANewFileThatOpensAndLogsIn()
+        ClsDb.ExecuteNonQuery("UPDATE Tb_AccountsDefault SET Default_Acc_No = 61 WHERE Default_ID = 17; " &
+                              "UPDATE Tb_Users SET Login_Password = 'year' WHERE ID = " & currentLoginUserId)
+        Dim Usd As Integer = Sql("INSERT INTO Tb_Currencies (currency_name, Currency_Method, Purchase_Price, Sale_Price) VALUES ('YearEndTest', 0, 1500, 1500) RETURNING ID")
+        Post("2002-02-01", "(202, " & Usd & ", 100, 0, 1400), (207, " & Usd & ", 0, 100, 1400), (207, 1, 140000, 0, 1), (201, 1, 0, 140000, 1)")
+        Post("2002-03-01", "(201, 1, 9000, 0, 1), (209, 1, 0, 9000, 1)")
+        Dim Spr As String
+        Using Frm As New FrmCloseFile
+            Frm.Show()
+            Click(Frm, "BtnNext")
+            CType(C(Frm, "CmbAccountCapital"), ComboBox).SelectedValue = 205
+            CType(C(Frm, "CmbAccountCutting"), ComboBox).SelectedValue = 207
+            CType(C(Frm, "CmbAccountStoreMaterials"), ComboBox).SelectedValue = 212
+            Click(Frm, "BtnNext")
+            ' The closing entry of the main currency takes the sales into the cutting account.
+            Dim Entry As DataGridView = C(Frm, "DgvEntry1")
+            Assert.IsTrue(Entry.Rows.Cast(Of DataGridViewRow).Any(Function(r) r.Cells(2).Tag = 209 AndAlso N(r.Cells(0).Value) >= 9000))
+            StringAssert.Contains(getLanguage(170), CompanyDatabase.Said(Sub() Click(Frm, "BtnInsertEntry")))
+            Assert.AreEqual(0, Sql("SELECT count(*) FROM (SELECT 1 FROM Viw_AccLines WHERE Account_ID IN (SELECT ID FROM Viw_AccountsIncome) " &
+                                   "GROUP BY Account_ID, Currency_ID HAVING sum(Debit - Credit) <> 0) x"))
+            ' The revaluation: the 100 bought at 1400 are worth 1500 now, at least that profit goes to the capital.
+            StringAssert.Contains(getLanguage(170), CompanyDatabase.Said(Sub() Click(Frm, "BtnInsertCutting")))
+            Assert.AreEqual(0, Sql("SELECT COALESCE(sum(Debit - Credit), 0) FROM Viw_AccLines WHERE Account_ID = 207 AND Currency_ID = " & Usd))
+            C(Frm, "TxtFileName").Text = currentDatabase & "_next"
+            C(Frm, "TxtFilePath").Text = Folder
+            Click(Frm, "BtnNext")
+            Spr = Path.Combine(Folder, currentDatabase & "_next", currentDatabase & "_next.spr")
+            Made.Add(currentDatabase & "_next")
+            Click(Frm, "BtnRotate")
+            While Not File.Exists(Spr) OrElse ClsDb.ConnectionData.Database <> currentDatabase
+                Application.DoEvents()
+            End While
+            Assert.AreEqual(getLanguage(170), C(Frm, "Label22").Text)
+        End Using
+
+        Dim Balances As String = "SELECT Account_ID, Currency_ID, sum(Debit - Credit) FROM Viw_AccLines GROUP BY 1, 2 HAVING sum(Debit - Credit) <> 0 ORDER BY 1, 2"
+        Dim Old As DataTable = ClsDb.ExecuteQueryResultTable(Balances)
+        Using Frm As New FrmOpenFile
+            Frm.OpenFile(Spr)
+        End Using
+        Assert.AreEqual(1, Sql("SELECT count(*) FROM Tb_AccEntry WHERE KindEntry = 1"))
+        Assert.AreEqual(0, Sql("SELECT count(*) FROM Tb_AccEntry WHERE KindEntry = 2"))
+        ' Every account but the cutting one keeps its balances; the cutting account takes what leaves a currency unbalanced.
+        Dim NewYear As DataTable = ClsDb.ExecuteQueryResultTable(Balances)
+        Assert.AreEqual(Lines(Old), Lines(NewYear))
+        Assert.AreEqual(0, Sql("SELECT count(*) FROM (SELECT 1 FROM Viw_AccLines GROUP BY Currency_ID HAVING sum(Debit - Credit) <> 0) x"))
+        Using Frm As New FrmLogin
+            Frm.Show()
+            C(Frm, "TxtLoginName").Text = Sql("SELECT Login_Name FROM Tb_Users WHERE ID = " & currentLoginUserId)
+            C(Frm, "TxtLoginPassword").Text = "year"
+            Click(Frm, "BtnLogin")
+            Assert.AreEqual(DialogResult.OK, Frm.DialogResult)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub MovingToANewFileBacksUpAndCarriesTheBalancesFromTheBackup()
+        Dim Balances As String = "SELECT Account_ID, Currency_ID, sum(Debit - Credit) FROM Viw_AccLines WHERE Account_ID NOT IN (205, 207) GROUP BY 1, 2 " &
+                                 "HAVING sum(Debit - Credit) <> 0 AND Account_ID NOT IN (SELECT ID FROM Viw_AccountsIncome) ORDER BY 1, 2"
+        Dim Capital As String = "SELECT sum(Debit - Credit) FROM Viw_AccLines WHERE Currency_ID = 1 AND (Account_ID = 205 OR Account_ID IN (SELECT ID FROM Viw_AccountsIncome))"
+        Post("2002-04-01", "(201, 1, 300, 0, 1), (205, 1, 0, 300, 1)")
+        Dim OldCapital As Object = Sql(Capital)
+        Dim Old As DataTable = ClsDb.ExecuteQueryResultTable(Balances)
+        Using Frm As New FrmCreateFileMoveNewDb
+            Frm.Show()
+            C(Frm, "txtBackupPath").Text = Folder
+            C(Frm, "TxtFileName").Text = currentDatabase & "_moved"
+            C(Frm, "TxtFilePath").Text = Folder
+            C(Frm, "TxtNote").Text = "Opening"
+            Made.Add(currentDatabase & "_moved")
+            CompanyDatabase.Said(Sub() GetType(FrmCreateFileMoveNewDb).GetMethod("RadWizardCycle_Finish", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Frm, {Nothing, EventArgs.Empty}))
+        End Using
+        Assert.AreEqual(1, Directory.GetFiles(Folder, "*.bak").Length)
+        Using Frm As New FrmOpenFile
+            Frm.OpenFile(Path.Combine(Folder, currentDatabase & "_moved", currentDatabase & "_moved.spr"))
+        End Using
+        ' Without the closing of the wizard the balances of the income accounts go to the capital.
+        Assert.AreEqual(Lines(Old), Lines(ClsDb.ExecuteQueryResultTable(Balances)))
+        Assert.AreEqual(OldCapital, Sql(Capital))
+        Assert.AreEqual(0, Sql("SELECT count(*) FROM Tb_AccEntry WHERE KindEntry <> 1"))
+    End Sub
+
+    <Test>
+    Public Sub UnconfirmedDocumentsAndRemittancesHoldTheRotationBack()
+        ClsDb.ExecuteNonQuery("CREATE VIEW Viw_Documents_Test AS SELECT 54 AS KindEntry, 1 AS ID, LOCALTIMESTAMP AS DateEntry, '1' AS No_move, " &
+                              currentLoginBranchId & " AS Branch_ID, false AS Confirm_Status, '' AS Notes, NULL AS R_UID UNION ALL SELECT 71, 2, LOCALTIMESTAMP, '2', " &
+                              currentLoginBranchId & ", false, '', '9'")
+        Using Frm As New FrmCloseFile
+            Frm.Show()
+            StringAssert.Contains(getLanguage(346), CompanyDatabase.Said(Sub() Click(Frm, "BtnNext")))
+            Assert.AreEqual(0, CType(C(Frm, "TabWizard"), TabControl).SelectedIndex)
+        End Using
+        Using Frm As New FrmCreateFileMoveNewDb
+            Frm.Show()
+            Assert.AreEqual(1, CType(C(Frm, "DGEntitiesON2"), DataGridView).Rows(0).Cells("ColCount").Value)
+            Assert.AreEqual(1, CType(C(Frm, "DGRemittNonApprove"), DataGridView).Rows(0).Cells("Col1Count").Value)
+        End Using
+    End Sub
+
+    Private Function Lines(ByVal Balances As DataTable) As String()
+        Return Balances.Rows.Cast(Of DataRow).Where(Function(r) r(0) <> 207).Select(Function(r) String.Join(" ", r.ItemArray)).ToArray
+    End Function
+
+    Private Sub Open(ByVal Database As String)
+        If Database <> Company Then Made.Add(Database)
+        ClsDb.ConnectionData.Database = Database
+        currentDatabase = Database
+    End Sub
+End Class
