@@ -457,8 +457,7 @@ Public Class FrmCloseFile
         On Error Resume Next
         currentDatabaseStatus = 1
         currentDatabase = "master"
-        Dim cmdNewDataBase As New SqlCommand("ALTER DATABASE [" & Replace(DatabaseName, "]", "]]") & "] SET SINGLE_USER WITH ROLLBACK IMMEDIATE " & vbCrLf _
-               & "DROP DATABASE [" & Replace(DatabaseName, "]", "]]") & "]", ClsDb.Connect())
+        Dim cmdNewDataBase As New SqlCommand("DROP DATABASE [" & Replace(DatabaseName, "]", "]]") & "] WITH (FORCE)", ClsDb.Connect())
         cmdNewDataBase.ExecuteNonQuery()
         File.Delete(TxtFilePath.Text)
         FolderFile.Delete(True)
