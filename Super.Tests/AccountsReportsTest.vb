@@ -77,11 +77,11 @@ Public Class AccountsReportsTest
     Public Sub FundsShowTheCashPerCurrencyAndTheirTotalInTheAdjustingCurrency()
         Using Frm As New FrmFunds(New ClsPermission(currentLoginUserId, 1007, currentLoginBranchId))
             Frm.Show()
-            Wait(Frm)
+            Pump(Function() Not Frm.Controls.ContainsKey("waitPanal"))
             Dates(Frm, 2001)
             CType(C(Frm, "CmbAdjustingCurrency"), ComboBox).SelectedValue = Main
             Click(Frm, "BtnPreview")
-            Wait(Frm)
+            Pump(Function() Not Frm.Controls.ContainsKey("waitPanal"))
             Dim Rows = CType(C(Frm, "DgvCurrencies"), DataGridView).Rows.Cast(Of DataGridViewRow)
             Dim Cash = Rows.First(Function(r) Convert.ToString(r.Cells("ColAccount").Value).StartsWith("110101 "))
             Assert.AreEqual({105000, 17000, -88000}, {Cash.Cells("ColSumDebit").Value, Cash.Cells("ColSumCredit").Value, Cash.Cells("ColBalance").Value})
@@ -98,19 +98,11 @@ Public Class AccountsReportsTest
         Dates(Frm, 2001)
         If Choose IsNot Nothing Then Choose(Frm)
         Click(Frm, "BtnDisplay")
-        While Not Frm.Text.Contains("::")
-            Application.DoEvents()
-        End While
+        Pump(Function() Frm.Text.Contains("::"))
         Return Frm
     End Function
 
 
-    ' Until the wait panel of the preview's thread is gone.
-    Private Sub Wait(ByVal Frm As Form)
-        While Frm.Controls.ContainsKey("waitPanal")
-            Application.DoEvents()
-        End While
-    End Sub
 
     Private Function Grid(ByVal Frm As Form) As RadGridView
         Return C(Frm, "DgvAccounts")
@@ -144,6 +136,14 @@ Friend Module AccountsTestHelpers
         From.Checked = True
         From.Value = New Date(Year, 1, 1)
         CType(C(Frm, "DtpToDate"), DateTimePicker).Value = New Date(Year, 12, 31)
+    End Sub
+
+    ' Runs the events until Done holds, for a minute at most.
+    Sub Pump(ByVal Done As Func(Of Boolean))
+        Dim Limit As Date = Now.AddMinutes(1)
+        While Not Done() AndAlso Now < Limit
+            Application.DoEvents()
+        End While
     End Sub
 
     Function Sql(ByVal Text As String) As Object

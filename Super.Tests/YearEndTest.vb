@@ -6,7 +6,9 @@ Imports System.Windows.Forms
 ''' <summary>
 ''' Backup and restore and the year-end rotation through their screens. They replace or add
 ''' databases, so each works on a copy of the company file of the tests, made by P_CopyDatabase, in
-''' a folder the server may write to.
+''' a folder the server may write to; each copy has a name of its own, as a dropped database leaves
+''' dead connections in the pool of its name. As the rotation asks, the documents of the copy that
+''' wait for their confirmation are confirmed first (or, where a view cannot set that, left out).
 ''' </summary>
 <TestFixture>
 Public Class YearEndTest
@@ -21,6 +23,9 @@ Public Class YearEndTest
         Directory.CreateDirectory(Folder)
         Process.Start("chmod", "777 " & Folder).WaitForExit()
         Open(Sql("CALL P_CopyDatabase(olddatabase => '" & Company & "', newfilepath => '" & Folder & "/" & Company & "_" & Made.Count & "')"))
+        ClsDb.ExecuteNonQuery("DO $$DECLARE v text; BEGIN FOR v IN SELECT relname FROM pg_class WHERE relkind = 'v' AND relname LIKE 'viw\_documents\_%' LOOP " &
+                              "BEGIN EXECUTE format('UPDATE dbo.%I SET Confirm_Status = true WHERE NOT Confirm_Status', v); " &
+                              "EXCEPTION WHEN OTHERS THEN EXECUTE format('DELETE FROM dbo.%I WHERE NOT Confirm_Status', v); END; END LOOP; END$$")
     End Sub
 
     <TearDown>
@@ -30,6 +35,8 @@ Public Class YearEndTest
             ClsDb.ExecuteNonQuery("DROP DATABASE IF EXISTS " & Name & " WITH (FORCE)")
         Next
         Directory.Delete(Folder, True)
+        Dim Recent As String = Path.Combine(Application.StartupPath, "Recent.txt")
+        File.WriteAllLines(Recent, File.ReadAllLines(Recent).Where(Function(Line) Not Line.StartsWith(Folder)))
     End Sub
 
     <Test>
@@ -68,11 +75,11 @@ Public Class YearEndTest
         Dim Spr As String
         Using Frm As New FrmCloseFile
             Frm.Show()
-            Click(Frm, "BtnNext")
+            Assert.AreEqual("", CompanyDatabase.Said(Sub() Click(Frm, "BtnNext")))
             CType(C(Frm, "CmbAccountCapital"), ComboBox).SelectedValue = 205
             CType(C(Frm, "CmbAccountCutting"), ComboBox).SelectedValue = 207
             CType(C(Frm, "CmbAccountStoreMaterials"), ComboBox).SelectedValue = 212
-            Click(Frm, "BtnNext")
+            Assert.AreEqual("", CompanyDatabase.Said(Sub() Click(Frm, "BtnNext")))
             ' The closing entry of the main currency takes the sales into the cutting account.
             Dim Entry As DataGridView = C(Frm, "DgvEntry1")
             Assert.IsTrue(Entry.Rows.Cast(Of DataGridViewRow).Any(Function(r) r.Cells(2).Tag = 209 AndAlso N(r.Cells(0).Value) >= 9000))
@@ -84,20 +91,18 @@ Public Class YearEndTest
             Assert.AreEqual(0, Sql("SELECT COALESCE(sum(Debit - Credit), 0) FROM Viw_AccLines WHERE Account_ID = 207 AND Currency_ID = " & Usd))
             C(Frm, "TxtFileName").Text = currentDatabase & "_next"
             C(Frm, "TxtFilePath").Text = Folder
-            Click(Frm, "BtnNext")
+            Assert.AreEqual("", CompanyDatabase.Said(Sub() Click(Frm, "BtnNext")))
             Spr = Path.Combine(Folder, currentDatabase & "_next", currentDatabase & "_next.spr")
             Made.Add(currentDatabase & "_next")
-            Click(Frm, "BtnRotate")
-            While Not File.Exists(Spr) OrElse ClsDb.ConnectionData.Database <> currentDatabase
-                Application.DoEvents()
-            End While
+            Assert.AreEqual("", CompanyDatabase.Said(Sub() Click(Frm, "BtnRotate")))
+            Pump(Function() File.Exists(Spr) AndAlso ClsDb.ConnectionData.Database = currentDatabase)
             Assert.AreEqual(getLanguage(170), C(Frm, "Label22").Text)
         End Using
 
         Dim Balances As String = "SELECT Account_ID, Currency_ID, sum(Debit - Credit) FROM Viw_AccLines GROUP BY 1, 2 HAVING sum(Debit - Credit) <> 0 ORDER BY 1, 2"
         Dim Old As DataTable = ClsDb.ExecuteQueryResultTable(Balances)
         Using Frm As New FrmOpenFile
-            Frm.OpenFile(Spr)
+            Assert.AreEqual("", CompanyDatabase.Said(Sub() Frm.OpenFile(Spr)))
         End Using
         Assert.AreEqual(1, Sql("SELECT count(*) FROM Tb_AccEntry WHERE KindEntry = 1"))
         Assert.AreEqual(0, Sql("SELECT count(*) FROM Tb_AccEntry WHERE KindEntry = 2"))
@@ -133,7 +138,7 @@ Public Class YearEndTest
         End Using
         Assert.AreEqual(1, Directory.GetFiles(Folder, "*.bak").Length)
         Using Frm As New FrmOpenFile
-            Frm.OpenFile(Path.Combine(Folder, currentDatabase & "_moved", currentDatabase & "_moved.spr"))
+            Assert.AreEqual("", CompanyDatabase.Said(Sub() Frm.OpenFile(Path.Combine(Folder, currentDatabase & "_moved", currentDatabase & "_moved.spr"))))
         End Using
         ' Without the closing of the wizard the balances of the income accounts go to the capital.
         Assert.AreEqual(Lines(Old), Lines(ClsDb.ExecuteQueryResultTable(Balances)))
