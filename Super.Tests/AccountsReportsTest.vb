@@ -14,6 +14,7 @@ Public Class AccountsReportsTest
 
     <OneTimeSetUp>
     Public Sub PostEntries()
+        TestCompany.Open()
         Main = Sql("SELECT F_Main_Currency(" & currentLoginBranchId & ")")
         Usd = Sql("INSERT INTO Tb_Currencies (currency_name, Currency_Method, Purchase_Price, Sale_Price) VALUES ('ReportsTest', 0, 1500, 1600) RETURNING ID")
         ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID, Currecny_Order) VALUES (" & currentLoginBranchId & ", " & Usd & ", 99); " &

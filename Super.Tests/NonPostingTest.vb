@@ -6,6 +6,11 @@ Imports Telerik.WinControls.UI
 ''' </summary>
 <TestFixture>
 Public Class NonPostingTest
+    <SetUp>
+    Public Sub Open()
+        TestCompany.Open()
+    End Sub
+
     <Test>
     Public Sub NonPostingListsTheDocumentWhoseEntryIsMissing()
         Dim Voucher As String = "CALL P_Tb_Closing_Ins(code => 17, date => '2003-08-0{0}', accountid => 206, currencyid => 1, note => 'NonPosting', " &

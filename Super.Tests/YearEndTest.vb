@@ -18,6 +18,7 @@ Public Class YearEndTest
 
     <SetUp>
     Public Sub CopyCompany()
+        TestCompany.Open()
         Company = currentDatabase
         If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
         Directory.CreateDirectory(Folder)
@@ -30,7 +31,7 @@ Public Class YearEndTest
 
     <TearDown>
     Public Sub DropCopies()
-        Open(Company)
+        TestCompany.Open()
         For Each Name As String In Made
             ClsDb.ExecuteNonQuery("DROP DATABASE IF EXISTS " & Name & " WITH (FORCE)")
         Next
@@ -67,8 +68,7 @@ Public Class YearEndTest
 
     <Test>
     Public Sub RotationClosesTheYearAndCarriesTheBalancesIntoANewFileThatOpensAndLogsIn()
-        ClsDb.ExecuteNonQuery("UPDATE Tb_AccountsDefault SET Default_Acc_No = 61 WHERE Default_ID = 17; " &
-                              "UPDATE Tb_Users SET Login_Password = 'year' WHERE ID = " & currentLoginUserId)
+        ClsDb.ExecuteNonQuery("UPDATE Tb_AccountsDefault SET Default_Acc_No = 61 WHERE Default_ID = 17")
         Dim Usd As Integer = Sql("INSERT INTO Tb_Currencies (currency_name, Currency_Method, Purchase_Price, Sale_Price) VALUES ('YearEndTest', 0, 1500, 1500) RETURNING ID")
         Post("2002-02-01", "(202, " & Usd & ", 100, 0, 1400), (207, " & Usd & ", 0, 100, 1400), (207, 1, 140000, 0, 1), (201, 1, 0, 140000, 1)")
         Post("2002-03-01", "(201, 1, 9000, 0, 1), (209, 1, 0, 9000, 1)")
@@ -112,10 +112,10 @@ Public Class YearEndTest
         Assert.AreEqual(0, Sql("SELECT count(*) FROM (SELECT 1 FROM Viw_AccLines GROUP BY Currency_ID HAVING sum(Debit - Credit) <> 0) x"))
         Using Frm As New FrmLogin
             Frm.Show()
-            C(Frm, "TxtLoginName").Text = Sql("SELECT Login_Name FROM Tb_Users WHERE ID = " & currentLoginUserId)
-            C(Frm, "TxtLoginPassword").Text = "year"
-            Click(Frm, "BtnLogin")
-            Assert.AreEqual(DialogResult.OK, Frm.DialogResult)
+            C(Frm, "TxtLoginName").Text = TestCompany.AdminName
+            C(Frm, "TxtLoginPassword").Text = TestCompany.AdminPassword
+            Assert.AreEqual("", CompanyDatabase.Said(Sub() Click(Frm, "BtnLogin")))
+            Assert.IsTrue(Frm.IsDisposed)
         End Using
     End Sub
 

@@ -515,11 +515,13 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub MnuFileDb_Backup_Click(sender As Object, e As EventArgs) Handles MnuFileDb_Backup.Click
-        FrmBackup.ShowDialog()
+        FrmBackup.MdiParent = Me
+        FrmBackup.Show()
     End Sub
 
     Private Sub MnuFileDb_Restore_Click(sender As Object, e As EventArgs) Handles MnuFileDb_Restore.Click
-        FrmRetoreBackup.ShowDialog()
+        FrmRetoreBackup.MdiParent = Me
+        FrmRetoreBackup.Show()
     End Sub
 
     Private Sub MnuAccountsChartOfAccounts_Click(sender As Object, e As EventArgs) Handles MnuAccountsChartOfAccounts.Click
@@ -781,9 +783,69 @@ Partial Public Class FrmMain
         FrmExchangeAveragePrices.Show()
     End Sub
 
+    Private Sub MnuRemittanceReceipt_Click(sender As Object, e As EventArgs) Handles MnuRemittanceReceipt.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 6505, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        Dim FrmReceiptRemit As New FrmReceiptRemit(0, myper)
+        FrmReceiptRemit.MdiParent = Me
+        FrmReceiptRemit.Show()
+        FrmReceiptRemit = Nothing
+    End Sub
+
+    Private Sub MnuRemittanceBank_Click(sender As Object, e As EventArgs) Handles MnuRemittanceBank.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 6510, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        Dim FrmRemitBank As New FrmRemitBank(0, myper)
+        FrmRemitBank.MdiParent = Me
+        FrmRemitBank.Show()
+        FrmRemitBank = Nothing
+    End Sub
+
     Private Sub MnuRemittanceApprove_Click(sender As Object, e As EventArgs) Handles MnuRemittanceApprove.Click
         FrmRemittanceApprove.MdiParent = Me
         FrmRemittanceApprove.Show()
+    End Sub
+
+    Private Sub MnuRemittancePaid_Click(sender As Object, e As EventArgs) Handles MnuRemittancePaid.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 6507, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        Dim FrmPaidRemit As New FrmPaidRemit(0, myper)
+        FrmPaidRemit.MdiParent = Me
+        FrmPaidRemit.Show()
+        FrmPaidRemit = Nothing
+    End Sub
+
+    Private Sub MnuRemittanceDeposit_Click(sender As Object, e As EventArgs) Handles MnuRemittanceDeposit.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 6508, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        Dim FrmDepositRemit As New FrmDepositRemit(0, myper)
+        FrmDepositRemit.MdiParent = Me
+        FrmDepositRemit.Show()
+        FrmDepositRemit = Nothing
+    End Sub
+
+    Private Sub MnuRemittanceRedirect_Click(sender As Object, e As EventArgs) Handles MnuRemittanceRedirect.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 6509, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        Dim FrmRedirectRemit As New FrmRedirectRemit(0, myper)
+        FrmRedirectRemit.MdiParent = Me
+        FrmRedirectRemit.Show()
+        FrmRedirectRemit = Nothing
     End Sub
 
     Private Sub MnuRemittanceFaxes_Click(sender As Object, e As EventArgs) Handles MnuRemittanceFaxes.Click
@@ -887,7 +949,8 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub MnuToolsLanguages_Click(sender As Object, e As EventArgs) Handles MnuToolsLanguages.Click
-        FrmSelectLanguage.ShowDialog()
+        FrmSelectLanguage.MdiParent = Me
+        FrmSelectLanguage.Show()
     End Sub
 
     Private Sub MnuToolsCustomize_Click(sender As Object, e As EventArgs) Handles MnuToolsCustomize.Click
@@ -898,6 +961,16 @@ Partial Public Class FrmMain
     Private Sub MnuToolsOptions_Click(sender As Object, e As EventArgs) Handles MnuToolsOptions.Click
         FrmToolsOptions.MdiParent = Me
         FrmToolsOptions.Show()
+    End Sub
+
+    Private Sub MnuToolsNonPosting_Click(sender As Object, e As EventArgs) Handles MnuToolsNonPosting.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 1002, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        FrmNotGenerateEntry.MdiParent = Me
+        FrmNotGenerateEntry.Show()
     End Sub
 
     Private Sub MnuToolsChangePassword_Click(sender As Object, e As EventArgs) Handles MnuToolsChangePassword.Click
@@ -911,7 +984,8 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub MnuHelpAbout_Click(sender As Object, e As EventArgs) Handles MnuHelpAbout.Click
-        FrmAbout.ShowDialog()
+        FrmAbout.MdiParent = Me
+        FrmAbout.Show()
     End Sub
 
 End Class

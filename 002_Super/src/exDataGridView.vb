@@ -6,6 +6,19 @@ Imports System.ComponentModel
 Public Class exDataGridView
     Inherits DataGridView
 
+    ' Mono ends an edit in the new row before it adds that row, so the edited cell still reads
+    ' empty: the handlers then run once the row is in, on the edited cell, as under .NET.
+    Protected Overrides Sub OnCellEndEdit(ByVal e As DataGridViewCellEventArgs)
+        If AllowUserToAddRows AndAlso e.RowIndex = NewRowIndex AndAlso IsHandleCreated Then
+            BeginInvoke(Sub()
+                            CurrentCell = Me(e.ColumnIndex, e.RowIndex)
+                            MyBase.OnCellEndEdit(e)
+                        End Sub)
+        Else
+            MyBase.OnCellEndEdit(e)
+        End If
+    End Sub
+
     ' The documents give a line its own unit list with Cells("ColUnit") = a new cell. Mono inserts
     ' such a cell instead of putting it in the old one's place, which pushes every later cell one
     ' column on; the cell pushed aside is taken out again.
