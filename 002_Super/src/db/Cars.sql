@@ -182,3 +182,7 @@ BEGIN
     WHERE (c.CarNo || ' ' || c.CarName) ILIKE '%' || COALESCE(car, '') || '%'
     ORDER BY 1;
 END$$;
+CREATE OR REPLACE VIEW dbo.Viw_Documents_Cars AS
+  SELECT 203 AS KindEntry, Id AS ID, ExpenseDate AS DateEntry, ExpenseNo AS No_move, ExpenseBranchId AS Branch_ID, true AS Confirm_Status,
+    NULL::text AS Notes, NULL::text AS R_UID
+  FROM Tb_Car_Expense;

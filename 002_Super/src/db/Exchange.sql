@@ -75,3 +75,7 @@ CREATE OR REPLACE PROCEDURE dbo.p_Tb_ExcTeller_Del(id int DEFAULT NULL, INOUT re
   DELETE FROM Tb_ExcTeller WHERE ID = p_tb_excteller_del.id;
   SELECT true
 $$;
+CREATE OR REPLACE VIEW dbo.Viw_Documents_Exchange AS
+  SELECT 54 AS KindEntry, ID, Tran_Date AS DateEntry, Tran_No AS No_move, Branch_ID_F AS Branch_ID, COALESCE(Confirm_Status, false) AS Confirm_Status,
+    Notes, NULL::text AS R_UID
+  FROM Tb_ExcTransactions;

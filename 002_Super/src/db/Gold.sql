@@ -144,3 +144,6 @@ CREATE OR REPLACE PROCEDURE dbo.P_Tb_Gold_Invoice_Del(id int DEFAULT NULL, INOUT
   DELETE FROM Tb_Gold_Invoice WHERE Id = p_tb_gold_invoice_del.id;
   SELECT true
 $$;
+CREATE OR REPLACE VIEW dbo.Viw_Documents_Gold AS
+  SELECT 221 AS KindEntry, Id AS ID, Date AS DateEntry, No AS No_move, BranchId AS Branch_ID, true AS Confirm_Status, Note AS Notes, NULL::text AS R_UID
+  FROM Tb_Gold_Invoice;
