@@ -7,7 +7,7 @@ Public Class FrmBalance
     End Sub
 
     Private Sub FrmBalance_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
-        If e.KeyCode = Keys.Escape Then Call Me.Dispose()
+        If e.KeyCode = Keys.Escape Then Call Me.Close()
     End Sub
 
     Private Sub FrmBalance_Load(sender As Object, e As EventArgs) Handles MyBase.Load

@@ -63,7 +63,7 @@ Public Class FrmMovementInformation
 
     Private Sub FrmMovementInformation_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is on, so Escape reaches the form even while the list has focus.
-        If e.KeyCode = Keys.Escape Then Me.Dispose()
+        If e.KeyCode = Keys.Escape Then Me.Close()
     End Sub
 
     Private Sub FrmMovementInformation_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load

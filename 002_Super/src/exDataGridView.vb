@@ -67,12 +67,13 @@ Public Class exDataGridView
         End Sub
 
         ' The list of the cell: its column's, as .NET's column gives it to every cell (Mono's only to the
-        ' cells made after); Nothing when none.
-        Private Function List() As CurrencyManager
+        ' cells made after); Nothing when none. Not through the grid's binding context: Mono makes the new
+        ' row again when a list first enters it, which in the middle of painting that row fails.
+        Private Function List() As IList
             Dim Column As DataGridViewComboBoxColumn = TryCast(OwningColumn, DataGridViewComboBoxColumn)
             If Column IsNot Nothing AndAlso Column.DataSource IsNot Nothing Then DataSource = Column.DataSource : DisplayMember = Column.DisplayMember : ValueMember = Column.ValueMember
             If DataSource Is Nothing OrElse DataGridView Is Nothing OrElse String.IsNullOrEmpty(ValueMember) Then Return Nothing
-            Return DataGridView.BindingContext(DataSource)
+            Return ListBindingHelper.GetList(DataSource)
         End Function
 
         ' The position in the list of the item whose Member is Value (-1 when none).
@@ -84,7 +85,8 @@ Public Class exDataGridView
         End Function
 
         Private Function Item(ByVal Index As Integer, ByVal Member As String) As Object
-            Return List.GetItemProperties.Find(Member, True).GetValue(List.List(Index))
+            Dim Items As IList = List()
+            Return ListBindingHelper.GetListItemProperties(Items).Find(Member, True).GetValue(Items(Index))
         End Function
     End Class
 End Class

@@ -1,6 +1,7 @@
--- Closing vouchers (document code 17): each line closes the balance of an account in a currency, a
--- debit balance by a credit and the other way round; the closing account takes the difference of
--- all the lines in the voucher currency, at the break-even rates.
+-- Closing vouchers (document code 17): each line is posted as it stands (Read balances gives each
+-- balance of the template accounts the line that closes it, a credit balance a debit and the other
+-- way round); the closing account takes the difference of all the lines in the voucher currency, at
+-- the break-even rates.
 CREATE TABLE dbo.Tb_Closing (Id serial PRIMARY KEY, No int NOT NULL, Date timestamp NOT NULL, AccountId int NOT NULL REFERENCES Tb_AccountsChart,
   CurrencyId int NOT NULL REFERENCES Tb_Currencies, Note text NOT NULL DEFAULT '', UserId int, BranchId int NOT NULL);
 CREATE TABLE dbo.Tb_Closing_Det (ClosingId int NOT NULL REFERENCES Tb_Closing ON DELETE CASCADE, AccountId int NOT NULL REFERENCES Tb_AccountsChart,
@@ -20,12 +21,12 @@ BEGIN
     FROM json_to_recordset(p_details) x(accountid int, currencyid int, debit numeric, credit numeric, note text);
   e := F_AccEntry_New(17, p_id, h.Date, h.BranchId, h.UserId, h.Note);
   INSERT INTO Tb_AccEntry_Det (Entry_ID, Account_ID, Currency_ID, Debit, Credit, ExchangePrice, Notes)
-    SELECT e, l.AccountId, l.CurrencyId, l.Credit, l.Debit, r.p, l.Note
+    SELECT e, l.AccountId, l.CurrencyId, l.Debit, l.Credit, r.p, l.Note
     FROM Tb_Closing_Det l CROSS JOIN LATERAL (SELECT COALESCE((SELECT Price FROM F_Get_Exchange_Rate(l.CurrencyId,
       F_Main_Currency(h.BranchId), 2, NULL, h.BranchId, 0, h.UserId)), 1) AS p) r
     WHERE l.ClosingId = p_id;
   INSERT INTO Tb_AccEntry_Det (Entry_ID, Account_ID, Currency_ID, Debit, Credit, ExchangePrice, Notes)
-    SELECT e, h.AccountId, h.CurrencyId, greatest(s.v, 0), greatest(-s.v, 0), COALESCE((SELECT Price FROM F_Get_Exchange_Rate(h.CurrencyId,
+    SELECT e, h.AccountId, h.CurrencyId, greatest(-s.v, 0), greatest(s.v, 0), COALESCE((SELECT Price FROM F_Get_Exchange_Rate(h.CurrencyId,
       F_Main_Currency(h.BranchId), 2, NULL, h.BranchId, 0, h.UserId)), 1), h.Note
     FROM (SELECT round(sum((l.Debit - l.Credit) * COALESCE((SELECT CASE r.Method WHEN 1 THEN 1 / r.Price ELSE r.Price END
         FROM F_Get_Exchange_Rate(l.CurrencyId, h.CurrencyId, 2, NULL, h.BranchId, 0, h.UserId) r), 1))::numeric, 4) AS v

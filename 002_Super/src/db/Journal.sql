@@ -4,7 +4,8 @@
 -- Tb_AccEntry_Det, one amount on one account in one currency each. ExchangePrice is the price of the
 -- line currency against the main currency of the branch, used as Currency_Method says; the trigger
 -- stores the line in the main currency, debit minus credit, in ExchangeValue. Balances are the sums
--- of Debit - Credit over the entries that are not cancelled.
+-- of Credit - Debit over the entries that are not cancelled, as the program reads them: 0 or less a
+-- debit balance (text 54), above 0 a credit balance (55).
 -- A document procedure posts with F_AccEntry_New(kind, move id, date, branch, user, note), which
 -- returns the header of the entry of that document (kept with its id when the document is saved
 -- again, its lines dropped), then inserts the lines; deleting the document deletes its entry (the
@@ -58,10 +59,10 @@ BEGIN
   returnsuccess := true;
 END$$;
 
--- Balance per currency, Debit - Credit, of an account in the entries of the branch.
+-- Balance per currency, Credit - Debit, of an account in the entries of the branch.
 CREATE OR REPLACE FUNCTION dbo.F_Read_BalanceAccount(p_account int, p_user int, p_branch int)
 RETURNS TABLE (Currency_ID int, Currency_name text, Balance numeric) LANGUAGE sql STABLE AS $$
-  SELECT c.ID, c.currency_name, sum(d.Debit - d.Credit)
+  SELECT c.ID, c.currency_name, sum(d.Credit - d.Debit)
   FROM Tb_AccEntry_Det d JOIN Tb_AccEntry e ON e.ID = d.Entry_ID JOIN Tb_Currencies c ON c.ID = d.Currency_ID
   WHERE d.Account_ID = p_account AND e.Branch_ID = p_branch AND NOT e.Cancel_Status
   GROUP BY c.ID, c.currency_name ORDER BY c.ID
@@ -69,11 +70,11 @@ $$;
 CREATE OR REPLACE FUNCTION dbo.F_Get_Balance_Account(p_account int, p_currency int, p_user int, p_branch int) RETURNS float8 LANGUAGE sql STABLE AS $$
   SELECT COALESCE((SELECT b.Balance FROM F_Read_BalanceAccount(p_account, p_user, p_branch) b WHERE b.Currency_ID = p_currency), 0)
 $$;
--- A cash account (under the roles 1 and 2) may not pay more than its balance.
+-- A cash account (under the roles 1 and 2) may not pay more than its (debit) balance.
 CREATE OR REPLACE PROCEDURE dbo.P_Checkup_AccountBalance_Exceed(account_id int DEFAULT NULL, currency_id int DEFAULT NULL, amount float8 DEFAULT NULL,
   branch_id int DEFAULT NULL, user_id int DEFAULT NULL, INOUT process boolean DEFAULT NULL) LANGUAGE sql AS $$
   SELECT account_id NOT IN (SELECT a.ID FROM F_LoadAccountsDefault('1, 2', 0, 0, 0) a)
-    OR F_Get_Balance_Account(account_id, currency_id, user_id, branch_id) >= amount
+    OR -F_Get_Balance_Account(account_id, currency_id, user_id, branch_id) >= amount
 $$;
 -- 1 the date may take entries, 2 it may not: it is later than today.
 CREATE OR REPLACE FUNCTION dbo.F_Checkup_EntryDate(p_date date, p_branch int, p_user int) RETURNS int LANGUAGE sql STABLE AS $$
