@@ -74,27 +74,26 @@ Public Class exDataGridView
         End Sub
 
         ' The list of the cell: its column's, as .NET's column gives it to every cell (Mono's only to the
-        ' cells made after); Nothing when none. Read from the source itself: the grid's binding context,
-        ' made at the first paint of a window without bound controls, would rebind the grid as it paints.
+        ' cells made after); Nothing when none. Not through the grid's binding context: Mono makes the new
+        ' row again when a list first enters it, which in the middle of painting that row fails.
         Private Function List() As IList
             Dim Column As DataGridViewComboBoxColumn = TryCast(OwningColumn, DataGridViewComboBoxColumn)
             If Column IsNot Nothing AndAlso Column.DataSource IsNot Nothing Then DataSource = Column.DataSource : DisplayMember = Column.DisplayMember : ValueMember = Column.ValueMember
             If DataSource Is Nothing OrElse DataGridView Is Nothing OrElse String.IsNullOrEmpty(ValueMember) Then Return Nothing
-            Return If(TypeOf DataSource Is IListSource, CType(DataSource, IListSource).GetList(), TryCast(DataSource, IList))
+            Return ListBindingHelper.GetList(DataSource)
         End Function
 
-        ' The position in the list of the item whose Member is Value (-1 when none, or no list).
+        ' The position in the list of the item whose Member is Value (-1 when none).
         Private Function IndexOf(ByVal Member As String, ByVal Value As Object) As Integer
-            Dim Items As IList = List()
-            For i As Integer = 0 To If(Items Is Nothing, 0, Items.Count) - 1
+            For i As Integer = 0 To List.Count - 1
                 If Convert.ToString(Item(i, Member)) = Convert.ToString(Value) Then Return i
             Next
             Return -1
         End Function
 
         Private Function Item(ByVal Index As Integer, ByVal Member As String) As Object
-            Dim Row As Object = List()(Index)
-            Return TypeDescriptor.GetProperties(Row).Find(Member, True).GetValue(Row)
+            Dim Items As IList = List()
+            Return ListBindingHelper.GetListItemProperties(Items).Find(Member, True).GetValue(Items(Index))
         End Function
     End Class
 End Class
