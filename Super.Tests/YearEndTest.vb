@@ -99,7 +99,8 @@ Public Class YearEndTest
             Assert.AreEqual(getLanguage(170), C(Frm, "Label22").Text)
         End Using
 
-        Dim Balances As String = "SELECT Account_ID, Currency_ID, sum(Debit - Credit) FROM Viw_AccLines GROUP BY 1, 2 HAVING sum(Debit - Credit) <> 0 ORDER BY 1, 2"
+        ' The first-time goods the new year posts for the stock of the stores left aside.
+        Dim Balances As String = "SELECT Account_ID, Currency_ID, sum(Debit - Credit) FROM Viw_AccLines WHERE KindEntry <> 103 GROUP BY 1, 2 HAVING sum(Debit - Credit) <> 0 ORDER BY 1, 2"
         Dim Old As DataTable = ClsDb.ExecuteQueryResultTable(Balances)
         Using Frm As New FrmOpenFile
             Assert.AreEqual("", CompanyDatabase.Said(Sub() Frm.OpenFile(Spr)))
