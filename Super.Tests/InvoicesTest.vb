@@ -49,13 +49,17 @@ Public Class InvoicesTest
     End Sub
 
     <Test>
-    Public Sub SaleTakesTheGoodsOut()
+    Public Sub SaleTakesTheGoodsOutAndIsDeleted()
         Using Frm As New FrmMaterialsInvoice(0, 102, New ClsPermission(currentLoginUserId, 7004, currentLoginBranchId))
             Frm.Show()
             Line(Frm, 1, 80, 0)
             Said(Sub() Click(Frm, "BtnSave"))
             Dim Id As Integer = ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Material_Invoice WHERE InvoiceCode = 102").Rows(0)(0)
             Assert.AreEqual({0, 1}, Row("SELECT InvoiceInput, InvoiceOutput FROM Tb_Material_Invoice_Det WHERE InvoiceId = " & Id))
+            ' Browsed back to and deleted, the invoice goes with its lines and entry.
+            Browse(Frm)
+            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnDelete")))
+            Assert.AreEqual({0, 0}, Row("SELECT (SELECT count(*) FROM Tb_Material_Invoice_Det WHERE InvoiceId = " & Id & "), (SELECT count(*) FROM Tb_AccEntry WHERE KindEntry = 102 AND MoveID = " & Id & ")"))
         End Using
     End Sub
 

@@ -374,6 +374,26 @@ Partial Public Class FrmMaterialsInvoice
         End If
     End Sub
 
+    Private Sub LnkCheck_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LnkCheck.LinkClicked
+        FrmCheckData.CheckData = CheckData
+        If FrmCheckData.ShowDialog() = Windows.Forms.DialogResult.OK Then CheckData = FrmCheckData.CheckData
+    End Sub
+
+    Private Sub BtnDelete_Click(sender As Object, e As EventArgs) Handles BtnDelete.Click
+        If Not Permission.Delete Then
+            MsgBox(getLanguage(367), MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161))
+            Return
+        End If
+        If MessageQuestionDelete() = MsgBoxResult.Yes Then
+            If executeProcedure("P_Tb_Material_Invoice_Del", {New SqlClient.SqlParameter("@Id", Val(BtnSave.Tag))}) Then
+                MsgBox(getLanguage(170), MsgBoxStyle.OkOnly + MsgBoxStyle.Information + msgBoxAlignment(), getLanguage(114))
+                BtnNew_Click(Nothing, Nothing)
+            Else
+                MsgBox(getLanguage(177), MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161))
+            End If
+        End If
+    End Sub
+
     Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles BtnSave.Click
         If Not CheckActiveAndCountEntries() Then Exit Sub
         ' With option 8 off, the entry-time check runs only when the date was changed from the
