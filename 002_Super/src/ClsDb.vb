@@ -47,6 +47,17 @@ Public Module ClsDb
         Return Sql
     End Function
 
+    ''' <summary>
+    ''' The command of Sql with Values bound to the placeholders @0, @1 … written in it.
+    ''' </summary>
+    Friend Function Command(ByVal Sql As String, ByVal Values() As Object) As SqlCommand
+        Dim Cmd As New SqlCommand(Sql, Connect)
+        For i As Integer = 0 To If(Values Is Nothing, -1, Values.Length - 1)
+            Cmd.Parameters.AddWithValue("@" & i, Values(i))
+        Next
+        Return Cmd
+    End Function
+
     Friend Function FillTable(ByVal Cmd As SqlCommand) As DataTable
         Dim Dt As New DataTable("Table")
         Dim Adp As New SqlDataAdapter(Cmd)
@@ -54,20 +65,20 @@ Public Module ClsDb
         Return Dt
     End Function
 
-    Public Function GetDataTable(ByVal Table As String, ByVal Fields As String, ByVal Where As String, Optional ByVal OrderBy As String = "") As DataTable
-        Return FillTable(New SqlCommand(SelectText(Table, Fields, Where, OrderBy), Connect))
+    Public Function GetDataTable(ByVal Table As String, ByVal Fields As String, ByVal Where As String, Optional ByVal OrderBy As String = "", Optional ByVal Values() As Object = Nothing) As DataTable
+        Return FillTable(Command(SelectText(Table, Fields, Where, OrderBy), Values))
     End Function
 
-    Public Function GetRecords(ByVal Table As String, ByVal Fields As String, ByVal Where As String, ByVal OrderBy As String) As SqlDataReader
-        Return New SqlCommand(SelectText(Table, Fields, Where, OrderBy), Connect).ExecuteReader()
+    Public Function GetRecords(ByVal Table As String, ByVal Fields As String, ByVal Where As String, ByVal OrderBy As String, Optional ByVal Values() As Object = Nothing) As SqlDataReader
+        Return Command(SelectText(Table, Fields, Where, OrderBy), Values).ExecuteReader()
     End Function
 
-    Public Function ExecuteQueryResultTable(ByVal Sql As String) As DataTable
-        Return FillTable(New SqlCommand(Sql, Connect))
+    Public Function ExecuteQueryResultTable(ByVal Sql As String, ByVal ParamArray Values() As Object) As DataTable
+        Return FillTable(Command(Sql, Values))
     End Function
 
-    Public Function ExecuteNonQuery(ByVal Sql As String) As Integer
-        Return New SqlCommand(Sql, Connect).ExecuteNonQuery()
+    Public Function ExecuteNonQuery(ByVal Sql As String, ByVal ParamArray Values() As Object) As Integer
+        Return Command(Sql, Values).ExecuteNonQuery()
     End Function
 
     ''' <summary>
@@ -76,8 +87,8 @@ Public Module ClsDb
     ''' </summary>
     Public Sub FillCombo(ByVal Cmb As ComboBox, ByVal Table As String, ByVal DisplayMember As String, ByVal ValueMember As String,
                          Optional ByVal FirstItemText As String = "", Optional ByVal FirstItemValue As Integer = 0,
-                         Optional ByVal Where As String = "", Optional ByVal OrderBy As String = "")
-        Dim Dt As DataTable = GetDataTable(Table, ValueMember & " AS id, " & DisplayMember & " AS value", Where, OrderBy)
+                         Optional ByVal Where As String = "", Optional ByVal OrderBy As String = "", Optional ByVal Values() As Object = Nothing)
+        Dim Dt As DataTable = GetDataTable(Table, ValueMember & " AS id, " & DisplayMember & " AS value", Where, OrderBy, Values)
         If FirstItemText IsNot Nothing AndAlso FirstItemText.Length > 0 Then
             Dim Row As DataRow = Dt.NewRow
             Row("id") = FirstItemValue
@@ -92,10 +103,10 @@ Public Module ClsDb
     ''' <summary>
     ''' The rows of Table whose display text contains TextSearch, whatever the letter case.
     ''' </summary>
-    Private Function SearchTable(ByVal TextSearch As String, ByVal Table As String, ByVal DisplayMember As String, ByVal ValueMember As String, ByVal Where As String) As DataTable
+    Private Function SearchTable(ByVal TextSearch As String, ByVal Table As String, ByVal DisplayMember As String, ByVal ValueMember As String, ByVal Where As String, Optional ByVal Values() As Object = Nothing) As DataTable
         Dim Condition As String = "UPPER(" & DisplayMember & ") LIKE UPPER(@TextSearch)"
         If Where IsNot Nothing AndAlso Where.Trim.Length > 0 Then Condition &= " AND (" & Where & ")"
-        Dim Cmd As New SqlCommand(SelectText(Table, ValueMember & " AS id, " & DisplayMember & " AS value", Condition, "value"), Connect)
+        Dim Cmd As SqlCommand = Command(SelectText(Table, ValueMember & " AS id, " & DisplayMember & " AS value", Condition, "value"), Values)
         Cmd.Parameters.AddWithValue("@TextSearch", "%" & TextSearch.Trim & "%")
         Return FillTable(Cmd)
     End Function
@@ -104,8 +115,8 @@ Public Module ClsDb
     ''' Search in a combo box: the text typed in it is looked up and the matches replace its list
     ''' (the first one selected); the list drops down when there is more than one.
     ''' </summary>
-    Public Sub FillAccount(ByVal Cmb As ComboBox, ByVal Table As String, ByVal DisplayMember As String, ByVal Where As String)
-        Dim Dt As DataTable = SearchTable(Cmb.Text, Table, DisplayMember, "ID", Where)
+    Public Sub FillAccount(ByVal Cmb As ComboBox, ByVal Table As String, ByVal DisplayMember As String, ByVal Where As String, Optional ByVal Values() As Object = Nothing)
+        Dim Dt As DataTable = SearchTable(Cmb.Text, Table, DisplayMember, "ID", Where, Values)
         Cmb.DataSource = Dt
         Cmb.DisplayMember = "value"
         Cmb.ValueMember = "id"

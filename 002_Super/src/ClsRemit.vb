@@ -74,10 +74,10 @@ Friend Class ClsRemit
             ClsDb.FillCombo(Cmb, "Tb_CommissionsDefined", "CommisionDesc", "ID", "(" & getLanguage(100) & ")", 0, "CommisionDesc_Visible = 1", "ID")
         Next
         For Each Cmb As ComboBox In {CmbRemitCurrency, CmbRecCurrency, CmbRecCommCurrency, CmbSenCurrency, CmbSenCommCurrency}
-            ClsDb.FillCombo(Cmb, "Viw_Branch_Currencies", "currency_name", "Currecny_ID", "", 0, "Branch_ID = " & Val(currentLoginBranchId), "Currecny_Order")
+            ClsDb.FillCombo(Cmb, "Viw_Branch_Currencies", "currency_name", "Currecny_ID", "", 0, "Branch_ID = @0", "Currecny_Order", {currentLoginBranchId})
         Next
         ClsDb.FillCombo(CmbReason, "Tb_ExcReasons", "Reason_Desc", "ID", "(" & getLanguage(100) & ")", 0,
-                        "IS_Active = 1 AND Display_Type IN (0, 1) AND Branch_id IN (0, " & Val(currentLoginBranchId) & ")", "Reason_Desc")
+                        "IS_Active = 1 AND Display_Type IN (0, 1) AND Branch_id IN (0, @0)", "Reason_Desc", {currentLoginBranchId})
         BtnNew_Click(BtnNew, Nothing)
         If ReadMoveId > 0 Then ReadData()
     End Sub
@@ -194,8 +194,8 @@ Friend Class ClsRemit
             CmbRecAccount.Text = ""
             CmbRecAccount.DropDownStyle = ComboBoxStyle.DropDown
         Else
-            ClsDb.FillCombo(CmbRecAccount, "F_LoadAccountsDefault('" & IIf(CmbRecMethod.SelectedIndex = 0, "1, 2", "3, 4") & "', " & Val(CmbRecCurrency.SelectedValue) & ", " &
-                            Val(currentLoginBranchId) & ", " & Val(currentLoginUserId) & ")", "Acc_No+'-'+Acc_Serial_No+' '+Acc_Name", "ID", "", 0, "Branch_ID = " & Val(currentLoginBranchId), "")
+            ClsDb.FillCombo(CmbRecAccount, "F_LoadAccountsDefault(@0, @1, @2, @3)", "Acc_No+'-'+Acc_Serial_No+' '+Acc_Name", "ID", "", 0, "Branch_ID = @2", "",
+                            {IIf(CmbRecMethod.SelectedIndex = 0, "1, 2", "3, 4"), Val(CmbRecCurrency.SelectedValue), currentLoginBranchId, currentLoginUserId})
             CmbRecAccount.DropDownStyle = ComboBoxStyle.DropDownList
         End If
         If sender Is CmbRecCurrency Then CmbRecCommCurrency.SelectedValue = CmbRecCurrency.SelectedValue
@@ -206,9 +206,9 @@ Friend Class ClsRemit
     Private Sub CmbSenCurrency_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbSenCurrency.SelectedIndexChanged
         If Reading OrElse Val(CmbSenCurrency.SelectedValue) = 0 Then Exit Sub
         ' The agents' accounts and the accounts of the remittances our branches pay (role 24), banks too for a bank remittance.
-        ClsDb.FillCombo(CmbSenAccount, "F_LoadAccountSearchBy(4, " & Val(CmbSenCurrency.SelectedValue) & ", " & Val(currentLoginBranchId) & ", " & Val(currentLoginUserId) & ")",
-                        "Acc_No+'-'+Acc_Serial_No+' '+Acc_Name", "ID", "", 0, "ID IN (SELECT Account_ID FROM Tb_Agents) OR ID IN (SELECT ID FROM F_LoadAccountsDefault('" &
-                        IIf(Kind = 74, "3, 4, 24", "24") & "', 0, " & Val(currentLoginBranchId) & ", " & Val(currentLoginUserId) & "))", "")
+        ClsDb.FillCombo(CmbSenAccount, "F_LoadAccountSearchBy(4, @0, @1, @2)", "Acc_No+'-'+Acc_Serial_No+' '+Acc_Name", "ID", "", 0,
+                        "ID IN (SELECT Account_ID FROM Tb_Agents) OR ID IN (SELECT ID FROM F_LoadAccountsDefault(@3, 0, @1, @2))", "",
+                        {Val(CmbSenCurrency.SelectedValue), currentLoginBranchId, currentLoginUserId, IIf(Kind = 74, "3, 4, 24", "24")})
         CmbSenCommCurrency.SelectedValue = CmbSenCurrency.SelectedValue
         SetPrice(CmbRemitCurrency, CmbSenCurrency, CmbSenAccount, TxtSenPrice, CmbSenPriceMethod, KindPrice.Purchase)
         SetPrice(CmbSenCommCurrency, CmbSenCurrency, Nothing, TxtSenCommPrice, CmbSenCommPriceMethod, KindPrice.Breakeven)
@@ -222,7 +222,7 @@ Friend Class ClsRemit
     Private Sub CmbSenAccount_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbSenAccount.SelectedIndexChanged
         If Reading Then Exit Sub
         If CmbSenAgentBranch IsNot Nothing Then ClsDb.FillCombo(CmbSenAgentBranch, "Tb_Agents", "Agent_Name", "ID", "(" & getLanguage(100) & ")", 0,
-                                                                "Account_ID = " & Val(CmbSenAccount.SelectedValue), "Agent_Name")
+                                                                "Account_ID = @0", "Agent_Name", {Val(CmbSenAccount.SelectedValue)})
         SetPrice(CmbRemitCurrency, CmbSenCurrency, CmbSenAccount, TxtSenPrice, CmbSenPriceMethod, KindPrice.Purchase)
     End Sub
 
@@ -235,8 +235,8 @@ Friend Class ClsRemit
     Private Sub CmbRecAccount_KeyPress(sender As Object, e As KeyPressEventArgs) Handles CmbRecAccount.KeyPress
         If Asc(e.KeyChar) = 13 AndAlso CmbRecAccount.DropDownStyle = ComboBoxStyle.DropDown AndAlso CmbRecAccount.Text.Trim.Length > 0 Then
             CmbRecAccount.Tag = 1
-            ClsDb.FillAccount(CmbRecAccount, "F_LoadAccountSearchBy(4, " & Val(CmbRecCurrency.SelectedValue) & ", " & currentLoginBranchId & ", " & currentLoginUserId & ")",
-                              "Acc_No +'-'+ Acc_Serial_No +' '+Acc_Name", "Acc_Kind=0 AND Branch_ID=" & Val(currentLoginBranchId))
+            ClsDb.FillAccount(CmbRecAccount, "F_LoadAccountSearchBy(4, @0, @1, @2)", "Acc_No +'-'+ Acc_Serial_No +' '+Acc_Name", "Acc_Kind=0 AND Branch_ID=@1",
+                              {Val(CmbRecCurrency.SelectedValue), currentLoginBranchId, currentLoginUserId})
             CmbRecAccount.Tag = 0
             CmbRecAccount_SelectedIndexChanged(sender, Nothing)
         End If
@@ -355,7 +355,7 @@ Friend Class ClsRemit
                                   "bn.Card_Address AS BeneficiaryCardAddress, bn.Card_Mob1, ia.Acc_No + '-' + ia.Acc_Serial_No + ' ' + ia.Acc_Name AS InAccountName, " &
                                   "co.Country_name, bk.Bank_Address AS BankAddress, bk.Code_Type, bk.Code_No, " &
                                   "c.Check_No, c.Check_Date, c.Maturity_Date, c.Bank_Name, c.Bank_Branch_Name, c.Bank_Address, c.Beneficiary_Name",
-                                  "s.ID = " & ReadMoveId & " AND s.R_Kind = " & Kind, "")
+                                  "s.ID = @0 AND s.R_Kind = @1", "", {ReadMoveId, Kind})
         End If
         If DR IsNot Nothing AndAlso DR.HasRows Then
             DR.Read()
@@ -389,7 +389,7 @@ Friend Class ClsRemit
             Else
                 OneRow(CmbCountry, DR("Country_ID"), DR("Country_name").ToString)
                 If CmbCity IsNot Nothing Then
-                    ClsDb.FillCombo(CmbCity, "Tb_Country_Cities", "City_Name", "ID", "", 0, "Parent_ID = " & Val(DR("Country_ID").ToString), "")
+                    ClsDb.FillCombo(CmbCity, "Tb_Country_Cities", "City_Name", "ID", "", 0, "Parent_ID = @0", "", {Val(DR("Country_ID").ToString)})
                     CmbCity.SelectedValue = CInt(Val(DR("City_ID").ToString))
                 End If
             End If

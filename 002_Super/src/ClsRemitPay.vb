@@ -65,14 +65,14 @@ Friend Class ClsRemitPay
         setFormatDateTimePicker(DtpPayDate, False)
         CommKinds = ClsDb.GetDataTable("Tb_CommissionsDefined", "ID, Commision_Type", "")
         If CmbPayCurrency.DataSource Is Nothing Then
-            ClsDb.FillCombo(CmbPayCurrency, "Viw_Branch_Currencies", "currency_name", "Currecny_ID", "", 0, "Branch_ID = " & Val(currentLoginBranchId), "Currecny_Order")
+            ClsDb.FillCombo(CmbPayCurrency, "Viw_Branch_Currencies", "currency_name", "Currecny_ID", "", 0, "Branch_ID = @0", "Currecny_Order", {currentLoginBranchId})
             If CmbReason IsNot Nothing Then ClsDb.FillCombo(CmbReason, "Tb_ExcReasons", "Reason_Desc", "ID", "(" & getLanguage(100) & ")", 0,
-                                                            "IS_Active = 1 AND Display_Type IN (0, 1) AND Branch_id IN (0, " & Val(currentLoginBranchId) & ")", "Reason_Desc")
+                                                            "IS_Active = 1 AND Display_Type IN (0, 1) AND Branch_id IN (0, @0)", "Reason_Desc", {currentLoginBranchId})
             If CmbPayComm IsNot Nothing Then ClsDb.FillCombo(CmbPayComm, "Tb_CommissionsDefined", "CommisionDesc", "ID", "(" & getLanguage(100) & ")", 0, "CommisionDesc_Visible = 1 AND ID = 1", "")
         End If
         If CmbSearchCurrency IsNot Nothing Then
             CmbSearchCurrency.Items.Clear()
-            ClsDb.FillCombo(CmbSearchCurrency, "Viw_Branch_Currencies", "currency_name", "Currecny_ID", getLanguage(547), 0, "Branch_ID = " & Val(currentLoginBranchId), "Currecny_Order")
+            ClsDb.FillCombo(CmbSearchCurrency, "Viw_Branch_Currencies", "currency_name", "Currecny_ID", getLanguage(547), 0, "Branch_ID = @0", "Currecny_Order", {currentLoginBranchId})
             CType(DgvResult.Columns("ColStatus"), DataGridViewComboBoxColumn).Items.AddRange(getLanguage(766), getLanguage(785), getLanguage(325))
         End If
         BtnNew_Click(Nothing, Nothing)
@@ -174,8 +174,8 @@ Friend Class ClsRemitPay
         OptPayment.Visible = CmbPayMethod.SelectedIndex = 1
         OptCheck.Visible = OptPayment.Visible
         LnkCheck.Visible = OptPayment.Visible And OptCheck.Checked
-        ClsDb.FillCombo(CmbPayAccount, "F_LoadAccountsDefault('" & IIf(CmbPayMethod.SelectedIndex = 0, "1, 2", "3, 4") & "', " & Val(CmbPayCurrency.SelectedValue) & ", " &
-                        Val(currentLoginBranchId) & ", " & Val(currentLoginUserId) & ")", "Acc_No+'-'+Acc_Serial_No+' '+Acc_Name", "ID", "", 0, "Branch_ID = " & Val(currentLoginBranchId), "")
+        ClsDb.FillCombo(CmbPayAccount, "F_LoadAccountsDefault(@0, @1, @2, @3)", "Acc_No+'-'+Acc_Serial_No+' '+Acc_Name", "ID", "", 0, "Branch_ID = @2", "",
+                        {IIf(CmbPayMethod.SelectedIndex = 0, "1, 2", "3, 4"), Val(CmbPayCurrency.SelectedValue), currentLoginBranchId, currentLoginUserId})
         SetPrice()
     End Sub
 
@@ -193,16 +193,16 @@ Friend Class ClsRemitPay
     ' On the redirect screen the agent's offices of the account.
     Private Sub CmbPayAccount_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbPayAccount.SelectedIndexChanged
         If CmbPayAgent IsNot Nothing Then ClsDb.FillCombo(CmbPayAgent, "Tb_Agents", "Agent_Name", "ID", "(" & getLanguage(100) & ")", 0,
-                                                          "Account_ID = " & Val(CmbPayAccount.SelectedValue), "Agent_Name")
+                                                          "Account_ID = @0", "Agent_Name", {Val(CmbPayAccount.SelectedValue)})
         SetPrice()
     End Sub
 
     ' Enter on a typed account looks it up: any account to deposit into, an agent's account to redirect to.
     Private Sub CmbPayAccount_KeyDown(sender As Object, e As KeyEventArgs) Handles CmbPayAccount.KeyDown
         If e.KeyCode <> Keys.Enter OrElse CmbPayAccount.DropDownStyle = ComboBoxStyle.DropDownList OrElse CmbPayAccount.Text.Trim.Length = 0 Then Exit Sub
-        ClsDb.FillAccount(CmbPayAccount, "F_LoadAccountSearchBy(4, " & Val(CmbPayCurrency.SelectedValue) & ", " & Val(currentLoginBranchId) & ", " & Val(currentLoginUserId) & ")",
-                          "Acc_No +'-'+ Acc_Serial_No +' '+Acc_Name", "Acc_Kind = 0 AND Branch_ID = " & Val(currentLoginBranchId) &
-                          IIf(Kind = 78, " AND ID IN (SELECT Account_ID FROM Tb_Agents)", ""))
+        ClsDb.FillAccount(CmbPayAccount, "F_LoadAccountSearchBy(4, @0, @1, @2)", "Acc_No +'-'+ Acc_Serial_No +' '+Acc_Name",
+                          "Acc_Kind = 0 AND Branch_ID = @1" & IIf(Kind = 78, " AND ID IN (SELECT Account_ID FROM Tb_Agents)", ""),
+                          {Val(CmbPayCurrency.SelectedValue), currentLoginBranchId, currentLoginUserId})
         CmbPayAccount_SelectedIndexChanged(CmbPayAccount, Nothing)
         e.Handled = True
     End Sub
@@ -323,7 +323,7 @@ Friend Class ClsRemitPay
             New Microsoft.Reporting.WinForms.ReportParameter("FormatDate", ClsSetting.DateFormat),
             New Microsoft.Reporting.WinForms.ReportParameter("FormatTime", ClsSetting.TimeFormat),
             New Microsoft.Reporting.WinForms.ReportParameter("LoginName", currentLoginUserName)}
-        Dim Viewer As New FrmPrintViewer({New Microsoft.Reporting.WinForms.ReportDataSource("DataSet1", ClsDb.GetDataTable(View, "*", "ID = " & Id, ""))}, False)
+        Dim Viewer As New FrmPrintViewer({New Microsoft.Reporting.WinForms.ReportDataSource("DataSet1", ClsDb.GetDataTable(View, "*", "ID = @0", "", {Id}))}, False)
         Viewer.RptViewer.LocalReport.ReportPath = ClsReport.CreateReportWithFormat(Report, Application.StartupPath & "\report\", Parameters, Nothing)
         Viewer.RptViewer.RefreshReport()
         If ClsOption.GetOptionScalar(IntOption.ShowDialog) Then Viewer.Show() Else ClsReport.PrintReport(Viewer.RptViewer.LocalReport, ClsSetting.PrinterName)
@@ -411,7 +411,7 @@ Friend Class ClsRemitPay
     ''' left out of what was paid, a new one settles all that is left, in the remittance currency.
     ''' </summary>
     Friend Sub ShowRemit(ByVal RemitId As Integer, Optional ByVal Own As Double = 0)
-        Dim DT As DataTable = ClsDb.GetDataTable("Viw_Rem_ReadyToPay", "*", "ID = " & RemitId, "")
+        Dim DT As DataTable = ClsDb.GetDataTable("Viw_Rem_ReadyToPay", "*", "ID = @0", "", {RemitId})
         If DT.Rows.Count = 0 Then Exit Sub
         Dim R As DataRow = DT.Rows(0)
         LblRemitGeneralNo.Tag = R("ID")
@@ -449,7 +449,7 @@ Friend Class ClsRemitPay
                                     "LEFT JOIN Tb_AccountsChart a ON a.ID = p.Paid_Account_ID",
                                     "p.*, rv.F_Name + ' ' + rv.L_Name AS ReceiverName, a.Acc_No + '-' + a.Acc_Serial_No + ' ' + a.Acc_Name AS AccountName, " &
                                     "c.Check_No, c.Check_Date, c.Maturity_Date, c.Bank_Name, c.Bank_Branch_Name, c.Bank_Address, c.Beneficiary_Name",
-                                    "p.ID = " & ReadMoveId & " AND p.P_Kind = " & Kind, "")
+                                    "p.ID = @0 AND p.P_Kind = @1", "", {ReadMoveId, Kind})
         End If
         If DT Is Nothing OrElse DT.Rows.Count = 0 Then
             NotFound()

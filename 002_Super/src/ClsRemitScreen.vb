@@ -173,8 +173,8 @@ Friend MustInherit Class ClsRemitScreen
 
     ' The count of the documents the user may read, locked ones only with the right 2005.
     Protected Sub CountRecords(ByVal KindField As String)
-        LblRecordCount.Text = "/" & getRecordCountTable(Table, "ID", Identities, "Branch_ID = " & Val(currentLoginBranchId) & " AND " & KindField & " = " & Kind &
-                                                        IIf(Permission.GetPermissionScalar(currentLoginUserId, 2005, currentLoginBranchId), "", " AND Lock_Status = 0"))
+        LblRecordCount.Text = "/" & getRecordCountTable(Table, "ID", Identities, "Branch_ID = @0 AND " & KindField & " = @1" &
+                                                        IIf(Permission.GetPermissionScalar(currentLoginUserId, 2005, currentLoginBranchId), "", " AND Lock_Status = 0"), {currentLoginBranchId, Kind})
     End Sub
 
     Private Sub LblRecordCount_Resize(sender As Object, e As EventArgs) Handles LblRecordCount.Resize

@@ -363,7 +363,7 @@ Partial Public Class FrmGoldInvoice
 #Region "Function"
 
     Private Sub Print(ByVal IdMove As Integer)
-        Dim Rds As New Microsoft.Reporting.WinForms.ReportDataSource("DataSet1", ClsDb.GetDataTable("Viw_Gold_Invoice", "*", "Id = " & IdMove, ""))
+        Dim Rds As New Microsoft.Reporting.WinForms.ReportDataSource("DataSet1", ClsDb.GetDataTable("Viw_Gold_Invoice", "*", "Id = @0", "", {IdMove}))
 
         Dim RptParameters(4) As Microsoft.Reporting.WinForms.ReportParameter
         RptParameters(0) = New Microsoft.Reporting.WinForms.ReportParameter("ReportTitle", getLanguage(1038))

@@ -112,7 +112,7 @@ Partial Public Class FrmGoldInvoice
         BtnLock.Image = Image.FromFile(Application.StartupPath & "/img/Lock.png")
         BtnPrint.Image = Image.FromFile(Application.StartupPath & "/img/Print.png")
 
-        ClsDb.FillCombo(CmbCurrency, "Viw_Branch_Currencies", "currency_name", "Currecny_ID", "", 0, "Branch_ID=" & Val(currentLoginBranchId), "Currecny_Order")
+        ClsDb.FillCombo(CmbCurrency, "Viw_Branch_Currencies", "currency_name", "Currecny_ID", "", 0, "Branch_ID=@0", "Currecny_Order", {currentLoginBranchId})
 
         ' The lists are filled by New first; a stored invoice is then read over them.
         BtnNew_Click(BtnNew, Nothing)
@@ -134,23 +134,20 @@ Partial Public Class FrmGoldInvoice
         Else
             WhereReadLock = ""
         End If
-        LblRecordCount.Text = "/" & getRecordCountTable("Tb_Gold_Invoice", "Id", Identities, "Code = " & InvoiceCode & " AND BranchId = " & currentLoginBranchId & IIf(WhereReadLock.Trim.Length > 0, " AND " & WhereReadLock, ""))
+        LblRecordCount.Text = "/" & getRecordCountTable("Tb_Gold_Invoice", "Id", Identities, "Code = @0 AND BranchId = @1" & IIf(WhereReadLock.Trim.Length > 0, " AND " & WhereReadLock, ""), {InvoiceCode, currentLoginBranchId})
 
         CmbMethod_SelectedIndexChanged(CmbCurrency, Nothing)
-        ClsDb.FillCombo(CmbCashAccount, "F_LoadAccountsDefault('1, 2', " & CmbCurrency.SelectedValue & ", " & Val(currentLoginBranchId) & ", " & Val(currentLoginUserId) & ")", "Acc_Serial_No+' '+Acc_Name", "ID", "", 0, "", "")
+        Dim Values() As Object = {CmbCurrency.SelectedValue, currentLoginBranchId, currentLoginUserId}
+        ClsDb.FillCombo(CmbCashAccount, "F_LoadAccountsDefault('1, 2', @0, @1, @2)", "Acc_Serial_No+' '+Acc_Name", "ID", "", 0, "", "", Values)
         ' The discount and added accounts of each side, as ReadData fills them for an invoice
         ' that saved none.
-        ClsDb.FillCombo(CmbPurchaseDiscountAcc, "F_LoadAccountsDefault('8', " & CmbCurrency.SelectedValue & ", " & Val(currentLoginBranchId) & ", " & Val(currentLoginUserId) & ")",
-                        "Acc_Serial_No+' '+Acc_Name", "ID", "", 0, "", "")
-        ClsDb.FillCombo(CmbPurchaseAddedAcc, "F_LoadAccountsDefault('30', " & CmbCurrency.SelectedValue & ", " & Val(currentLoginBranchId) & ", " & Val(currentLoginUserId) & ")",
-                        "Acc_Serial_No+' '+Acc_Name", "ID", "", 0, "", "")
-        ClsDb.FillCombo(CmbSaleDiscountAcc, "F_LoadAccountsDefault('7', " & CmbCurrency.SelectedValue & ", " & Val(currentLoginBranchId) & ", " & Val(currentLoginUserId) & ")",
-                        "Acc_Serial_No+' '+Acc_Name", "ID", "", 0, "", "")
-        ClsDb.FillCombo(CmbSaleAddedAcc, "F_LoadAccountsDefault('29', " & CmbCurrency.SelectedValue & ", " & Val(currentLoginBranchId) & ", " & Val(currentLoginUserId) & ")",
-                        "Acc_Serial_No+' '+Acc_Name", "ID", "", 0, "", "")
+        ClsDb.FillCombo(CmbPurchaseDiscountAcc, "F_LoadAccountsDefault('8', @0, @1, @2)", "Acc_Serial_No+' '+Acc_Name", "ID", "", 0, "", "", Values)
+        ClsDb.FillCombo(CmbPurchaseAddedAcc, "F_LoadAccountsDefault('30', @0, @1, @2)", "Acc_Serial_No+' '+Acc_Name", "ID", "", 0, "", "", Values)
+        ClsDb.FillCombo(CmbSaleDiscountAcc, "F_LoadAccountsDefault('7', @0, @1, @2)", "Acc_Serial_No+' '+Acc_Name", "ID", "", 0, "", "", Values)
+        ClsDb.FillCombo(CmbSaleAddedAcc, "F_LoadAccountsDefault('29', @0, @1, @2)", "Acc_Serial_No+' '+Acc_Name", "ID", "", 0, "", "", Values)
 
         With ColGallery
-            .DataSource = ClsDb.GetDataTable("Tb_Gallery", "*", "BranchId = " & currentLoginBranchId, "").Copy
+            .DataSource = ClsDb.GetDataTable("Tb_Gallery", "*", "BranchId = @0", "", {currentLoginBranchId}).Copy
             .DisplayMember = "GalleryName"
             .ValueMember = "Id"
         End With
@@ -201,7 +198,8 @@ Partial Public Class FrmGoldInvoice
             TxtAccountBalance.Visible = Label11.Visible
 
             If CmbMethod.SelectedIndex <> 3 Then
-                ClsDb.FillCombo(CmbAccount, "F_LoadAccountsDefault('" & TypeId & "', " & CmbCurrency.SelectedValue & ", " & Val(currentLoginBranchId) & ", " & Val(currentLoginUserId) & ")", "Acc_Serial_No+' '+Acc_Name", "ID", "", 0, IIf(CmbMethod.SelectedIndex = 0 Or CmbMethod.SelectedIndex = 1, "Branch_ID = " & Val(currentLoginBranchId), ""), "")
+                ClsDb.FillCombo(CmbAccount, "F_LoadAccountsDefault(@0, @1, @2, @3)", "Acc_Serial_No+' '+Acc_Name", "ID", "", 0, IIf(CmbMethod.SelectedIndex = 0 Or CmbMethod.SelectedIndex = 1, "Branch_ID = @2", ""), "",
+                                {TypeId, CmbCurrency.SelectedValue, currentLoginBranchId, currentLoginUserId})
                 CmbAccount.DropDownStyle = ComboBoxStyle.DropDownList
             Else
                 CmbAccount.DataSource = Nothing

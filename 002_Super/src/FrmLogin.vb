@@ -20,7 +20,7 @@ Public Class FrmLogin
     Private Sub FillBranches()
         Dim Cmd As New SqlCommand("SELECT ID FROM Tb_Users WHERE Login_Name = @Login_Name", ClsDb.Connect)
         Cmd.Parameters.AddWithValue("@Login_Name", TxtLoginName.Text.Trim.ToLower)
-        ClsDb.FillCombo(CmbBranch, "F_LoadUser_Branches(" & Val(Cmd.ExecuteScalar & "") & ", 0)", "Branch_Name", "Branch_ID")
+        ClsDb.FillCombo(CmbBranch, "F_LoadUser_Branches(@0, 0)", "Branch_Name", "Branch_ID", Values:={Val(Cmd.ExecuteScalar & "")})
         CmbBranch.Tag = TxtLoginName.Text.Trim.ToLower
     End Sub
 

@@ -25,7 +25,7 @@ Partial Public Class FrmReceiptRemit
     ''' </summary>
     Private Sub MakeQrCode(ByVal Id As Integer)
         Dim Text As String = TxtUID.Text & vbLf & TxtRemitAmount.Text & vbLf & CmbRemitCurrency.Text & vbLf & CmbSender.Text & vbLf & CmbBeneficiary.Text
-        Dim DT As DataTable = ClsDb.GetDataTable("Viw_Rem_Storage", "R_UID, R_Amount, R_currency_name, F_Name_S + ' ' + L_Name_S, F_Name_B + ' ' + L_Name_B", "ID = " & Id)
+        Dim DT As DataTable = ClsDb.GetDataTable("Viw_Rem_Storage", "R_UID, R_Amount, R_currency_name, F_Name_S + ' ' + L_Name_S, F_Name_B + ' ' + L_Name_B", "ID = @0", "", {Id})
         If DT.Rows.Count > 0 Then Text = String.Join(vbLf, DT.Rows(0).ItemArray)
         Using Generator As New QRCoder.QRCodeGenerator, Data As QRCoder.QRCodeData = Generator.CreateQrCode(Text, QRCoder.QRCodeGenerator.ECCLevel.Q),
               Code As New QRCoder.QRCode(Data)

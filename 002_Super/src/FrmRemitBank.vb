@@ -58,7 +58,7 @@ Partial Public Class FrmRemitBank
     End Sub
 
     Private Sub CmbBank_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbBank.SelectedIndexChanged, CmbIntermediaryBank.SelectedIndexChanged
-        Dim DT As DataTable = ClsDb.GetDataTable("Tb_Banks", "Bank_Address, Code_Type, Code_No", "ID = " & Val(sender.SelectedValue))
+        Dim DT As DataTable = ClsDb.GetDataTable("Tb_Banks", "Bank_Address, Code_Type, Code_No", "ID = @0", "", {Val(sender.SelectedValue)})
         If sender Is CmbIntermediaryBank Then
             TipBank.SetToolTip(CmbIntermediaryBank, If(DT.Rows.Count > 0, DT(0)("Code_Type") & " " & DT(0)("Code_No") & vbCrLf & DT(0)("Bank_Address"), ""))
         ElseIf DT.Rows.Count > 0 Then
@@ -82,7 +82,7 @@ Partial Public Class FrmRemitBank
         Dim Parameters() As Microsoft.Reporting.WinForms.ReportParameter = {New Microsoft.Reporting.WinForms.ReportParameter("ReportTitle", getLanguage(804)),
             New Microsoft.Reporting.WinForms.ReportParameter("FormatNumber", getFormatNumber(False)), New Microsoft.Reporting.WinForms.ReportParameter("FormatDate", ClsSetting.DateFormat),
             New Microsoft.Reporting.WinForms.ReportParameter("FormatTime", ClsSetting.TimeFormat), New Microsoft.Reporting.WinForms.ReportParameter("LoginName", currentLoginUserName)}
-        Dim Viewer As New FrmPrintViewer({New Microsoft.Reporting.WinForms.ReportDataSource("DataSet1", ClsDb.GetDataTable("Viw_Rem_Storage", "*", "ID = " & Id, ""))}, False)
+        Dim Viewer As New FrmPrintViewer({New Microsoft.Reporting.WinForms.ReportDataSource("DataSet1", ClsDb.GetDataTable("Viw_Rem_Storage", "*", "ID = @0", "", {Id}))}, False)
         Viewer.RptViewer.LocalReport.ReportPath = ClsReport.CreateReportWithFormat("RptRemitBank.rdlc", Application.StartupPath & "\report\", Parameters)
         Viewer.RptViewer.RefreshReport()
         If ClsOption.GetOptionScalar(IntOption.ShowDialog) Then Viewer.Show() Else ClsReport.PrintReport(Viewer.RptViewer.LocalReport, ClsSetting.PrinterName)

@@ -41,7 +41,7 @@ Public Class FrmRemitProfitCalc
 
     ' 1 for a commission taken by us, -1 for one paid by us, 0 for none.
     Private Function CommSign(ByVal CommId As Object) As Integer
-        Dim DT As DataTable = ClsDb.GetDataTable("Tb_CommissionsDefined", "Commision_Type", "ID = " & Val(CommId))
+        Dim DT As DataTable = ClsDb.GetDataTable("Tb_CommissionsDefined", "Commision_Type", "ID = @0", "", {Val(CommId)})
         If DT.Rows.Count = 0 Then Return 0
         Return IIf(DT(0)(0) = 0, 1, -1)
     End Function

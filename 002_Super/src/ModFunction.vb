@@ -106,9 +106,9 @@ Module ModFunction
         ReadMaxCode.Close()
         Return MaxCode
     End Function
-    Public Function getRecordCountTable(ByVal TableName As String, ByVal FliedId As String, ByRef Identities As List(Of Int64), Optional ByVal StrWhere As String = "") As Integer
+    Public Function getRecordCountTable(ByVal TableName As String, ByVal FliedId As String, ByRef Identities As List(Of Int64), Optional ByVal StrWhere As String = "", Optional ByVal Values() As Object = Nothing) As Integer
         Dim commandStr As String = "SELECT " & FliedId & " FROM " & TableName & " " & IIf(StrWhere = "", "", "WHERE " & StrWhere).ToString & " ORDER BY " & FliedId
-        Dim adp As New SqlClient.SqlDataAdapter(commandStr, ClsDb.Connect)
+        Dim adp As New SqlClient.SqlDataAdapter(ClsDb.Command(commandStr, Values))
         adp.SelectCommand.CommandTimeout = 600
         Dim dt As New DataTable
         adp.Fill(dt)

@@ -140,7 +140,7 @@ END$$;
 CREATE OR REPLACE PROCEDURE dbo.p_UpdateSpecificColumn(id int DEFAULT NULL, tablename text DEFAULT NULL, columnname text DEFAULT NULL,
   valueupdated text DEFAULT NULL, INOUT returnsuccess boolean DEFAULT NULL) LANGUAGE plpgsql AS $$
 BEGIN
-  EXECUTE format('UPDATE %I SET %I = %L WHERE ID = %s', lower(tablename), lower(columnname), valueupdated, id);
+  EXECUTE format('UPDATE %I SET %I = %L WHERE ID = $1', lower(tablename), lower(columnname), valueupdated) USING id;
   returnsuccess := true;
 END$$;
 -- The server writes the dump (custom format, as pg_restore reads it) into the folder, which its
