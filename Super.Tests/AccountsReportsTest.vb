@@ -15,14 +15,14 @@ Public Class AccountsReportsTest
     <OneTimeSetUp>
     Public Sub PostEntries()
         TestCompany.Open()
-        Main = Sql("SELECT F_Main_Currency(" & currentLoginBranchId & ")")
-        Usd = Sql("INSERT INTO Tb_Currencies (currency_name, Currency_Method, Purchase_Price, Sale_Price) VALUES ('ReportsTest', 0, 1500, 1600) RETURNING ID")
-        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID, Currecny_Order) VALUES (" & currentLoginBranchId & ", " & Usd & ", 99); " &
-                              "INSERT INTO Tb_AccountsChart_Currencies (Account_ID, Currency_ID) SELECT ID, " & Usd & " FROM Tb_AccountsChart WHERE Acc_Level = 4")
-        Post("2001-03-01", "(201, " & Main & ", 100000, 0, 1), (205, " & Main & ", 0, 100000, 1)")
-        Post("2001-04-01", "(202, " & Usd & ", 10, 0, 1500), (207, " & Usd & ", 0, 10, 1500), (207, " & Main & ", 15000, 0, 1), (201, " & Main & ", 0, 15000, 1)")
-        Post("2001-05-01", "(201, " & Main & ", 5000, 0, 1), (209, " & Main & ", 0, 5000, 1)")
-        Post("2001-06-01", "(208, " & Main & ", 2000, 0, 1), (201, " & Main & ", 0, 2000, 1)")
+        Main = Value("SELECT F_Main_Currency(@0)", currentLoginBranchId)
+        Usd = Value("INSERT INTO Tb_Currencies (currency_name, Currency_Method, Purchase_Price, Sale_Price) VALUES ('ReportsTest', 0, 1500, 1600) RETURNING ID")
+        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID, Currecny_Order) VALUES (@0, @1, 99); " &
+                              "INSERT INTO Tb_AccountsChart_Currencies (Account_ID, Currency_ID) SELECT ID, @1 FROM Tb_AccountsChart WHERE Acc_Level = 4", currentLoginBranchId, Usd)
+        Post(2, "2001-03-01", {201, Main, 100000, 0, 1}, {205, Main, 0, 100000, 1})
+        Post(2, "2001-04-01", {202, Usd, 10, 0, 1500}, {207, Usd, 0, 10, 1500}, {207, Main, 15000, 0, 1}, {201, Main, 0, 15000, 1})
+        Post(2, "2001-05-01", {201, Main, 5000, 0, 1}, {209, Main, 0, 5000, 1})
+        Post(2, "2001-06-01", {208, Main, 2000, 0, 1}, {201, Main, 0, 2000, 1})
     End Sub
 
     <Test>
@@ -69,7 +69,7 @@ Public Class AccountsReportsTest
             For Each Item As ListViewItem In CType(C(Frm, "LstCurrency"), ListView).Items
                 Item.Checked = False
             Next
-            StringAssert.Contains(getLanguage(389), CompanyDatabase.Said(Sub() Click(Frm, "BtnDisplay")))
+            StringAssert.Contains(getLanguage(389), Said(Sub() Click(Frm, "BtnDisplay")))
             Assert.IsNull(Grid(Frm).DataSource)
         End Using
     End Sub
@@ -116,46 +116,3 @@ Public Class AccountsReportsTest
     End Function
 
 End Class
-
-' What the accounting tests share.
-Friend Module AccountsTestHelpers
-    ' A number as the screens show it.
-    Function N(ByVal Text As Object) As Double
-        Return Val(Convert.ToString(Text).Replace(",", ""))
-    End Function
-
-    ' An entry (kind 2) through the journal function, its lines (account, currency, debit, credit, price).
-    Function Post(ByVal EntryDate As String, ByVal Lines As String) As Integer
-        Return Sql("WITH e AS (SELECT F_AccEntry_New(2, NULL, '" & EntryDate & "', " & currentLoginBranchId & ", " & currentLoginUserId & ", 'test') AS ID) " &
-                   "INSERT INTO Tb_AccEntry_Det (Entry_ID, Account_ID, Currency_ID, Debit, Credit, ExchangePrice) SELECT e.ID, l.* FROM e, (VALUES " & Lines & ") l " &
-                   "RETURNING Entry_ID")
-    End Function
-
-    ' The whole year, the from-date checked.
-    Sub Dates(ByVal Frm As Form, ByVal Year As Integer)
-        Dim From As DateTimePicker = C(Frm, "DtpFromDate")
-        From.Checked = True
-        From.Value = New Date(Year, 1, 1)
-        CType(C(Frm, "DtpToDate"), DateTimePicker).Value = New Date(Year, 12, 31)
-    End Sub
-
-    ' Runs the events until Done holds, for a minute at most.
-    Sub Pump(ByVal Done As Func(Of Boolean))
-        Dim Limit As Date = Now.AddMinutes(1)
-        While Not Done() AndAlso Now < Limit
-            Application.DoEvents()
-        End While
-    End Sub
-
-    Function Sql(ByVal Text As String) As Object
-        Return ClsDb.ExecuteQueryResultTable(Text).Rows(0)(0)
-    End Function
-
-    Function C(ByVal Frm As Form, ByVal Name As String) As Control
-        Return Frm.Controls.Find(Name, True)(0)
-    End Function
-
-    Sub Click(ByVal Frm As Form, ByVal Name As String)
-        CType(C(Frm, Name), Button).PerformClick()
-    End Sub
-End Module

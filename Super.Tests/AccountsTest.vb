@@ -13,9 +13,9 @@ Public Class AccountsTest
     <OneTimeSetUp>
     Public Sub AddAccounts()
         TestCompany.Open()
-        Main = Value("SELECT F_Main_Currency(" & currentLoginBranchId & ")")
+        Main = Value("SELECT F_Main_Currency(@0)", currentLoginBranchId)
         Foreign = Value("INSERT INTO Tb_Currencies (currency_name, Currency_Method, Purchase_Price, Sale_Price) VALUES ('AccountsTest', 0, 2, 2) RETURNING ID")
-        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID, Currecny_Order) VALUES (" & currentLoginBranchId & ", " & Foreign & ", 99)")
+        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID, Currecny_Order) VALUES (@0, @1, 99)", currentLoginBranchId, Foreign)
         Expense = Account("AT expense") : Revenue = Account("AT revenue") : Profit = Account("AT profit") : Contra = Account("AT contra")
         Source = Account("AT source") : Target = Account("AT target") : Held = Account("AT held")
     End Sub
@@ -49,9 +49,9 @@ Public Class AccountsTest
     ' at 0.
     <Test>
     Public Sub ClosingVoucherIsSavedBrowsedAndDeleted()
-        ClsDb.ExecuteNonQuery("DELETE FROM Tb_Closing_Template WHERE BranchId = " & currentLoginBranchId & "; INSERT INTO Tb_Closing_Template (BranchId, AccountId) VALUES (" &
-                              currentLoginBranchId & ", " & Expense & "), (" & currentLoginBranchId & ", " & Revenue & ")")
-        Post(2, "2024-06-01", {Expense, Main, 300, 0}, {Revenue, Main, 0, 200}, {Contra, Main, 0, 100}, {Revenue, Foreign, 0, 80}, {Contra, Foreign, 80, 0})
+        ClsDb.ExecuteNonQuery("DELETE FROM Tb_Closing_Template WHERE BranchId = @0; INSERT INTO Tb_Closing_Template (BranchId, AccountId) VALUES (@0, @1), (@0, @2)",
+                              currentLoginBranchId, Expense, Revenue)
+        Post(2, "2024-06-01", {Expense, Main, 300, 0, 1}, {Revenue, Main, 0, 200, 1}, {Contra, Main, 0, 100, 1}, {Revenue, Foreign, 0, 80, 2}, {Contra, Foreign, 80, 0, 2})
         Using Frm As New FrmAccountsClosing(0, New ClsPermission(currentLoginUserId, 17, currentLoginBranchId))
             Frm.Show()
             StringAssert.Contains(getLanguage(180), Said(Frm.BtnSave))
@@ -63,8 +63,8 @@ Public Class AccountsTest
             Frm.TxtNote.Text = "year end"
             StringAssert.Contains(getLanguage(170), Said(Frm.BtnSave))
             Dim Id As Integer = Value("SELECT max(Id) FROM Tb_Closing")
-            Dim Entry As Integer = Value("SELECT ID FROM Tb_AccEntry WHERE KindEntry = 17 AND MoveID = " & Id)
-            Assert.AreEqual(0, Value("SELECT sum(ExchangeValue) FROM Tb_AccEntry_Det WHERE Entry_ID = " & Entry))
+            Dim Entry As Integer = Value("SELECT ID FROM Tb_AccEntry WHERE KindEntry = 17 AND MoveID = @0", Id)
+            Assert.AreEqual(0, Value("SELECT sum(ExchangeValue) FROM Tb_AccEntry_Det WHERE Entry_ID = @0", Entry))
             Assert.AreEqual({0, 0, 60}, {Balance(Expense), Balance(Revenue), Balance(Profit)})
 
             ' Read back, saved again with its entry kept, deleted with it.
@@ -73,10 +73,10 @@ Public Class AccountsTest
             Assert.AreEqual("year end", Frm.TxtNote.Text)
             Assert.AreEqual(Profit, Val(Frm.CmbAccount.SelectedValue))
             StringAssert.Contains(getLanguage(170), Said(Frm.BtnSave))
-            Assert.AreEqual(Entry, Value("SELECT ID FROM Tb_AccEntry WHERE KindEntry = 17 AND MoveID = " & Id))
+            Assert.AreEqual(Entry, Value("SELECT ID FROM Tb_AccEntry WHERE KindEntry = 17 AND MoveID = @0", Id))
             StringAssert.Contains(getLanguage(170), Said(Frm.BtnDelete))
-            Assert.AreEqual(0, Value("SELECT count(*) FROM Tb_Closing WHERE Id = " & Id))
-            Assert.AreEqual(0, Value("SELECT count(*) FROM Tb_AccEntry WHERE ID = " & Entry))
+            Assert.AreEqual(0, Value("SELECT count(*) FROM Tb_Closing WHERE Id = @0", Id))
+            Assert.AreEqual(0, Value("SELECT count(*) FROM Tb_AccEntry WHERE ID = @0", Entry))
             Assert.AreEqual(-300, Balance(Expense))
         End Using
     End Sub
@@ -92,7 +92,7 @@ Public Class AccountsTest
             Next
             StringAssert.Contains(getLanguage(170), Said(Frm.BtnSave))
         End Using
-        Assert.AreEqual(Expense + Revenue, Value("SELECT sum(AccountId) FROM Tb_Closing_Template WHERE BranchId = " & currentLoginBranchId))
+        Assert.AreEqual(Expense + Revenue, Value("SELECT sum(AccountId) FROM Tb_Closing_Template WHERE BranchId = @0", currentLoginBranchId))
         Using Frm As New FrmAccountsClosingTemplate
             Frm.Show()
             Dim Grid As DataGridView = Frm.DgvDetails
@@ -106,10 +106,10 @@ Public Class AccountsTest
     ' their matching marks with them.
     <Test>
     Public Sub TransferMovesTheLinesOfTheChosenKindsAndDates()
-        Dim Moved As Integer = Post(2, "2024-03-05", {Source, Main, 10, 0}, {Contra, Main, 0, 10})
-        Dim OtherKind As Integer = Post(3, "2024-03-06", {Source, Main, 0, 4}, {Contra, Main, 4, 0})
-        Dim Later As Integer = Post(2, "2024-04-01", {Source, Main, 7, 0}, {Contra, Main, 0, 7})
-        Dim Mark As Integer = Value("INSERT INTO Tb_AccountsMatching (Entry_ID, Account_ID, Matching_Type) VALUES (" & Moved & ", " & Source & ", 1) RETURNING ID")
+        Dim Moved As Integer = Post(2, "2024-03-05", {Source, Main, 10, 0, 1}, {Contra, Main, 0, 10, 1})
+        Dim OtherKind As Integer = Post(3, "2024-03-06", {Source, Main, 0, 4, 1}, {Contra, Main, 4, 0, 1})
+        Dim Later As Integer = Post(2, "2024-04-01", {Source, Main, 7, 0, 1}, {Contra, Main, 0, 7, 1})
+        Dim Mark As Integer = Value("INSERT INTO Tb_AccountsMatching (Entry_ID, Account_ID, Matching_Type) VALUES (@0, @1, 1) RETURNING ID", Moved, Source)
         Using Frm As New FrmTransfer
             Frm.Show()
             Choose(Frm.CmbFromAccount, "AT source")
@@ -123,7 +123,7 @@ Public Class AccountsTest
             StringAssert.Contains(getLanguage(170), Said(Frm.BtnTransfer))
         End Using
         Assert.AreEqual({Target, Source, Source}, {AccountOf(Moved), AccountOf(OtherKind), AccountOf(Later)})
-        Assert.AreEqual(Target, Value("SELECT Account_ID FROM Tb_AccountsMatching WHERE ID = " & Mark))
+        Assert.AreEqual(Target, Value("SELECT Account_ID FROM Tb_AccountsMatching WHERE ID = @0", Mark))
     End Sub
 
     <Test>
@@ -144,7 +144,7 @@ Public Class AccountsTest
     ' Opened as the documents' Balance menu opens it; a credit balance is above 0, a debit below.
     <Test>
     Public Sub BalanceListsTheAccountsBalancePerCurrency()
-        Post(2, "2024-05-01", {Held, Main, 0, 25}, {Contra, Main, 25, 0}, {Held, Foreign, 40, 0}, {Contra, Foreign, 0, 40})
+        Post(2, "2024-05-01", {Held, Main, 0, 25, 1}, {Contra, Main, 25, 0, 1}, {Held, Foreign, 40, 0, 2}, {Contra, Foreign, 0, 40, 2})
         Dim Shown() As String = Nothing
         Dialog(Of FrmBalance)(Sub()
                                   With TestCompany.Forms.FrmBalance
@@ -153,12 +153,12 @@ Public Class AccountsTest
                                       .ShowDialog()
                                   End With
                               End Sub, Sub(Frm) Shown = Frm.LstBalance.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & " " & getNumber(i.SubItems(1).Text)).ToArray)
-        Assert.AreEqual({Value("SELECT currency_name FROM Tb_Currencies WHERE ID = " & Main) & " 25", "AccountsTest -40"}, Shown)
+        Assert.AreEqual({Value("SELECT currency_name FROM Tb_Currencies WHERE ID = @0", Main) & " 25", "AccountsTest -40"}, Shown)
     End Sub
 
     <Test>
     Public Sub MatchingMarksAnEntryLineAndIsDeleted()
-        Dim Entry As Integer = Post(2, "2024-05-02", {Target, Main, 12, 0}, {Contra, Main, 0, 12})
+        Dim Entry As Integer = Post(2, "2024-05-02", {Target, Main, 12, 0, 1}, {Contra, Main, 0, 12, 1})
         Dim Id As Integer
         Using Frm As New FrmMatching
             Frm.EntryId = Entry : Frm.AccountId = Target : Frm.CurrencyId = Main : Frm.Amount = 12
@@ -169,20 +169,20 @@ Public Class AccountsTest
             StringAssert.Contains(getLanguage(170), Said(Frm.BtnSave))
             Id = Frm.BtnSave.Tag
         End Using
-        Assert.AreEqual(Entry & "|" & Target & "|12|seen|3", Value("SELECT Entry_ID || '|' || Account_ID || '|' || Matching_Amount || '|' || Matching_Notes || '|' || Matching_Type FROM Tb_AccountsMatching WHERE ID = " & Id))
+        Assert.AreEqual(Entry & "|" & Target & "|12|seen|3", Value("SELECT Entry_ID || '|' || Account_ID || '|' || Matching_Amount || '|' || Matching_Notes || '|' || Matching_Type FROM Tb_AccountsMatching WHERE ID = @0", Id))
         Using Frm As New FrmMatching
             Frm.BtnSave.Tag = Id
             Frm.Show()
             Assert.AreEqual({"2", "seen"}, {Frm.CmbKind.SelectedIndex.ToString, Frm.TxtNote.Text})
             StringAssert.Contains(getLanguage(170), Said(Frm.BtnDelete))
         End Using
-        Assert.AreEqual(0, Value("SELECT count(*) FROM Tb_AccountsMatching WHERE ID = " & Id))
+        Assert.AreEqual(0, Value("SELECT count(*) FROM Tb_AccountsMatching WHERE ID = @0", Id))
     End Sub
 
     ' Accounts without a number are left out; the numbers saved replace all the others.
     <Test>
     Public Sub BulletinNumbersAreSavedAndListed()
-        ClsDb.ExecuteNonQuery("UPDATE Tb_AccountsChart SET ListNo = 9 WHERE ID = " & Profit)
+        ClsDb.ExecuteNonQuery("UPDATE Tb_AccountsChart SET ListNo = 9 WHERE ID = @0", Profit)
         Using Frm As New FrmAccountsBulletins
             Frm.Show()
             Dim Grid As DataGridView = Frm.DgvData
@@ -216,31 +216,24 @@ Public Class AccountsTest
                                               Sub(Box) Info = Box.LstInfo.Items.Cast(Of ListViewItem).Where(Function(i) i.SubItems.Count > 1).Select(Function(i) i.SubItems(1).Text).ToArray)
         End Using
         Dim Id As Integer = Value("SELECT max(ID) FROM Tb_Rem_Storage")
-        Assert.AreEqual({Value("SELECT to_char(R_Date, 'DD/MM/YYYY') FROM Tb_Rem_Storage WHERE ID = " & Id), Value("SELECT R_No FROM Tb_Rem_Storage WHERE ID = " & Id) & "",
-                         Value("SELECT ID FROM Tb_AccEntry WHERE KindEntry = 71 AND MoveID = " & Id) & "", ", " & getLanguage(346), "Main", TestCompany.AdminName,
-                         Value("SELECT R_UID FROM Tb_Rem_Storage WHERE ID = " & Id) & ""}, Info.Where(Function(s, i) i <> 1).ToArray)
+        Assert.AreEqual({Value("SELECT to_char(R_Date, 'DD/MM/YYYY') FROM Tb_Rem_Storage WHERE ID = @0", Id), Value("SELECT R_No FROM Tb_Rem_Storage WHERE ID = @0", Id) & "",
+                         Value("SELECT ID FROM Tb_AccEntry WHERE KindEntry = 71 AND MoveID = @0", Id) & "", ", " & getLanguage(346), "Main", TestCompany.AdminName,
+                         Value("SELECT R_UID FROM Tb_Rem_Storage WHERE ID = @0", Id) & ""}, Info.Where(Function(s, i) i <> 1).ToArray)
     End Sub
 
     Private Function Account(ByVal Name As String) As Integer
-        Dim Id As Integer = Value("INSERT INTO Tb_AccountsChart (Acc_No, Acc_Serial_No, Acc_Name, Acc_Level) VALUES ('" & Name & "', '99', '" & Name & "', 4) RETURNING ID")
-        ClsDb.ExecuteNonQuery("INSERT INTO Tb_AccountsChart_Branches (Account_ID, Branch_ID) VALUES (" & Id & ", " & currentLoginBranchId & ")")
+        Dim Id As Integer = Value("INSERT INTO Tb_AccountsChart (Acc_No, Acc_Serial_No, Acc_Name, Acc_Level) VALUES (@0, '99', @0, 4) RETURNING ID", Name)
+        ClsDb.ExecuteNonQuery("INSERT INTO Tb_AccountsChart_Branches (Account_ID, Branch_ID) VALUES (@0, @1)", Id, currentLoginBranchId)
         Return Id
-    End Function
-
-    ' An entry of the kind with lines of account, currency, debit and credit; its id.
-    Private Function Post(ByVal Kind As Integer, ByVal Day As String, ByVal ParamArray Lines()() As Integer) As Integer
-        Return Value("WITH e AS (SELECT F_AccEntry_New(" & Kind & ", NULL, '" & Day & "', " & currentLoginBranchId & ", " & currentLoginUserId & ", 'AccountsTest') AS ID) " &
-                     "INSERT INTO Tb_AccEntry_Det (Entry_ID, Account_ID, Currency_ID, Debit, Credit, ExchangePrice) SELECT e.ID, l.* FROM e, (VALUES " &
-                     String.Join(", ", Lines.Select(Function(l) "(" & String.Join(", ", l) & ", " & If(l(1) = Foreign, 2, 1) & ")")) & ") AS l RETURNING Entry_ID")
     End Function
 
     ' Credit - Debit in the main currency, as the program reads balances.
     Private Function Balance(ByVal Acc As Integer) As Double
-        Return Value("SELECT COALESCE(sum(-ExchangeValue), 0) FROM Tb_AccEntry_Det WHERE Account_ID = " & Acc)
+        Return Value("SELECT COALESCE(sum(-ExchangeValue), 0) FROM Tb_AccEntry_Det WHERE Account_ID = @0", Acc)
     End Function
 
     Private Function AccountOf(ByVal Entry As Integer) As Integer
-        Return Value("SELECT Account_ID FROM Tb_AccEntry_Det WHERE Entry_ID = " & Entry & " AND Account_ID IN (" & Source & ", " & Target & ")")
+        Return Value("SELECT Account_ID FROM Tb_AccEntry_Det WHERE Entry_ID = @0 AND Account_ID IN (@1, @2)", Entry, Source, Target)
     End Function
 
     Private Function Lines(ByVal Grid As DataGridView) As String()
@@ -254,7 +247,7 @@ Public Class AccountsTest
     ' An account searched by its text, as Enter in the box does.
     Private Sub Choose(ByVal Cmb As ComboBox, ByVal Text As String)
         Cmb.Text = Text
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Cmb, {New KeyPressEventArgs(ChrW(13))})
+        KeyPress(Cmb, ChrW(13))
     End Sub
 
     ' A grid cell's text edited, as typing in it does.
@@ -279,16 +272,4 @@ Public Class AccountsTest
         Act()
         Tmr.Dispose()
     End Sub
-
-    Private Sub Run(ByVal Frm As Form, ByVal Method As String, ByVal ParamArray Args() As Object)
-        Frm.GetType.GetMethod(Method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Frm, Args)
-    End Sub
-
-    Private Shared Function Said(ByVal Btn As Button) As String
-        Return CompanyDatabase.Said(AddressOf Btn.PerformClick)
-    End Function
-
-    Private Shared Function Value(ByVal Sql As String) As Object
-        Return ClsDb.ExecuteQueryResultTable(Sql).Rows(0)(0)
-    End Function
 End Class

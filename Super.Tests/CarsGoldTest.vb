@@ -12,29 +12,29 @@ Public Class CarsGoldTest
     Public Sub Rows()
         TestCompany.Open()
         If Not TestCompany.Forms.FrmMain.Controls.ContainsKey("ToolStripBar") Then TestCompany.Forms.FrmMain.CreateControlsForToolsbar()
-        Gallery = Id("INSERT INTO Tb_Gallery (GalleryName, BranchId) VALUES ('G1', " & currentLoginBranchId & ") RETURNING Id")
-        Group = Id("INSERT INTO Tb_Car (CarNo, CarName, CarParent, CarLevel) VALUES ('T', 'Toyota', 0, 1) RETURNING Id")
-        Car = Id("INSERT INTO Tb_Car (CarNo, CarName, CarParent, CarLevel) VALUES ('T1', 'Corolla', " & Group & ", 2) RETURNING Id")
-        CarSold = Id("INSERT INTO Tb_Car (CarNo, CarName, CarParent, CarLevel) VALUES ('T2', 'Camry', " & Group & ", 2) RETURNING Id")
-        Card1 = Id("INSERT INTO Tb_Car_Card (CarId) VALUES (" & Car & ") RETURNING Id")
-        Card2 = Id("INSERT INTO Tb_Car_Card (CarId) VALUES (" & Car & ") RETURNING Id")
-        Card3 = Id("INSERT INTO Tb_Car_Card (CarId) VALUES (" & CarSold & ") RETURNING Id")
-        Dim Colour As Integer = Id("INSERT INTO Tb_Car_Property (PropertyName, PropertyType, PropertyOrder) VALUES ('Colour', 0, 1) RETURNING Id")
-        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Car_Data VALUES (" & Card1 & ", " & Colour & ", 'White'), (" & Card2 & ", " & Colour & ", 'Black'), (" & Card3 & ", " & Colour & ", 'Red')")
+        Gallery = Value("INSERT INTO Tb_Gallery (GalleryName, BranchId) VALUES ('G1', @0) RETURNING Id", currentLoginBranchId)
+        Group = Value("INSERT INTO Tb_Car (CarNo, CarName, CarParent, CarLevel) VALUES ('T', 'Toyota', 0, 1) RETURNING Id")
+        Car = Value("INSERT INTO Tb_Car (CarNo, CarName, CarParent, CarLevel) VALUES ('T1', 'Corolla', @0, 2) RETURNING Id", Group)
+        CarSold = Value("INSERT INTO Tb_Car (CarNo, CarName, CarParent, CarLevel) VALUES ('T2', 'Camry', @0, 2) RETURNING Id", Group)
+        Card1 = Value("INSERT INTO Tb_Car_Card (CarId) VALUES (@0) RETURNING Id", Car)
+        Card2 = Value("INSERT INTO Tb_Car_Card (CarId) VALUES (@0) RETURNING Id", Car)
+        Card3 = Value("INSERT INTO Tb_Car_Card (CarId) VALUES (@0) RETURNING Id", CarSold)
+        Dim Colour As Integer = Value("INSERT INTO Tb_Car_Property (PropertyName, PropertyType, PropertyOrder) VALUES ('Colour', 0, 1) RETURNING Id")
+        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Car_Data VALUES (@0, @3, 'White'), (@1, @3, 'Black'), (@2, @3, 'Red')", Card1, Card2, Card3, Colour)
         ClsDb.ExecuteNonQuery("INSERT INTO Tb_Car_Invoice_Det (InvoiceCarId, InvoiceGalleryId, InvoiceDate, InvoiceInput, InvoiceOutput, InvoicePrice, InvoiceCurrencyId) VALUES " &
-                              "(" & Card1 & ", " & Gallery & ", '2020-01-10', 1, 0, 20000, 1), (" & Card2 & ", " & Gallery & ", '2020-01-11', 1, 0, 15000, 1), " &
-                              "(" & Card3 & ", " & Gallery & ", '2020-01-12', 1, 0, 18000, 1), (" & Card3 & ", " & Gallery & ", '2020-02-01', 0, 1, 21000, 1)")
-        Type1 = Id("INSERT INTO Tb_Car_Expense_Type (ExpenseName, BranchId) VALUES ('Repair', " & currentLoginBranchId & ") RETURNING Id")
-        Type2 = Id("INSERT INTO Tb_Car_Expense_Type (ExpenseName, BranchId) VALUES ('Paint', " & currentLoginBranchId & ") RETURNING Id")
-        Dim GoldGroup As Integer = Id("INSERT INTO Tb_Gold (No, Name, Parent, Level) VALUES ('G', 'Gold', 0, 1) RETURNING Id")
-        Dim Karat As Integer = Id("INSERT INTO Tb_Gold (No, Name, Parent, Level) VALUES ('G21', '21 karat', " & GoldGroup & ", 2) RETURNING Id")
-        Ring = Id("INSERT INTO Tb_Gold (No, Name, Parent, Level, DefaultWeight) VALUES ('G211', 'Ring', " & Karat & ", 3, 5) RETURNING Id")
-        Chain = Id("INSERT INTO Tb_Gold (No, Name, Parent, Level, DefaultWeight) VALUES ('G212', 'Chain', " & Karat & ", 3, 10) RETURNING Id")
+                              "(@0, @3, '2020-01-10', 1, 0, 20000, 1), (@1, @3, '2020-01-11', 1, 0, 15000, 1), " &
+                              "(@2, @3, '2020-01-12', 1, 0, 18000, 1), (@2, @3, '2020-02-01', 0, 1, 21000, 1)", Card1, Card2, Card3, Gallery)
+        Type1 = Value("INSERT INTO Tb_Car_Expense_Type (ExpenseName, BranchId) VALUES ('Repair', @0) RETURNING Id", currentLoginBranchId)
+        Type2 = Value("INSERT INTO Tb_Car_Expense_Type (ExpenseName, BranchId) VALUES ('Paint', @0) RETURNING Id", currentLoginBranchId)
+        Dim GoldGroup As Integer = Value("INSERT INTO Tb_Gold (No, Name, Parent, Level) VALUES ('G', 'Gold', 0, 1) RETURNING Id")
+        Dim Karat As Integer = Value("INSERT INTO Tb_Gold (No, Name, Parent, Level) VALUES ('G21', '21 karat', @0, 2) RETURNING Id", GoldGroup)
+        Ring = Value("INSERT INTO Tb_Gold (No, Name, Parent, Level, DefaultWeight) VALUES ('G211', 'Ring', @0, 3, 5) RETURNING Id", Karat)
+        Chain = Value("INSERT INTO Tb_Gold (No, Name, Parent, Level, DefaultWeight) VALUES ('G212', 'Chain', @0, 3, 10) RETURNING Id", Karat)
     End Sub
 
     <Test>
     Public Sub CarsListShowsTheTreeAndDeletesACarWithoutCards()
-        Dim Lone As Integer = Id("INSERT INTO Tb_Car (CarNo, CarName, CarParent, CarLevel) VALUES ('T3', 'Yaris', " & Group & ", 2) RETURNING Id")
+        Dim Lone As Integer = Value("INSERT INTO Tb_Car (CarNo, CarName, CarParent, CarLevel) VALUES ('T3', 'Yaris', @0, 2) RETURNING Id", Group)
         Using Frm As New FrmCarsChart
             Frm.Show()
             Dim Tree As TreeView = Frm.TreCars
@@ -43,7 +43,7 @@ Public Class CarsGoldTest
             Tree.SelectedNode = Node.Nodes.Find(Lone.ToString, False)(0)
             Said(Frm.BtnDelete)
             Assert.AreEqual(2, Node.Nodes.Count)
-            Assert.AreEqual(0, Count("Tb_Car", "Id = " & Lone))
+            Assert.AreEqual(0, Count("Tb_Car", "Id = @0", Lone))
             ' A car with cards stays.
             Tree.SelectedNode = Node.Nodes.Find(Car.ToString, False)(0)
             StringAssert.Contains(getLanguage(177), Said(Frm.BtnDelete))
@@ -65,7 +65,7 @@ Public Class CarsGoldTest
         ' The only card of the sold car is out of stock.
         Using Frm As New FrmCardSearch
             Frm.CurrencyId = 1 : Frm.CarId = CarSold : Frm.GalleryIds = New List(Of Long) From {Gallery}
-            StringAssert.Contains(getLanguage(1001), CompanyDatabase.Said(AddressOf Frm.Show))
+            StringAssert.Contains(getLanguage(1001), Said(AddressOf Frm.Show))
         End Using
     End Sub
 
@@ -76,9 +76,9 @@ Public Class CarsGoldTest
             AddExpense(Frm, Type1, Card1, 150)
             AddExpense(Frm, Type2, Card2, 50)
             StringAssert.Contains(getLanguage(170), Said(Frm.BtnSave))
-            Dim Voucher As Integer = Val(ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Car_Expense").Rows(0)(0))
-            Assert.AreEqual(2, Count("Tb_Car_Expense_Det", "ExpenseId = " & Voucher))
-            Assert.AreEqual("200|200", ClsDb.ExecuteQueryResultTable("SELECT sum(Debit) || '|' || sum(Credit) FROM Tb_AccEntry_Det d JOIN Tb_AccEntry e ON e.ID = d.Entry_ID WHERE e.KindEntry = 203 AND e.MoveID = " & Voucher).Rows(0)(0))
+            Dim Voucher As Integer = Val(Value("SELECT max(Id) FROM Tb_Car_Expense"))
+            Assert.AreEqual(2, Count("Tb_Car_Expense_Det", "ExpenseId = @0", Voucher))
+            Assert.AreEqual("200|200", Value("SELECT sum(Debit) || '|' || sum(Credit) FROM Tb_AccEntry_Det d JOIN Tb_AccEntry e ON e.ID = d.Entry_ID WHERE e.KindEntry = 203 AND e.MoveID = @0", Voucher))
 
             Frm.BtnLast.PerformClick()
             Dim Grid As DataGridView = Frm.DgvDetails
@@ -87,8 +87,8 @@ Public Class CarsGoldTest
             Assert.AreEqual(CStr(Card2), CStr(Grid("ColProperties", 1).Tag))
 
             Said(Frm.BtnDelete)
-            Assert.AreEqual(0, Count("Tb_Car_Expense", "Id = " & Voucher))
-            Assert.AreEqual(0, Count("Tb_AccEntry", "KindEntry = 203 AND MoveID = " & Voucher))
+            Assert.AreEqual(0, Count("Tb_Car_Expense", "Id = @0", Voucher))
+            Assert.AreEqual(0, Count("Tb_AccEntry", "KindEntry = 203 AND MoveID = @0", Voucher))
         End Using
     End Sub
 
@@ -172,7 +172,7 @@ Public Class CarsGoldTest
 
     <Test>
     Public Sub GoldListShowsTheTreeAndDeletesAnItem()
-        Dim Spare As Integer = Id("INSERT INTO Tb_Gold (No, Name, Parent, Level) SELECT 'G213', 'Bracelet', Parent, 3 FROM Tb_Gold WHERE Id = " & Ring & " RETURNING Id")
+        Dim Spare As Integer = Value("INSERT INTO Tb_Gold (No, Name, Parent, Level) SELECT 'G213', 'Bracelet', Parent, 3 FROM Tb_Gold WHERE Id = @0 RETURNING Id", Ring)
         Using Frm As New FrmGoldChart
             Frm.Show()
             Dim Tree As TreeView = Frm.TreItems
@@ -181,7 +181,7 @@ Public Class CarsGoldTest
             Assert.AreEqual({"G211 Ring", "G212 Chain", "G213 Bracelet"}, Node.Parent.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
             Tree.SelectedNode = Node
             Said(Frm.BtnDelete)
-            Assert.AreEqual(0, Count("Tb_Gold", "Id = " & Spare))
+            Assert.AreEqual(0, Count("Tb_Gold", "Id = @0", Spare))
             Assert.AreEqual(0, Tree.Nodes.Find(Spare.ToString, True).Length)
         End Using
     End Sub
@@ -195,17 +195,17 @@ Public Class CarsGoldTest
             AddGold(Frm, 0, Ring, 20, 50)
             AddGold(Frm, 1, Chain, 10, 60)
             StringAssert.Contains(getLanguage(170), Said(Frm.BtnSave))
-            Dim Invoice As Integer = Val(ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Gold_Invoice").Rows(0)(0))
-            Assert.AreEqual("1000|600|400", ClsDb.ExecuteQueryResultTable("SELECT PurchaseNet::int || '|' || SaleNet::int || '|' || Net::int FROM Tb_Gold_Invoice WHERE Id = " & Invoice).Rows(0)(0))
-            Assert.AreEqual(1, Count("Tb_Gold_Invoice", "Id = " & Invoice & " AND PurchaseAddedAccountId IS NULL AND SaleAddedAccountId IS NULL"))
-            Assert.AreEqual("1000|1000", ClsDb.ExecuteQueryResultTable("SELECT sum(Debit)::int || '|' || sum(Credit)::int FROM Tb_AccEntry_Det d JOIN Tb_AccEntry e ON e.ID = d.Entry_ID WHERE e.KindEntry = 221 AND e.MoveID = " & Invoice).Rows(0)(0))
+            Dim Invoice As Integer = Val(Value("SELECT max(Id) FROM Tb_Gold_Invoice"))
+            Assert.AreEqual("1000|600|400", Value("SELECT PurchaseNet::int || '|' || SaleNet::int || '|' || Net::int FROM Tb_Gold_Invoice WHERE Id = @0", Invoice))
+            Assert.AreEqual(1, Count("Tb_Gold_Invoice", "Id = @0 AND PurchaseAddedAccountId IS NULL AND SaleAddedAccountId IS NULL", Invoice))
+            Assert.AreEqual("1000|1000", Value("SELECT sum(Debit)::int || '|' || sum(Credit)::int FROM Tb_AccEntry_Det d JOIN Tb_AccEntry e ON e.ID = d.Entry_ID WHERE e.KindEntry = 221 AND e.MoveID = @0", Invoice))
 
             Frm.BtnLast.PerformClick()
             Frm.DtpDate.Value = Date.Today.AddDays(2)
             StringAssert.Contains(getLanguage(372), Said(Frm.BtnSave))
             Said(Frm.BtnDelete)
-            Assert.AreEqual(0, Count("Tb_Gold_Invoice", "Id = " & Invoice))
-            Assert.AreEqual(0, Count("Tb_AccEntry", "KindEntry = 221 AND MoveID = " & Invoice))
+            Assert.AreEqual(0, Count("Tb_Gold_Invoice", "Id = @0", Invoice))
+            Assert.AreEqual(0, Count("Tb_AccEntry", "KindEntry = 221 AND MoveID = @0", Invoice))
         End Using
     End Sub
 
@@ -215,7 +215,7 @@ Public Class CarsGoldTest
             AddExpense(Frm, Type1, Card, Amount)
             Said(Frm.BtnSave)
         End Using
-        Return Val(ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Car_Expense").Rows(0)(0))
+        Return Val(Value("SELECT max(Id) FROM Tb_Car_Expense"))
     End Function
 
     ' A line as the car and card pickers leave it.
@@ -245,17 +245,8 @@ Public Class CarsGoldTest
         Grid.EndEdit()
     End Sub
 
-    ' Clicks the button, answering the message boxes it shows; their texts.
-    Private Shared Function Said(ByVal Btn As Button) As String
-        Return CompanyDatabase.Said(AddressOf Btn.PerformClick)
-    End Function
-
-    Private Shared Function Id(ByVal Sql As String) As Integer
-        Return ClsDb.ExecuteQueryResultTable(Sql).Rows(0)(0)
-    End Function
-
-    Private Shared Function Count(ByVal Table As String, ByVal Where As String) As Integer
-        Return Val(ClsDb.GetDataTable(Table, "COUNT(*)", Where).Rows(0)(0))
+    Private Shared Function Count(ByVal Table As String, ByVal Where As String, ByVal ParamArray Values() As Object) As Integer
+        Return Val(ClsDb.GetDataTable(Table, "COUNT(*)", Where, "", Values).Rows(0)(0))
     End Function
 
 End Class

@@ -3,7 +3,8 @@ Imports System.Reflection
 Imports System.Windows.Forms
 
 ''' <summary>
-''' Opens the company database of the tests (TestCompany) before any test runs.
+''' Opens the company database of the tests (TestCompany) before any test runs. Its shared members
+''' are what the tests share; the project imports the class, so they are called by their names.
 ''' </summary>
 <SetUpFixture>
 Public Class CompanyDatabase
@@ -37,4 +38,67 @@ Public Class CompanyDatabase
         Tmr.Stop()
         Return Texts
     End Function
+
+    ' Clicks the button, answering the message boxes it shows; their texts.
+    Public Shared Function Said(ByVal Btn As Button) As String
+        Return Said(AddressOf Btn.PerformClick)
+    End Function
+
+    ' The first value the query gives, its values bound to @0, @1 ….
+    Public Shared Function Value(ByVal Sql As String, ByVal ParamArray Values() As Object) As Object
+        Return ClsDb.ExecuteQueryResultTable(Sql, Values).Rows(0)(0)
+    End Function
+
+    ' An entry of the kind through the journal function, its lines (account, currency, debit, credit, price); its id.
+    Public Shared Function Post(ByVal Kind As Integer, ByVal EntryDate As String, ByVal ParamArray Lines()() As Object) As Integer
+        Dim Entry As Integer = Value("SELECT F_AccEntry_New(@0, NULL, @1, @2, @3, 'test')", Kind, EntryDate, currentLoginBranchId, currentLoginUserId)
+        For Each Line As Object() In Lines
+            ClsDb.ExecuteNonQuery("INSERT INTO Tb_AccEntry_Det (Entry_ID, Account_ID, Currency_ID, Debit, Credit, ExchangePrice) VALUES (@0, @1, @2, @3, @4, @5)",
+                                  {CObj(Entry)}.Concat(Line).ToArray)
+        Next
+        Return Entry
+    End Function
+
+    ' A number as the screens show it.
+    Public Shared Function N(ByVal Text As Object) As Double
+        Return Val(Convert.ToString(Text).Replace(",", ""))
+    End Function
+
+    Public Shared Function C(ByVal Frm As Form, ByVal Name As String) As Control
+        Return Frm.Controls.Find(Name, True)(0)
+    End Function
+
+    Public Shared Sub Click(ByVal Frm As Form, ByVal Name As String)
+        CType(C(Frm, Name), Button).PerformClick()
+    End Sub
+
+    Public Shared Sub KeyPress(ByVal Ctl As Control, ByVal Key As Char)
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Ctl, {New KeyPressEventArgs(Key)})
+    End Sub
+
+    ' The last document, reached by typing its number and Enter.
+    Public Shared Sub Browse(ByVal Frm As Form)
+        C(Frm, "TxtRecordNum").Text = Mid(C(Frm, "LblRecordCount").Text, 2)
+        KeyPress(C(Frm, "TxtRecordNum"), ChrW(13))
+    End Sub
+
+    Public Shared Sub Run(ByVal Frm As Form, ByVal Method As String, ByVal ParamArray Args() As Object)
+        Frm.GetType.GetMethod(Method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Frm, Args)
+    End Sub
+
+    ' The whole year, the from-date checked.
+    Public Shared Sub Dates(ByVal Frm As Form, ByVal Year As Integer)
+        Dim From As DateTimePicker = C(Frm, "DtpFromDate")
+        From.Checked = True
+        From.Value = New Date(Year, 1, 1)
+        CType(C(Frm, "DtpToDate"), DateTimePicker).Value = New Date(Year, 12, 31)
+    End Sub
+
+    ' Runs the events until Done holds, for a minute at most.
+    Public Shared Sub Pump(ByVal Done As Func(Of Boolean))
+        Dim Limit As Date = Now.AddMinutes(1)
+        While Not Done() AndAlso Now < Limit
+            Application.DoEvents()
+        End While
+    End Sub
 End Class

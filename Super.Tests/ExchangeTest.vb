@@ -28,10 +28,10 @@ Public Class ExchangeTest
             Available.Items(0).Selected = True
             Click(Frm, "BtnMove")
             C(Frm, "TxtMaximum").Text = "1500.5"
-            StringAssert.Contains(getLanguage(170), CompanyDatabase.Said(Sub() Click(Frm, "BtnSave")))
-            Dim Id As Integer = Value("max(ID)", "Tb_ExcTeller WHERE Teller_Desc = 'Front desk'")
-            Assert.AreEqual(202, Value("Account_ID", "Tb_ExcTeller WHERE ID = " & Id))
-            Assert.AreEqual(1500.5D, Value("Teller_Limit", "Tb_ExcTeller WHERE ID = " & Id))
+            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
+            Dim Id As Integer = Value("SELECT max(ID) FROM Tb_ExcTeller WHERE Teller_Desc = 'Front desk'")
+            Assert.AreEqual(202, Value("SELECT Account_ID FROM Tb_ExcTeller WHERE ID = @0", Id))
+            Assert.AreEqual(1500.5D, Value("SELECT Teller_Limit FROM Tb_ExcTeller WHERE ID = @0", Id))
 
             ' Opened again: the allowed currency, the others still available; one more is added
             ' before it, the name and limit change and the teller is set inactive.
@@ -49,48 +49,48 @@ Public Class ExchangeTest
             C(Frm, "TxtName").Text = "Back desk"
             C(Frm, "TxtMaximum").Text = "200"
             CType(C(Frm, "ChkActivate"), CheckBox).Checked = False
-            StringAssert.Contains(getLanguage(170), CompanyDatabase.Said(Sub() Click(Frm, "BtnSave")))
-            Assert.AreEqual("Back desk", Value("Teller_Desc", "Tb_ExcTeller WHERE ID = " & Id))
-            Assert.AreEqual(200, Value("Teller_Limit", "Tb_ExcTeller WHERE ID = " & Id))
-            Assert.IsFalse(Value("IS_Active", "Tb_ExcTeller WHERE ID = " & Id))
-            Assert.AreEqual(First, Value("Currency_ID", "Viw_ExcTeller_Det WHERE Parent_ID = " & Id & " AND Currency_Order = 1"))
-            Assert.AreEqual(2, Value("count(*)", "Viw_ExcTeller_Det WHERE Parent_ID = " & Id))
+            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
+            Assert.AreEqual("Back desk", Value("SELECT Teller_Desc FROM Tb_ExcTeller WHERE ID = @0", Id))
+            Assert.AreEqual(200, Value("SELECT Teller_Limit FROM Tb_ExcTeller WHERE ID = @0", Id))
+            Assert.IsFalse(Value("SELECT IS_Active FROM Tb_ExcTeller WHERE ID = @0", Id))
+            Assert.AreEqual(First, Value("SELECT Currency_ID FROM Viw_ExcTeller_Det WHERE Parent_ID = @0 AND Currency_Order = 1", Id))
+            Assert.AreEqual(2, Value("SELECT count(*) FROM Viw_ExcTeller_Det WHERE Parent_ID = @0", Id))
 
-            StringAssert.Contains(getLanguage(170), CompanyDatabase.Said(Sub() Click(Frm, "BtnDelete")))
-            Assert.AreEqual(0, Value("count(*)", "Tb_ExcTeller WHERE ID = " & Id))
-            Assert.AreEqual(0, Value("count(*)", "Tb_ExcTeller_Det WHERE Parent_ID = " & Id))
+            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnDelete")))
+            Assert.AreEqual(0, Value("SELECT count(*) FROM Tb_ExcTeller WHERE ID = @0", Id))
+            Assert.AreEqual(0, Value("SELECT count(*) FROM Tb_ExcTeller_Det WHERE Parent_ID = @0", Id))
         End Using
     End Sub
 
     <Test>
     Public Sub WithoutNameNothingIsSaved()
-        Dim Before As Object = Value("count(*)", "Tb_ExcTeller")
+        Dim Before As Object = Value("SELECT count(*) FROM Tb_ExcTeller")
         Using Frm As New FrmTellers
             Frm.Show()
             C(Frm, "TxtName").Text = " "
-            StringAssert.Contains(getLanguage(452), CompanyDatabase.Said(Sub() Click(Frm, "BtnSave")))
+            StringAssert.Contains(getLanguage(452), Said(Sub() Click(Frm, "BtnSave")))
         End Using
-        Assert.AreEqual(Before, Value("count(*)", "Tb_ExcTeller"))
+        Assert.AreEqual(Before, Value("SELECT count(*) FROM Tb_ExcTeller"))
     End Sub
 
     <Test>
     Public Sub TellerOfATransactionIsNotDeleted()
         Dim Tellers() As Integer = AddTellers()
-        AddTransaction(Tellers, "2024-05-01", "NULL")
+        AddTransaction(Tellers, "2024-05-01", Nothing)
         Using Frm As New FrmTellers
             Frm.Show()
             CType(C(Frm, "LstTellers"), ListView).Items.Cast(Of ListViewItem).First(Function(x) Val(x.Tag) = Tellers(0)).Selected = True
-            StringAssert.Contains(getLanguage(177), CompanyDatabase.Said(Sub() Click(Frm, "BtnDelete")))
+            StringAssert.Contains(getLanguage(177), Said(Sub() Click(Frm, "BtnDelete")))
         End Using
-        Assert.AreEqual(1, Value("count(*)", "Tb_ExcTeller WHERE ID = " & Tellers(0)))
+        Assert.AreEqual(1, Value("SELECT count(*) FROM Tb_ExcTeller WHERE ID = @0", Tellers(0)))
     End Sub
 
     <Test>
     Public Sub TransactionsOfTheDatesAreListedConfirmedOnesWhenAsked()
         Dim Tellers() As Integer = AddTellers()
-        Dim Open As Integer = AddTransaction(Tellers, "2024-03-01 10:00", "NULL")
-        Dim Confirmed As Integer = AddTransaction(Tellers, "2024-03-05 23:30", "true")
-        AddTransaction(Tellers, "2024-03-06", "false")
+        Dim Open As Integer = AddTransaction(Tellers, "2024-03-01 10:00", Nothing)
+        Dim Confirmed As Integer = AddTransaction(Tellers, "2024-03-05 23:30", True)
+        AddTransaction(Tellers, "2024-03-06", False)
         Using Frm As New FrmTransactions(New ClsPermission(currentLoginUserId, 6005, currentLoginBranchId))
             Frm.Show()
             Dim FromDate As DateTimePicker = C(Frm, "DtpFromDate"), ToDate As DateTimePicker = C(Frm, "DtpToDate")
@@ -109,33 +109,16 @@ Public Class ExchangeTest
     End Sub
 
     Private Function AddTellers() As Integer()
-        Return ClsDb.ExecuteQueryResultTable("INSERT INTO Tb_ExcTeller (Branch_ID, Account_ID, Teller_Desc) VALUES (" & currentLoginBranchId & ", 201, 'Box A'), (" &
-                                             currentLoginBranchId & ", 202, 'Box B') RETURNING ID").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray
+        Return ClsDb.ExecuteQueryResultTable("INSERT INTO Tb_ExcTeller (Branch_ID, Account_ID, Teller_Desc) VALUES (@0, 201, 'Box A'), (@0, 202, 'Box B') RETURNING ID",
+                                             currentLoginBranchId).Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray
     End Function
 
-    Private Function AddTransaction(ByVal Tellers() As Integer, ByVal TranDate As String, ByVal Confirm As String) As Integer
-        Return ClsDb.ExecuteQueryResultTable("INSERT INTO Tb_ExcTransactions (Tran_No, Tran_Date, Branch_ID_F, Teller_ID_F, Branch_ID_To, Teller_ID_To, Confirm_Status) " &
-                                             "VALUES (1, '" & TranDate & "', " & currentLoginBranchId & ", " & Tellers(0) & ", " & currentLoginBranchId & ", " & Tellers(1) & ", " &
-                                             Confirm & ") RETURNING ID").Rows(0)(0)
+    Private Function AddTransaction(ByVal Tellers() As Integer, ByVal TranDate As String, ByVal Confirm As Object) As Integer
+        Return Value("INSERT INTO Tb_ExcTransactions (Tran_No, Tran_Date, Branch_ID_F, Teller_ID_F, Branch_ID_To, Teller_ID_To, Confirm_Status) " &
+                     "VALUES (1, @0, @1, @2, @1, @3, @4) RETURNING ID", TranDate, currentLoginBranchId, Tellers(0), Tellers(1), Confirm)
     End Function
 
     Private Function Ids(ByVal Grid As DataGridView) As Integer()
         Return Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("ColId").Value)).ToArray
     End Function
-
-    Private Function Value(ByVal Column As String, ByVal TableWhere As String) As Object
-        Return ClsDb.ExecuteQueryResultTable("SELECT " & Column & " FROM " & TableWhere).Rows(0)(0)
-    End Function
-
-    Private Function C(ByVal Frm As Form, ByVal Name As String) As Control
-        Return Frm.Controls.Find(Name, True)(0)
-    End Function
-
-    Private Sub Click(ByVal Frm As Form, ByVal Name As String)
-        CType(C(Frm, Name), Button).PerformClick()
-    End Sub
-
-    Private Sub KeyPress(ByVal Ctl As Control, ByVal Key As Char)
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Ctl, {New KeyPressEventArgs(Key)})
-    End Sub
 End Class

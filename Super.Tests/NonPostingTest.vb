@@ -13,12 +13,10 @@ Public Class NonPostingTest
 
     <Test>
     Public Sub NonPostingListsTheDocumentWhoseEntryIsMissing()
-        Dim Voucher As String = "CALL P_Tb_Closing_Ins(code => 17, date => '2003-08-0{0}', accountid => 206, currencyid => 1, note => 'NonPosting', " &
-                                "userid => " & currentLoginUserId & ", branchid => " & currentLoginBranchId & ", " &
-                                "details => '[{{""accountid"":209,""currencyid"":1,""debit"":0,""credit"":{0}}}]')"
-        Dim Missing As Integer = ClsDb.ExecuteQueryResultTable(String.Format(Voucher, 1)).Rows(0)(0)
-        ClsDb.ExecuteQueryResultTable(String.Format(Voucher, 2))
-        ClsDb.ExecuteNonQuery("DELETE FROM Tb_AccEntry WHERE KindEntry = 17 AND MoveID = " & Missing)
+        Dim Voucher As String = "CALL P_Tb_Closing_Ins(code => 17, date => @0, accountid => 206, currencyid => 1, note => 'NonPosting', userid => @1, branchid => @2, details => @3)"
+        Dim Missing As Integer = Value(Voucher, "2003-08-01", currentLoginUserId, currentLoginBranchId, "[{""accountid"":209,""currencyid"":1,""debit"":0,""credit"":1}]")
+        Value(Voucher, "2003-08-02", currentLoginUserId, currentLoginBranchId, "[{""accountid"":209,""currencyid"":1,""debit"":0,""credit"":2}]")
+        ClsDb.ExecuteNonQuery("DELETE FROM Tb_AccEntry WHERE KindEntry = 17 AND MoveID = @0", Missing)
         Using Frm As New FrmNotGenerateEntry
             Frm.Show()
             CType(C(Frm, "DtpFromDate"), DateTimePicker).Value = #1/1/2003#

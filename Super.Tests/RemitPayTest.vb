@@ -14,7 +14,7 @@ Public Class RemitPayTest
 
     <OneTimeSetUp>
     Public Sub FindMainCurrency()
-        Main = Scalar("SELECT F_Main_Currency(" & currentLoginBranchId & ")")
+        Main = Value("SELECT F_Main_Currency(@0)", currentLoginBranchId)
     End Sub
 
     <Test>
@@ -39,10 +39,10 @@ Public Class RemitPayTest
             Said(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Lnk, {New LinkLabelLinkClickedEventArgs(Lnk.Links(0))}))
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
             Assert.AreEqual(0, Owed(No))
-            Assert.AreEqual("CH-1 480", Scalar("SELECT c.Check_No || ' ' || c.Check_Value FROM Tb_Checks_Info c JOIN Tb_Rem_Paid p ON p.ID = c.Move_ID " &
-                                               "JOIN Tb_Rem_Storage s ON s.ID = p.Rem_ID WHERE s.R_UID = " & No))
-            Assert.AreEqual(0, Scalar("SELECT count(*) FROM Tb_AccEntry e JOIN Tb_Rem_Paid p ON e.KindEntry = 76 AND e.MoveID = p.ID " &
-                                      "JOIN Tb_Rem_Storage s ON s.ID = p.Rem_ID WHERE s.R_UID = " & No & " AND " & Unbalanced("e.ID") & " <> 0"))
+            Assert.AreEqual("CH-1 480", Value("SELECT c.Check_No || ' ' || c.Check_Value FROM Tb_Checks_Info c JOIN Tb_Rem_Paid p ON p.ID = c.Move_ID " &
+                                               "JOIN Tb_Rem_Storage s ON s.ID = p.Rem_ID WHERE s.R_UID = @0", No))
+            Assert.AreEqual(0, Value("SELECT count(*) FROM Tb_AccEntry e JOIN Tb_Rem_Paid p ON e.KindEntry = 76 AND e.MoveID = p.ID " &
+                                      "JOIN Tb_Rem_Storage s ON s.ID = p.Rem_ID WHERE s.R_UID = @0 AND " & Unbalanced("e.ID") & " <> 0", No))
 
             ' The last payment read back, and its receipt previewed.
             Click(Frm, "BtnLast")
@@ -96,17 +96,17 @@ Public Class RemitPayTest
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
         End Using
         Assert.AreEqual(0, Owed(No))
-        Dim Id As Object = Scalar("SELECT p.ID FROM Tb_Rem_Paid p JOIN Tb_Rem_Storage s ON s.ID = p.Rem_ID WHERE p.P_Kind = 77 AND s.R_UID = " & No)
-        Assert.AreEqual(0, Scalar("SELECT " & Unbalanced("e.ID") & " FROM Tb_AccEntry e WHERE e.KindEntry = 77 AND e.MoveID = " & Id))
+        Dim Id As Object = Value("SELECT p.ID FROM Tb_Rem_Paid p JOIN Tb_Rem_Storage s ON s.ID = p.Rem_ID WHERE p.P_Kind = 77 AND s.R_UID = @0", No)
+        Assert.AreEqual(0, Value("SELECT " & Unbalanced("e.ID") & " FROM Tb_AccEntry e WHERE e.KindEntry = 77 AND e.MoveID = @0", Id))
         ' Non-posting finds every payment's entry.
-        Assert.AreEqual(0, Scalar("SELECT count(*) FROM Viw_Documents_RemittancesPaid d WHERE NOT EXISTS (SELECT 1 FROM Tb_AccEntry e " &
+        Assert.AreEqual(0, Value("SELECT count(*) FROM Viw_Documents_RemittancesPaid d WHERE NOT EXISTS (SELECT 1 FROM Tb_AccEntry e " &
                                   "WHERE e.KindEntry = d.KindEntry AND e.MoveID = d.ID)"))
     End Sub
 
     <Test>
     Public Sub RedirectedToAnAgentForAnotherBeneficiary()
         Dim No As Long = Send(400, 0, Main, 0)
-        Dim Agent As Object = Scalar("INSERT INTO Tb_Agents (Agent_Name, Account_ID) VALUES ('Redirect Agent', 204) RETURNING ID")
+        Dim Agent As Object = Value("INSERT INTO Tb_Agents (Agent_Name, Account_ID) VALUES ('Redirect Agent', 204) RETURNING ID")
         Using Frm As New FrmRedirectRemit(0, New ClsPermission(currentLoginUserId, 6509, currentLoginBranchId))
             Frm.Show()
             Said(Sub() Click(Frm, "BtnNew"), No)
@@ -117,21 +117,21 @@ Public Class RemitPayTest
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
         End Using
         Assert.AreEqual(0, Owed(No))
-        Assert.AreEqual("Maya Khoury Redirect Agent 204", Scalar("SELECT r.F_Name || ' ' || r.L_Name || ' ' || p.Agent_Name || ' ' || p.Paid_Account_ID " &
+        Assert.AreEqual("Maya Khoury Redirect Agent 204", Value("SELECT r.F_Name || ' ' || r.L_Name || ' ' || p.Agent_Name || ' ' || p.Paid_Account_ID " &
                                                                  "FROM Viw_Rem_Paid p JOIN Tb_Rem_Paid t ON t.ID = p.ID JOIN Tb_CardInfo r ON r.ID = t.Receiver_ID " &
-                                                                 "WHERE p.P_Kind = 78 AND p.R_UID = " & No))
+                                                                 "WHERE p.P_Kind = 78 AND p.R_UID = @0", No))
     End Sub
 
     <Test>
     Public Sub UndeliveredTotalShowsWhatIsStillToPayPerCurrencyAndAgent()
-        Dim Cur As Object = Scalar("INSERT INTO Tb_Currencies (currency_name, Purchase_Price, Sale_Price) VALUES ('UndelivTest', 1, 1) RETURNING ID")
-        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID) VALUES (" & currentLoginBranchId & ", " & Cur & ")")
-        Dim Agent As Object = Scalar("INSERT INTO Tb_Agents (Agent_Name, Account_ID) VALUES ('Aleppo Office', 221) RETURNING ID")
+        Dim Cur As Object = Value("INSERT INTO Tb_Currencies (currency_name, Purchase_Price, Sale_Price) VALUES ('UndelivTest', 1, 1) RETURNING ID")
+        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID) VALUES (@0, @1)", currentLoginBranchId, Cur)
+        Dim Agent As Object = Value("INSERT INTO Tb_Agents (Agent_Name, Account_ID) VALUES ('Aleppo Office', 221) RETURNING ID")
         Send(100, 0, Cur, Agent)
         Dim No As Long = Send(250, 10, Cur, 0)
-        Scalar("CALL P_Tb_Rem_Paid_Ins(p_kind => 76, paid_date => LOCALTIMESTAMP::timestamp, rem_id => " & Scalar("SELECT ID FROM Tb_Rem_Storage WHERE R_UID = " & No) & ", " &
-               "receiver_name => 'Part Payee', paid_account_id => 201, paid_currency_id => " & Cur & ", amount_owed => 40, amount_paid => 40, " &
-               "total_paid_amount => 40, userid => " & currentLoginUserId & ", branchid => " & currentLoginBranchId & ")")
+        Value("CALL P_Tb_Rem_Paid_Ins(p_kind => 76, paid_date => LOCALTIMESTAMP::timestamp, rem_id => @0, " &
+              "receiver_name => 'Part Payee', paid_account_id => 201, paid_currency_id => @1, amount_owed => 40, amount_paid => 40, " &
+              "total_paid_amount => 40, userid => @2, branchid => @3)", Value("SELECT ID FROM Tb_Rem_Storage WHERE R_UID = @0", No), Cur, currentLoginUserId, currentLoginBranchId)
         Using Frm As New FrmRemitUnDelivtotal
             Frm.Show()
             CType(C(Frm, "CmbBranch"), ComboBox).SelectedValue = 0
@@ -140,25 +140,23 @@ Public Class RemitPayTest
             Dim Total As DataRow = CType(Grid.DataSource, DataTable).Select("Currency_ID = " & Cur)(0)
             Assert.AreEqual("2 340 40 300", String.Join(" ", Total("CountRemit"), N(Total("ExTotal_NoneDelivery")), N(Total("ExTotal_Paid")), N(Total("ExDeserveAmount"))))
             Dim Agents As DataRow() = CType(Grid.Templates(0).DataSource, DataTable).Select("Currency_ID = " & Cur, "Agent_Name")
-            Assert.AreEqual("Aleppo Office 100, " & Scalar("SELECT Acc_Name FROM Tb_AccountsChart WHERE ID = 221") & " 200", String.Join(", ", Agents.Select(Function(a) a("Agent_Name") & " " & N(a("DeserveAmount")))))
+            Assert.AreEqual("Aleppo Office 100, " & Value("SELECT Acc_Name FROM Tb_AccountsChart WHERE ID = 221") & " 200", String.Join(", ", Agents.Select(Function(a) a("Agent_Name") & " " & N(a("DeserveAmount")))))
         End Using
     End Sub
 
     ' A remittance received in cash in the main currency and sent in Currency to the account of the
     ' remittances our branches pay, through the office Agent (0 none); its general number.
     Private Function Send(ByVal Amount As Double, ByVal Commission As Double, ByVal Currency As Object, ByVal Agent As Object) As Long
-        Dim Id As Object = Scalar("CALL P_Tb_Rem_Storage_Ins(r_kind => 71, r_date => LOCALTIMESTAMP::timestamp, r_currency_id => " & Currency & ", " &
-                                  "r_amount => " & Amount & ", r_commission_v => " & Commission & ", sender_name => 'Adel Nasser', beneficiary_name => 'Hadi Salem', " &
-                                  "beneficiary_phones => '0933', account_id_in => 201, currency_id_in => " & Main & ", amount_in => " & Amount & ", " &
-                                  "net_amount_in => " & Amount & ", account_id_out => 221, agent_id => " & Agent & ", currency_id_out => " & Currency & ", " &
-                                  "amount_out => " & Amount - Commission & ", net_amount_out => " & Amount - Commission & ", userid => " & currentLoginUserId & ", " &
-                                  "branchid => " & currentLoginBranchId & ")")
-        Return Scalar("SELECT R_UID FROM Tb_Rem_Storage WHERE ID = " & Id)
+        Dim Id As Object = Value("CALL P_Tb_Rem_Storage_Ins(r_kind => 71, r_date => LOCALTIMESTAMP::timestamp, r_currency_id => @0, r_amount => @1, r_commission_v => @2, " &
+                                 "sender_name => 'Adel Nasser', beneficiary_name => 'Hadi Salem', beneficiary_phones => '0933', account_id_in => 201, currency_id_in => @3, " &
+                                 "amount_in => @1, net_amount_in => @1, account_id_out => 221, agent_id => @4, currency_id_out => @0, amount_out => @5, net_amount_out => @5, " &
+                                 "userid => @6, branchid => @7)", Currency, Amount, Commission, Main, Agent, Amount - Commission, currentLoginUserId, currentLoginBranchId)
+        Return Value("SELECT R_UID FROM Tb_Rem_Storage WHERE ID = @0", Id)
     End Function
 
     ' What the remittance still owes.
     Private Function Owed(ByVal No As Long) As Decimal
-        Return Scalar("SELECT DeserveAmount FROM Viw_Rem_ReadyToPay WHERE R_UID = " & No)
+        Return Value("SELECT DeserveAmount FROM Viw_Rem_ReadyToPay WHERE R_UID = @0", No)
     End Function
 
     ' What the entry Entry leaves unbalanced in the main currency.
@@ -170,23 +168,6 @@ Public Class RemitPayTest
     Private Sub Account(ByVal Cmb As ComboBox, ByVal Text As String)
         Cmb.Text = Text
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Cmb, {New KeyEventArgs(Keys.Enter)})
-    End Sub
-
-    Private Function Scalar(ByVal Sql As String) As Object
-        Return ClsDb.ExecuteQueryResultTable(Sql).Rows(0)(0)
-    End Function
-
-    ' A number as the screens show it.
-    Private Function N(ByVal Text As Object) As Double
-        Return Val(Text.ToString.Replace(",", ""))
-    End Function
-
-    Private Function C(ByVal Frm As Form, ByVal Name As String) As Control
-        Return Frm.Controls.Find(Name, True)(0)
-    End Function
-
-    Private Sub Click(ByVal Frm As Form, ByVal Name As String)
-        CType(C(Frm, Name), Button).PerformClick()
     End Sub
 
     ' Runs Act as CompanyDatabase.Said does, choosing the remittance No in the search for a remittance to pay and giving a cheque its number.

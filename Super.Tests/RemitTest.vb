@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 
 ''' <summary>
@@ -15,12 +14,12 @@ Public Class RemitTest
 
     <OneTimeSetUp>
     Public Sub AddCurrency()
-        Main = ClsDb.ExecuteQueryResultTable("SELECT F_Main_Currency(" & currentLoginBranchId & ")").Rows(0)(0)
-        Usd = ClsDb.ExecuteQueryResultTable("INSERT INTO Tb_Currencies (currency_name, Currency_Method, Purchase_Price, Sale_Price) VALUES ('RemitTest', 0, 1300, 1320) RETURNING ID").Rows(0)(0)
-        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID) VALUES (" & currentLoginBranchId & ", " & Usd & "); " &
-                              "INSERT INTO Tb_AccountsChart_Currencies (Account_ID, Currency_ID) SELECT ID, " & Usd & " FROM Tb_AccountsChart WHERE Acc_Level = 4")
+        Main = Value("SELECT F_Main_Currency(@0)", currentLoginBranchId)
+        Usd = Value("INSERT INTO Tb_Currencies (currency_name, Currency_Method, Purchase_Price, Sale_Price) VALUES ('RemitTest', 0, 1300, 1320) RETURNING ID")
+        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID) VALUES (@0, @1); " &
+                              "INSERT INTO Tb_AccountsChart_Currencies (Account_ID, Currency_ID) SELECT ID, @1 FROM Tb_AccountsChart WHERE Acc_Level = 4", currentLoginBranchId, Usd)
         Perm = New ClsPermission(currentLoginUserId, 6505, currentLoginBranchId)
-        Reason = ClsDb.ExecuteQueryResultTable("INSERT INTO Tb_ExcReasons (Reason_Desc) VALUES ('Family') RETURNING ID").Rows(0)(0)
+        Reason = Value("INSERT INTO Tb_ExcReasons (Reason_Desc) VALUES ('Family') RETURNING ID")
     End Sub
 
     <Test>
@@ -38,24 +37,23 @@ Public Class RemitTest
             Assert.AreEqual(980, N(C(Frm, "LblSenNet").Text))
             Assert.AreEqual(ClsNumber.getWords(1333200, C(Frm, "CmbRecCurrency").Text), C(Frm, "LblRecNetWrite").Text)
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
-            Dim Id As Integer = ClsDb.ExecuteQueryResultTable("SELECT max(ID) FROM Tb_Rem_Storage WHERE R_Kind = 71").Rows(0)(0)
+            Dim Id As Integer = Value("SELECT max(ID) FROM Tb_Rem_Storage WHERE R_Kind = 71")
             Assert.AreEqual(0, Unbalanced(71, Id))
 
             ' Found again by its number, edited, locked, confirmed.
-            C(Frm, "TxtRecordNum").Text = Mid(C(Frm, "LblRecordCount").Text, 2)
-            KeyPress(C(Frm, "TxtRecordNum"), ChrW(13))
+            Browse(Frm)
             Assert.AreEqual("Ali Hasan", C(Frm, "CmbSender").Text)
             Assert.AreEqual("Family", C(Frm, "CmbReason").Text)
             Assert.AreEqual(1333200, N(C(Frm, "LblRecNet").Text))
             C(Frm, "TxtRemitAmount").Text = "1500"
             Said(Sub() Click(Frm, "BtnSave"))
-            Assert.AreEqual(1500, Value("R_Amount", Id))
-            Assert.AreEqual(Reason, Value("Reason_ID", Id))
-            Assert.AreEqual(1999800, Value("Net_Amount_In", Id))
+            Assert.AreEqual(1500, Remit("R_Amount", Id))
+            Assert.AreEqual(Reason, Remit("Reason_ID", Id))
+            Assert.AreEqual(1999800, Remit("Net_Amount_In", Id))
             Assert.AreEqual(0, Unbalanced(71, Id))
             Said(Sub() Click(Frm, "BtnLock"))
             Said(Sub() Click(Frm, "BtnConfirm"))
-            Assert.IsTrue(Value("Lock_Status", Id) And Value("Confirm_Status", Id))
+            Assert.IsTrue(Remit("Lock_Status", Id) And Remit("Confirm_Status", Id))
             Assert.IsFalse(C(Frm, "BtnDelete").Enabled)
 
             ' The preview carries the remittance and its QR code.
@@ -68,14 +66,14 @@ Public Class RemitTest
 
             Said(Sub() Click(Frm, "BtnLock"))
             Said(Sub() Click(Frm, "BtnDelete"))
-            Assert.AreEqual(0, ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Rem_Storage WHERE ID = " & Id).Rows(0)(0))
-            Assert.AreEqual(0, ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_AccEntry WHERE KindEntry = 71 AND MoveID = " & Id).Rows(0)(0))
+            Assert.AreEqual(0, Value("SELECT count(*) FROM Tb_Rem_Storage WHERE ID = @0", Id))
+            Assert.AreEqual(0, Value("SELECT count(*) FROM Tb_AccEntry WHERE KindEntry = 71 AND MoveID = @0", Id))
         End Using
     End Sub
 
     <Test>
     Public Sub WithoutBeneficiaryOrAmountNothingIsSaved()
-        Dim Before As Object = ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Rem_Storage").Rows(0)(0)
+        Dim Before As Object = Value("SELECT count(*) FROM Tb_Rem_Storage")
         Using Frm As New FrmReceiptRemit(0, Perm)
             Frm.Show()
             Fill(Frm, "Ali Hasan", "", "1000")
@@ -83,7 +81,7 @@ Public Class RemitTest
             Fill(Frm, "Ali Hasan", "Omar Khalid", "")
             StringAssert.Contains(getLanguage(185), Said(Sub() Click(Frm, "BtnSave")))
         End Using
-        Assert.AreEqual(Before, ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Rem_Storage").Rows(0)(0))
+        Assert.AreEqual(Before, Value("SELECT count(*) FROM Tb_Rem_Storage"))
     End Sub
 
     <Test>
@@ -95,20 +93,19 @@ Public Class RemitTest
             C(Frm, "TxtIBANCode").Text = "DE89370400440532013000"
             C(Frm, "TxtAccountNo").Text = "532013000"
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
-            Dim Id As Integer = ClsDb.ExecuteQueryResultTable("SELECT max(ID) FROM Tb_Rem_Storage WHERE R_Kind = 74").Rows(0)(0)
-            Assert.AreEqual("Bank of Test DE89370400440532013000 532013000", Value("Full_BankName || ' ' || IBANCode || ' ' || Beneficiary_AccNo", Id))
+            Dim Id As Integer = Value("SELECT max(ID) FROM Tb_Rem_Storage WHERE R_Kind = 74")
+            Assert.AreEqual("Bank of Test DE89370400440532013000 532013000", Remit("Full_BankName || ' ' || IBANCode || ' ' || Beneficiary_AccNo", Id))
             Assert.AreEqual(0, Unbalanced(74, Id))
             ' Non-posting lists the remittances without an entry: none; a cancelled one is not looked for.
             Dim NotPosted As String = "SELECT count(*) FROM Viw_Documents_Remittances d WHERE NOT EXISTS (SELECT 1 FROM Tb_AccEntry e " &
                                       "WHERE e.KindEntry = d.KindEntry AND e.MoveID = d.ID AND NOT e.Cancel_Status)"
-            Assert.AreEqual(0, ClsDb.ExecuteQueryResultTable(NotPosted).Rows(0)(0))
-            C(Frm, "TxtRecordNum").Text = Mid(C(Frm, "LblRecordCount").Text, 2)
-            KeyPress(C(Frm, "TxtRecordNum"), ChrW(13))
+            Assert.AreEqual(0, Value(NotPosted))
+            Browse(Frm)
             Assert.AreEqual("DE89370400440532013000", C(Frm, "TxtIBANCode").Text)
             Assert.AreEqual("Bank of Test", C(Frm, "CmbBank").Text)
             Said(Sub() Click(Frm, "BtnCancel"))
-            Assert.IsTrue(ClsDb.ExecuteQueryResultTable("SELECT Cancel_Status FROM Tb_AccEntry WHERE KindEntry = 74 AND MoveID = " & Id).Rows(0)(0))
-            Assert.AreEqual(0, ClsDb.ExecuteQueryResultTable(NotPosted).Rows(0)(0))
+            Assert.IsTrue(Value("SELECT Cancel_Status FROM Tb_AccEntry WHERE KindEntry = 74 AND MoveID = @0", Id))
+            Assert.AreEqual(0, Value(NotPosted))
             Assert.IsFalse(C(Frm, "BtnSave").Enabled)
         End Using
     End Sub
@@ -134,50 +131,14 @@ Public Class RemitTest
         C(Frm, "TxtRemitAmount").Text = Amount
     End Sub
 
-    ' A number as the screens show it.
-    Private Function N(ByVal Text As String) As Double
-        Return Val(Text.Replace(",", ""))
-    End Function
-
-    Private Function C(ByVal Frm As Form, ByVal Name As String) As Control
-        Return Frm.Controls.Find(Name, True)(0)
-    End Function
-
-    Private Sub Click(ByVal Frm As Form, ByVal Name As String)
-        CType(C(Frm, Name), Button).PerformClick()
-    End Sub
-
-    Private Sub KeyPress(ByVal Ctl As Control, ByVal Key As Char)
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Ctl, {New KeyPressEventArgs(Key)})
-    End Sub
-
-    Private Function Value(ByVal Column As String, ByVal Id As Integer) As Object
-        Return ClsDb.ExecuteQueryResultTable("SELECT " & Column & " FROM Tb_Rem_Storage WHERE ID = " & Id).Rows(0)(0)
+    ' A column of the remittance.
+    Private Function Remit(ByVal Column As String, ByVal Id As Integer) As Object
+        Return Value("SELECT " & Column & " FROM Tb_Rem_Storage WHERE ID = @0", Id)
     End Function
 
     ' What the entry of the remittance leaves unbalanced in the main currency.
     Private Function Unbalanced(ByVal Kind As Integer, ByVal Id As Integer) As Decimal
-        Return ClsDb.ExecuteQueryResultTable("SELECT COALESCE(sum(d.ExchangeValue), 0) FROM Tb_AccEntry e JOIN Tb_AccEntry_Det d ON d.Entry_ID = e.ID " &
-                                             "WHERE e.KindEntry = " & Kind & " AND e.MoveID = " & Id & " HAVING count(*) > 1").Rows(0)(0)
-    End Function
-
-    ''' <summary>
-    ''' Runs Act, closing each message box it shows; returns the texts they held.
-    ''' </summary>
-    Private Function Said(ByVal Act As Action) As String
-        Dim Texts As String = ""
-        Dim Tmr As New Timer With {.Interval = 100}
-        AddHandler Tmr.Tick, Sub()
-                                 For Each Box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToList
-                                     For Each Field As FieldInfo In Box.GetType.GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String))
-                                         Texts &= Field.GetValue(Box) & "|"
-                                     Next
-                                     Box.Close()
-                                 Next
-                             End Sub
-        Tmr.Start()
-        Act()
-        Tmr.Stop()
-        Return Texts
+        Return Value("SELECT COALESCE(sum(d.ExchangeValue), 0) FROM Tb_AccEntry e JOIN Tb_AccEntry_Det d ON d.Entry_ID = e.ID " &
+                     "WHERE e.KindEntry = @0 AND e.MoveID = @1 HAVING count(*) > 1", Kind, Id)
     End Function
 End Class

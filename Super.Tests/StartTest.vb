@@ -5,8 +5,8 @@ Public Class StartTest
     <Test>
     Public Sub CreateFileAndLogIn()
         TestCompany.Open()
-        Assert.AreEqual(TestCompany.AdminName, ClsDb.GetDataTable("Tb_Users", "Login_Name", "ID = " & currentLoginUserId).Rows(0)(0))
-        Assert.AreEqual("Main", ClsDb.GetDataTable("Tb_Branches", "Branch_Name", "ID = " & currentLoginBranchId).Rows(0)(0))
+        Assert.AreEqual(TestCompany.AdminName, ClsDb.GetDataTable("Tb_Users", "Login_Name", "ID = @0", "", {currentLoginUserId}).Rows(0)(0))
+        Assert.AreEqual("Main", ClsDb.GetDataTable("Tb_Branches", "Branch_Name", "ID = @0", "", {currentLoginBranchId}).Rows(0)(0))
         ' Every currency of db\Currencies.xml, the main currency (the first one offered) first.
         Dim Offered As New DataSet
         Offered.ReadXml(Application.StartupPath & "\db\Currencies.xml")
