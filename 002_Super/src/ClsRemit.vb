@@ -14,7 +14,6 @@ Friend Class ClsRemit
     Inherits ClsRemitScreen
 
     Private CheckData As New ClsCheckData
-    Private CommKinds As DataTable
     ' Set while the controls are filled by the code, so their change handlers do not work again.
     Private Reading As Boolean
     Private Calculating As Boolean
@@ -69,7 +68,6 @@ Friend Class ClsRemit
         If CmbDeliveryType IsNot Nothing Then SetItems(CmbDeliveryType, 725, 726)
         If CmbService IsNot Nothing Then SetItems(CmbService, 713, 714)
         If CmbKind IsNot Nothing Then SetItems(CmbKind, 804, 808)
-        CommKinds = ClsDb.GetDataTable("Tb_CommissionsDefined", "ID, Commision_Type", "")
         For Each Cmb As ComboBox In {CmbRecComm, CmbSenComm}
             ClsDb.FillCombo(Cmb, "Tb_CommissionsDefined", "CommisionDesc", "ID", "(" & getLanguage(100) & ")", 0, "CommisionDesc_Visible = 1", "ID")
         Next
@@ -98,13 +96,6 @@ Friend Class ClsRemit
         Return IIf(Method.SelectedIndex = 1, Value * P, Value / P)
     End Function
 
-    ' 1 for a commission taken by us, -1 for one paid by us, 0 for none.
-    Private Function CommSign(ByVal Cmb As ComboBox) As Integer
-        Dim Rows() As DataRow = CommKinds.Select("ID = " & Val(Cmb.SelectedValue))
-        If Val(Cmb.SelectedValue) = 0 OrElse Rows.Length = 0 Then Return 0
-        Return IIf(Rows(0)("Commision_Type") = 0, 1, -1)
-    End Function
-
     ''' <summary>
     ''' Works out the amounts of both sides, the commissions from their percents (or the percents
     ''' from the commission typed in Source) and the nets. The box being typed in is not rewritten.
@@ -129,8 +120,8 @@ Friend Class ClsRemit
         TxtSenAmount.Text = Format(SenAmount, getFormatNumber(False))
         TxtRecCommResult.Text = Format(RecComm, getFormatNumber(False))
         TxtSenCommResult.Text = Format(SenComm, getFormatNumber(False))
-        LblRecNet.Text = Format(RecAmount + CommSign(CmbRecComm) * RecComm, getFormatNumber(False))
-        LblSenNet.Text = Format(SenAmount - CommSign(CmbSenComm) * SenComm, getFormatNumber(False))
+        LblRecNet.Text = Format(RecAmount + CommSign(CmbRecComm.SelectedValue) * RecComm, getFormatNumber(False))
+        LblSenNet.Text = Format(SenAmount - CommSign(CmbSenComm.SelectedValue) * SenComm, getFormatNumber(False))
         Calculating = False
     End Sub
 

@@ -14,7 +14,6 @@ Friend Class ClsRemitPay
     Inherits ClsRemitScreen
 
     Private CheckField As FieldInfo
-    Private CommKinds As DataTable
     ' Set while the controls are filled by the code, so their change handlers do not work again.
     Private Reading As Boolean
     Private Calculating As Boolean
@@ -63,7 +62,6 @@ Friend Class ClsRemitPay
         BtnDelete.Text = getLanguage(50)
         If BtnConfirm IsNot Nothing Then BtnConfirm.Text = getLanguage(162)
         setFormatDateTimePicker(DtpPayDate, False)
-        CommKinds = ClsDb.GetDataTable("Tb_CommissionsDefined", "ID, Commision_Type", "")
         If CmbPayCurrency.DataSource Is Nothing Then
             ClsDb.FillCombo(CmbPayCurrency, "Viw_Branch_Currencies", "currency_name", "Currecny_ID", "", 0, "Branch_ID = @0", "Currecny_Order", {currentLoginBranchId})
             If CmbReason IsNot Nothing Then ClsDb.FillCombo(CmbReason, "Tb_ExcReasons", "Reason_Desc", "ID", "(" & getLanguage(100) & ")", 0,
@@ -94,14 +92,6 @@ Friend Class ClsRemitPay
 
 #Region "Amounts"
 
-    ' 1 for a commission taken by us, -1 for one paid by us, 0 for none.
-    Private Function CommSign() As Integer
-        If CmbPayComm Is Nothing OrElse Val(CmbPayComm.SelectedValue) = 0 Then Return 0
-        Dim Rows() As DataRow = CommKinds.Select("ID = " & Val(CmbPayComm.SelectedValue))
-        If Rows.Length = 0 Then Return 0
-        Return IIf(Rows(0)("Commision_Type") = 0, 1, -1)
-    End Function
-
     ''' <summary>
     ''' Works out the amount, the commission from its percent (or the percent from the commission
     ''' typed in Source), the net and what the remittance will still owe.
@@ -120,7 +110,7 @@ Friend Class ClsRemitPay
             End If
         End If
         TxtPayAmount.Text = Format(Amount, getFormatNumber(False))
-        Net.Text = Format(Amount - CommSign() * getNumber(TxtPayCommValue?.Text), getFormatNumber(False))
+        Net.Text = Format(Amount - CommSign(CmbPayComm?.SelectedValue) * getNumber(TxtPayCommValue?.Text), getFormatNumber(False))
         TxtPayRemainder.Text = Format(getNumber(LblRemitAmount.Text) - getNumber(LblRemitTotalPaid.Text) - Deserve, getFormatNumber(False))
         TxtPayRemainder.ForeColor = IIf(getNumber(TxtPayRemainder.Text) < 0, Color.Red, SystemColors.WindowText)
         Tip.SetToolTip(Net, ClsNumber.getWords(getNumber(Net.Text), CmbPayCurrency.Text))

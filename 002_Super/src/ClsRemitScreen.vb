@@ -282,6 +282,13 @@ Friend MustInherit Class ClsRemitScreen
         End With
     End Sub
 
+    ' 1 for a commission taken by us, -1 for one paid by us, 0 for none.
+    Friend Shared Function CommSign(ByVal CommId As Object) As Integer
+        Dim DT As DataTable = ClsDb.GetDataTable("Tb_CommissionsDefined", "Commision_Type", "ID = @0", "", {Val(CommId)})
+        If DT.Rows.Count = 0 Then Return 0
+        Return IIf(DT(0)(0) = 0, 1, -1)
+    End Function
+
     ' The account of the box or label the menu was opened on.
     Private Function MenuAccount() As Integer
         Dim Source As Control = CMnuAccount.SourceControl

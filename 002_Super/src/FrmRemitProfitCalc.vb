@@ -28,9 +28,9 @@ Public Class FrmRemitProfitCalc
         AddRow(getLanguage(710), RemitAmount, RemitCurrencyText, 1, RemitAmount)
         AddRow(getLanguage(410), RemitCommValue, RemitCurrencyText, 1, RemitCommValue)
         Dim RecIn As Double = ToRemit(RecAmount, RecCurrencyId, RecPrice)
-        Dim RecCommIn As Double = CommSign(RecComm) * ToRemit(RecCommValue, RecCurrencyId, RecPrice)
+        Dim RecCommIn As Double = ClsRemitScreen.CommSign(RecComm) * ToRemit(RecCommValue, RecCurrencyId, RecPrice)
         Dim SenOut As Double = ToRemit(SenAmount, SenCurrencyId, SenPrice)
-        Dim SenCommOut As Double = -CommSign(SenComm) * ToRemit(SenCommValue, SenCurrencyId, SenPrice)
+        Dim SenCommOut As Double = -ClsRemitScreen.CommSign(SenComm) * ToRemit(SenCommValue, SenCurrencyId, SenPrice)
         AddRow(getLanguage(741), RecAmount, RecCurrencyText, RecPrice, RecIn)
         AddRow(getLanguage(410), RecCommValue, RecCurrencyText, RecPrice, RecCommIn)
         AddRow(getLanguage(742), SenAmount, SenCurrencyText, SenPrice, -SenOut)
@@ -38,13 +38,6 @@ Public Class FrmRemitProfitCalc
         Dim Profit As Double = RecIn + RecCommIn - SenOut - SenCommOut
         AddRow(getLanguage(554), Profit, RemitCurrencyText, 1, Profit).Font = New Font(LstProfit.Font, FontStyle.Bold)
     End Sub
-
-    ' 1 for a commission taken by us, -1 for one paid by us, 0 for none.
-    Private Function CommSign(ByVal CommId As Object) As Integer
-        Dim DT As DataTable = ClsDb.GetDataTable("Tb_CommissionsDefined", "Commision_Type", "ID = @0", "", {Val(CommId)})
-        If DT.Rows.Count = 0 Then Return 0
-        Return IIf(DT(0)(0) = 0, 1, -1)
-    End Function
 
     ' A value of a side back in the remittance currency: the side's price turned the remittance currency into it.
     Private Function ToRemit(ByVal Value As Double, ByVal CurrencyId As Object, ByVal Price As Double) As Double
