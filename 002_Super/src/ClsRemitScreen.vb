@@ -173,8 +173,8 @@ Friend MustInherit Class ClsRemitScreen
 
     ' The count of the documents the user may read, locked ones only with the right 2005.
     Protected Sub CountRecords(ByVal KindField As String)
-        LblRecordCount.Text = "/" & getRecordCountTable(Table, "ID", Identities, "Branch_ID = " & Val(currentLoginBranchId) & " AND " & KindField & " = " & Kind &
-                                                        IIf(Permission.GetPermissionScalar(currentLoginUserId, 2005, currentLoginBranchId), "", " AND Lock_Status = 0"))
+        LblRecordCount.Text = "/" & getRecordCountTable(Table, "ID", Identities, "Branch_ID = @0 AND " & KindField & " = @1" &
+                                                        IIf(Permission.GetPermissionScalar(currentLoginUserId, 2005, currentLoginBranchId), "", " AND Lock_Status = 0"), {currentLoginBranchId, Kind})
     End Sub
 
     Private Sub LblRecordCount_Resize(sender As Object, e As EventArgs) Handles LblRecordCount.Resize
@@ -281,6 +281,13 @@ Friend MustInherit Class ClsRemitScreen
             .ShowDialog()
         End With
     End Sub
+
+    ' 1 for a commission taken by us, -1 for one paid by us, 0 for none.
+    Friend Shared Function CommSign(ByVal CommId As Object) As Integer
+        Dim DT As DataTable = ClsDb.GetDataTable("Tb_CommissionsDefined", "Commision_Type", "ID = @0", "", {Val(CommId)})
+        If DT.Rows.Count = 0 Then Return 0
+        Return IIf(DT(0)(0) = 0, 1, -1)
+    End Function
 
     ' The account of the box or label the menu was opened on.
     Private Function MenuAccount() As Integer
