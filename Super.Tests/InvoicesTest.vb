@@ -11,10 +11,10 @@ Public Class InvoicesTest
 
     <OneTimeSetUp>
     Public Sub AddMaterialAndItem()
-        Store = ClsDb.ExecuteQueryResultTable("SELECT min(Id) FROM Tb_Store WHERE BranchId = " & currentLoginBranchId).Rows(0)(0)
+        Store = Value("SELECT min(Id) FROM Tb_Store WHERE BranchId = @0", currentLoginBranchId)
         Material = ClsDb.ExecuteQueryResultTable("INSERT INTO Tb_Material (MaterialNo, MaterialName, MaterialLevel, MaterialUnit1, MaterialUnit2, MaterialUnit2ToUnit1) " &
                                                  "VALUES ('MIT', 'Tea', 3, 'Box', 'Carton', 12) RETURNING Id").Rows(0)(0)
-        Gallery = ClsDb.ExecuteQueryResultTable("INSERT INTO Tb_Gallery (GalleryName, BranchId) VALUES ('GIT', " & currentLoginBranchId & ") RETURNING Id").Rows(0)(0)
+        Gallery = Value("INSERT INTO Tb_Gallery (GalleryName, BranchId) VALUES ('GIT', @0) RETURNING Id", currentLoginBranchId)
         Item = ClsDb.ExecuteQueryResultTable("INSERT INTO Tb_Gold (No, Name, Level, DefaultWeight) VALUES ('GIT', 'Ring', 3, 5) RETURNING Id").Rows(0)(0)
     End Sub
 
@@ -30,8 +30,8 @@ Public Class InvoicesTest
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
             Dim Id As Integer = ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Material_Invoice WHERE InvoiceCode = 101").Rows(0)(0)
             Assert.AreEqual("+", C(Frm, "TxtRecordNum").Text)
-            Assert.AreEqual({2, 0, 2, 108, 1}, Row("SELECT InvoiceInput, InvoiceOutput, InvoiceMaterialUnit, InvoiceNet, (InvoiceNote IS NULL)::int FROM Tb_Material_Invoice_Det WHERE InvoiceId = " & Id))
-            Assert.AreEqual({15, 15}, Row("SELECT InvoiceTaxValue, (SELECT AddedValue FROM Tb_Material_Invoice_Expenses WHERE InvoiceId = " & Id & ") FROM Tb_Material_Invoice WHERE Id = " & Id))
+            Assert.AreEqual({2, 0, 2, 108, 1}, Row("SELECT InvoiceInput, InvoiceOutput, InvoiceMaterialUnit, InvoiceNet, (InvoiceNote IS NULL)::int FROM Tb_Material_Invoice_Det WHERE InvoiceId = @0", Id))
+            Assert.AreEqual({15, 15}, Row("SELECT InvoiceTaxValue, (SELECT AddedValue FROM Tb_Material_Invoice_Expenses WHERE InvoiceId = @0) FROM Tb_Material_Invoice WHERE Id = @0", Id))
             Assert.AreEqual(0, Unbalanced(101, Id))
 
             ' Browsed back to, the invoice shows its line and expense; a changed count is updated.
@@ -43,7 +43,7 @@ Public Class InvoicesTest
             Details.Rows(0).Cells("ColCount").Value = 3
             Run(Frm, "SumRecords")
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
-            Assert.AreEqual({3, 162}, Row("SELECT InvoiceInput, InvoiceNet FROM Tb_Material_Invoice_Det WHERE InvoiceId = " & Id))
+            Assert.AreEqual({3, 162}, Row("SELECT InvoiceInput, InvoiceNet FROM Tb_Material_Invoice_Det WHERE InvoiceId = @0", Id))
             Assert.AreEqual(0, Unbalanced(101, Id))
         End Using
     End Sub
@@ -55,11 +55,11 @@ Public Class InvoicesTest
             Line(Frm, 1, 80, 0)
             Said(Sub() Click(Frm, "BtnSave"))
             Dim Id As Integer = ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Material_Invoice WHERE InvoiceCode = 102").Rows(0)(0)
-            Assert.AreEqual({0, 1}, Row("SELECT InvoiceInput, InvoiceOutput FROM Tb_Material_Invoice_Det WHERE InvoiceId = " & Id))
+            Assert.AreEqual({0, 1}, Row("SELECT InvoiceInput, InvoiceOutput FROM Tb_Material_Invoice_Det WHERE InvoiceId = @0", Id))
             ' Browsed back to and deleted, the invoice goes with its lines and entry.
             Browse(Frm)
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnDelete")))
-            Assert.AreEqual({0, 0}, Row("SELECT (SELECT count(*) FROM Tb_Material_Invoice_Det WHERE InvoiceId = " & Id & "), (SELECT count(*) FROM Tb_AccEntry WHERE KindEntry = 102 AND MoveID = " & Id & ")"))
+            Assert.AreEqual({0, 0}, Row("SELECT (SELECT count(*) FROM Tb_Material_Invoice_Det WHERE InvoiceId = @0), (SELECT count(*) FROM Tb_AccEntry WHERE KindEntry = 102 AND MoveID = @0)", Id))
         End Using
     End Sub
 
@@ -90,7 +90,7 @@ Public Class InvoicesTest
             Assert.AreEqual(ClsNumber.getWords(550, C(Frm, "CmbCurrency").Text), C(Frm, "LblNetWrite").Text)
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
             Dim Id As Integer = ClsDb.ExecuteQueryResultTable("SELECT max(Id) FROM Tb_Gold_Invoice").Rows(0)(0)
-            Assert.AreEqual({800, 250, 550}, Row("SELECT PurchaseNet, SaleNet, Net FROM Tb_Gold_Invoice WHERE Id = " & Id))
+            Assert.AreEqual({800, 250, 550}, Row("SELECT PurchaseNet, SaleNet, Net FROM Tb_Gold_Invoice WHERE Id = @0", Id))
             Assert.AreEqual(1, CType(C(Frm, "DgvDetails"), DataGridView).Rows.Count)
 
             ' Browsed back to, the invoice shows and prints both lines; New clears it again.
@@ -143,39 +143,13 @@ Public Class InvoicesTest
         Run(Frm, "SumRecords")
     End Sub
 
-    ' The last document, reached by typing its number and Enter.
-    Private Sub Browse(ByVal Frm As Form)
-        C(Frm, "TxtRecordNum").Text = Mid(C(Frm, "LblRecordCount").Text, 2)
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(C(Frm, "TxtRecordNum"), {New KeyPressEventArgs(ChrW(13))})
-    End Sub
-
     ' What the entry of a document leaves unbalanced.
     Private Function Unbalanced(ByVal Kind As Integer, ByVal Id As Integer) As Decimal
-        Return ClsDb.ExecuteQueryResultTable("SELECT COALESCE(sum(d.Debit - d.Credit), 0) FROM Tb_AccEntry e JOIN Tb_AccEntry_Det d ON d.Entry_ID = e.ID " &
-                                             "WHERE e.KindEntry = " & Kind & " AND e.MoveID = " & Id & " HAVING count(*) > 1").Rows(0)(0)
+        Return Value("SELECT COALESCE(sum(d.Debit - d.Credit), 0) FROM Tb_AccEntry e JOIN Tb_AccEntry_Det d ON d.Entry_ID = e.ID " &
+                     "WHERE e.KindEntry = @0 AND e.MoveID = @1 HAVING count(*) > 1", Kind, Id)
     End Function
 
-    Private Function Row(ByVal Sql As String) As Double()
-        Return ClsDb.ExecuteQueryResultTable(Sql).Rows(0).ItemArray.Select(Function(v) CDbl(v)).ToArray
-    End Function
-
-    Private Function N(ByVal Text As String) As Double
-        Return Val(Text.Replace(",", ""))
-    End Function
-
-    Private Function C(ByVal Frm As Form, ByVal Name As String) As Control
-        Return Frm.Controls.Find(Name, True)(0)
-    End Function
-
-    Private Sub Run(ByVal Frm As Form, ByVal Method As String, ByVal ParamArray Args() As Object)
-        Frm.GetType.GetMethod(Method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Frm, If(Args.Length = 0, Nothing, Args))
-    End Sub
-
-    Private Sub Click(ByVal Frm As Form, ByVal Name As String)
-        CType(C(Frm, Name), Button).PerformClick()
-    End Sub
-
-    Private Function Said(ByVal Act As Action) As String
-        Return CompanyDatabase.Said(Act)
+    Private Function Row(ByVal Sql As String, ByVal ParamArray Values() As Object) As Double()
+        Return ClsDb.ExecuteQueryResultTable(Sql, Values).Rows(0).ItemArray.Select(Function(v) CDbl(v)).ToArray
     End Function
 End Class

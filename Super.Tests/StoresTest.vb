@@ -29,7 +29,7 @@ Partial Public Class StoresTest
             Assert.AreEqual(0, Tree.Nodes.Find(Gone, True).Length)
             Assert.AreEqual(1, Tree.Nodes.Find(Kept, True).Length)
         End Using
-        Assert.AreEqual(0, ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Material WHERE Id = " & Gone).Rows(0)(0))
+        Assert.AreEqual(0, ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Material WHERE Id = @0", Gone).Rows(0)(0))
     End Sub
 
     <Test>
@@ -63,8 +63,8 @@ Partial Public Class StoresTest
         StringAssert.Contains(getLanguage(170), SaveInvoice(101, "Counted salt", 8))
         StringAssert.Contains(getLanguage(170), SaveAdjustment("Counted salt", 5))
         Assert.AreEqual(5, Balance(Material))
-        Assert.AreEqual({0, 3}, ClsDb.ExecuteQueryResultTable("SELECT InvoiceInput, InvoiceOutput FROM Tb_Material_Invoice_Det WHERE InvoiceMaterialId = " &
-                                                              Material & " AND InvoiceId = (SELECT max(Id) FROM Tb_Material_Invoice WHERE InvoiceCode = 104)").Rows(0).ItemArray)
+        Assert.AreEqual({0, 3}, ClsDb.ExecuteQueryResultTable("SELECT InvoiceInput, InvoiceOutput FROM Tb_Material_Invoice_Det WHERE InvoiceMaterialId = @0 " &
+                                                              "AND InvoiceId = (SELECT max(Id) FROM Tb_Material_Invoice WHERE InvoiceCode = 104)", Material).Rows(0).ItemArray)
         Dim Count As Object = ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Material_Invoice").Rows(0)(0)
         StringAssert.Contains(getLanguage(192), SaveAdjustment("Counted salt", 5))
         Assert.AreEqual(Count, ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Material_Invoice").Rows(0)(0))
@@ -73,7 +73,7 @@ Partial Public Class StoresTest
     <Test>
     Public Sub ReturnsAndUnitsMoveTheStockAndASaleTakesTheLastPurchasePrice()
         Dim Material As Integer = AddMaterial("R1", "Boxed soap", AddGroup("R"), 2)
-        ClsDb.ExecuteNonQuery("UPDATE Tb_Material SET MaterialUnit2 = 'Box', MaterialUnit2ToUnit1 = 12, MaterialUnit2PriceCost = 30, DefaultUnitOnPurchase = 2 WHERE Id = " & Material)
+        ClsDb.ExecuteNonQuery("UPDATE Tb_Material SET MaterialUnit2 = 'Box', MaterialUnit2ToUnit1 = 12, MaterialUnit2PriceCost = 30, DefaultUnitOnPurchase = 2 WHERE Id = @0", Material)
         ' 2 boxes bought at 30, 1 box returned to the vendor, 5 pieces returned by a customer at 2.
         StringAssert.Contains(getLanguage(170), SaveInvoice(101, "Boxed soap", 2))
         StringAssert.Contains(getLanguage(170), SaveInvoice(106, "Boxed soap", 1))
@@ -132,11 +132,11 @@ Partial Public Class StoresTest
 
     Private Function AddMaterial(ByVal No As String, ByVal Name As String, ByVal Parent As Integer, ByVal Cost As Double, Optional ByVal Level As Integer = 3) As Integer
         Return ClsDb.ExecuteQueryResultTable("INSERT INTO Tb_Material (MaterialNo, MaterialName, MaterialParent, MaterialLevel, MaterialUnit1, MaterialUnit1PriceCost) " &
-                                             "VALUES ('" & No & "', '" & Name & "', " & Parent & ", " & Level & ", 'Piece', " & Cost & ") RETURNING Id").Rows(0)(0)
+                                             "VALUES (@0, @1, @2, @3, 'Piece', @4) RETURNING Id", No, Name, Parent, Level, Cost).Rows(0)(0)
     End Function
 
     Private Function Balance(ByVal Material As Integer) As Double
-        Return ClsDb.ExecuteQueryResultTable("SELECT dbo.F_GetBalanceMaterial(" & Material & ", 1, 0)").Rows(0)(0)
+        Return ClsDb.ExecuteQueryResultTable("SELECT dbo.F_GetBalanceMaterial(@0, 1, 0)", Material).Rows(0)(0)
     End Function
 
     ' The chart measures itself against the main window's toolbar.
@@ -165,7 +165,7 @@ Partial Public Class StoresTest
     ' Account, debit and credit of each line of the document's entry, debits first.
     Private Function EntryLines(ByVal Code As Integer, ByVal Id As Integer) As Object()
         Return ClsDb.ExecuteQueryResultTable("SELECT d.Account_ID || ' ' || round(d.Debit) || ' ' || round(d.Credit) FROM Tb_AccEntry e JOIN Tb_AccEntry_Det d " &
-            "ON d.Entry_ID = e.ID WHERE e.KindEntry = " & Code & " AND e.MoveID = " & Id & " ORDER BY d.Debit DESC").Rows.Cast(Of DataRow).Select(Function(r) r(0)).ToArray
+            "ON d.Entry_ID = e.ID WHERE e.KindEntry = @0 AND e.MoveID = @1 ORDER BY d.Debit DESC", Code, Id).Rows.Cast(Of DataRow).Select(Function(r) r(0)).ToArray
     End Function
 
     Private Function SaveAdjustment(ByVal Material As String, ByVal Counted As Double) As String
@@ -200,11 +200,11 @@ Partial Public Class StoresTest
 
     ' The control of the form with that name.
     Private Function F(Of T As Control)(ByVal Frm As Form, ByVal Name As String) As T
-        Return Frm.Controls.Find(Name, True)(0)
+        Return C(Frm, Name)
     End Function
 
     ' Clicks the button, closing the message boxes that come up; returns their texts.
     Private Function Clicked(ByVal Frm As Form, ByVal Name As String) As String
-        Return CompanyDatabase.Said(AddressOf F(Of Button)(Frm, Name).PerformClick)
+        Return Said(F(Of Button)(Frm, Name))
     End Function
 End Class

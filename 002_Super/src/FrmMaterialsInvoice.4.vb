@@ -360,7 +360,7 @@ Partial Public Class FrmMaterialsInvoice
         If CmbMethod.SelectedIndex = 3 Then
             If CmbAccount.SelectedValue IsNot Nothing AndAlso CmbAccount.Tag = 0 Then
                 If Val(CmbAccount.SelectedValue) > 0 AndAlso CmbCurrency.SelectedValue IsNot Nothing Then
-                    Dim dt As DataTable = ClsDb.ExecuteQueryResultTable("SELECT dbo.F_Get_Balance_Account(" & Val(CmbAccount.SelectedValue) & ", " & Val(CmbCurrency.SelectedValue) & ", " & Val(currentLoginUserId) & ", " & Val(currentLoginBranchId) & ")")
+                    Dim dt As DataTable = ClsDb.ExecuteQueryResultTable("SELECT dbo.F_Get_Balance_Account(@0, @1, @2, @3)", Val(CmbAccount.SelectedValue), Val(CmbCurrency.SelectedValue), Val(currentLoginUserId), Val(currentLoginBranchId))
                     Dim balance As Double = dt(0)(0)
                     If balance <= 0 Then
                         Label14.Text = Label14.Tag & " (" & getLanguage(54) & ")"
