@@ -457,7 +457,8 @@ Public Class FrmCloseFile
         On Error Resume Next
         currentDatabaseStatus = 1
         currentDatabase = "master"
-        Dim cmdNewDataBase As New SqlCommand("DROP DATABASE [" & Replace(DatabaseName, "]", "]]") & "] WITH (FORCE)", ClsDb.Connect())
+        Dim cmdNewDataBase As New SqlCommand("ALTER DATABASE [" & Replace(DatabaseName, "]", "]]") & "] SET SINGLE_USER WITH ROLLBACK IMMEDIATE " & vbCrLf _
+               & "DROP DATABASE [" & Replace(DatabaseName, "]", "]]") & "]", ClsDb.Connect())
         cmdNewDataBase.ExecuteNonQuery()
         File.Delete(TxtFilePath.Text)
         FolderFile.Delete(True)

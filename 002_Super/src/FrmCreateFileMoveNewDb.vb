@@ -193,7 +193,7 @@ Public Class FrmCreateFileMoveNewDb
         currentDatabaseStatus = 1
         currentDatabase = "master"
         Dim SafeName As String = Replace(DatabaseName, "]", "]]")
-        Dim Cmd As New SqlCommand("DROP DATABASE [" & SafeName & "] WITH (FORCE)", ClsDb.Connect())
+        Dim Cmd As New SqlCommand("ALTER DATABASE [" & SafeName & "]" & " SET SINGLE_USER WITH ROLLBACK IMMEDIATE " & vbCrLf & "DROP DATABASE [" & SafeName & "]", ClsDb.Connect())
         Cmd.ExecuteNonQuery()
         IO.File.Delete(TxtFilePath.Text)
         FolderFile.Delete(True)

@@ -3,6 +3,8 @@
 ' "RESTORE DATABASE x FROM DISK = file ..." (ClsDbManagement.RestoreDataBase) restores that pg_dump
 ' file into database x with pg_restore instead (MOVE and the other options have no meaning here), then
 ' runs db\Compatibility.sql beside the program in it again (catalog rows a dump does not carry).
+' "ALTER DATABASE x SET SINGLE_USER WITH ROLLBACK IMMEDIATE" ends the other sessions on x (PostgreSQL has
+' no single-user mode); the rest of the text then runs (a DROP DATABASE x that follows finds it free).
 ' CommandType.StoredProcedure: in one transaction, CALL name(p1 => v1, ...) with each parameter's
 ' name without @ and lower-cased and its value untyped (Output ones NULL); Output/InputOutput
 ' parameters are filled from the CALL's row, and each refcursor in that row, in order, is one
@@ -36,7 +38,12 @@ Namespace Global.System.Data.SqlClient
                 RestoreDatabase(Resolve(Restore(0)), Resolve(Restore(1)))
                 Return -1
             End If
-            Using Cmd As NpgsqlCommand = TextCommand()
+            Dim SingleUser As String() = TSql.SingleUserTarget(CommandText)
+            If SingleUser IsNot Nothing Then
+                Call New Microsoft.SqlServer.Management.Smo.Server(New Microsoft.SqlServer.Management.Common.ServerConnection(Connection)).KillAllProcesses(Resolve(SingleUser(0)))
+                If SingleUser(1).Trim.Length = 0 Then Return -1
+            End If
+            Using Cmd As NpgsqlCommand = TextCommand(If(SingleUser?(1), CommandText))
                 Return Cmd.ExecuteNonQuery()
             End Using
         End Function
@@ -67,8 +74,8 @@ Namespace Global.System.Data.SqlClient
             Return Tables
         End Function
 
-        Private Function TextCommand() As NpgsqlCommand
-            Dim Cmd As New NpgsqlCommand(TSql.Rewrite(CommandText), Connection.Pg) With {.CommandTimeout = CommandTimeout}
+        Private Function TextCommand(Optional ByVal Text As String = Nothing) As NpgsqlCommand
+            Dim Cmd As New NpgsqlCommand(TSql.Rewrite(If(Text, CommandText)), Connection.Pg) With {.CommandTimeout = CommandTimeout}
             For Each P As SqlParameter In Parameters.Items
                 Dim Value = SqlParameter.Untyped(P.Value)
                 Value.ParameterName = P.ParameterName

@@ -240,6 +240,24 @@ Namespace Global.System.Data.SqlClient
             Return Nothing
         End Function
 
+        ''' <summary>
+        ''' For ALTER DATABASE x SET SINGLE_USER [WITH ROLLBACK IMMEDIATE] at the start of the text:
+        ''' the database as written and the text after that statement; Nothing for any other text.
+        ''' </summary>
+        Public Shared Function SingleUserTarget(ByVal Sql As String) As String()
+            Dim T = Tokenize(Sql)
+            Dim i As Integer = NextSig(T, -1)
+            If i < 0 OrElse Not T(i).Matches("ALTER") OrElse NextSig(T, i) < 0 OrElse Not T(NextSig(T, i)).Matches("DATABASE") Then Return Nothing
+            Dim k As Integer = NextSig(T, i)
+            While k >= 0 AndAlso Not T(k).Matches("SET") : k = NextSig(T, k) : End While
+            If k < 0 OrElse NextSig(T, k) < 0 OrElse Not T(NextSig(T, k)).Matches("SINGLE_USER") Then Return Nothing
+            k = NextSig(T, k)
+            For Each Word As String In {"WITH", "ROLLBACK", "IMMEDIATE", ";"}
+                If NextSig(T, k) > 0 AndAlso T(NextSig(T, k)).Matches(Word) Then k = NextSig(T, k)
+            Next
+            Return {Operand(T, NextSig(T, i)), String.Concat(T.Skip(k + 1).Select(Function(x) x.Text))}
+        End Function
+
         ''' <summary>The name, 'literal' or @parameter after token i, unquoted.</summary>
         Private Shared Function Operand(ByVal T As List(Of Token), ByVal i As Integer) As String
             Dim j As Integer = NextSig(T, i)
