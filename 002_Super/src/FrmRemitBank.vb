@@ -16,10 +16,9 @@ Partial Public Class FrmRemitBank
     Friend WithEvents BtnSource As Button
 
     ''' <summary>
-    ''' These four fields are private to FrmRemitBank and are not assigned in this part of the
-    ''' class. Until something assigns them, Permission and CheckData are Nothing, so any member
-    ''' call on them throws NullReferenceException. WhereReadLock is also Nothing, and ReadMoveId is
-    ''' 0, so code that reads them first sees only those defaults.
+    ''' These four fields are private to FrmRemitBank. The constructor assigns Permission and
+    ''' ReadMoveId; WhereReadLock and CheckData are not assigned (ClsRemit keeps the cheque data), so
+    ''' they stay Nothing.
     ''' </summary>
     Private Permission As ClsPermission
     Private WhereReadLock As String
@@ -27,12 +26,12 @@ Partial Public Class FrmRemitBank
     Private ReadMoveId As Long
 
     Private WithEvents Remit As ClsRemit
+    Private TipBank As New ToolTip
 
     Public Sub New(ByVal Id As Long, ByVal Perm As ClsPermission)
         InitializeComponent()
         ReadMoveId = Id
         Permission = Perm
-        CheckData = New ClsCheckData
     End Sub
 
     Private Sub FrmRemitBank_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -74,10 +73,6 @@ Partial Public Class FrmRemitBank
         CmbBank.Focus()
     End Sub
 
-    Private Sub BtnSource_Click(sender As Object, e As EventArgs) Handles BtnSource.Click
-        If Val(BtnSave.Tag) > 0 Then OpenVoucherEntries(BtnSave.Tag, 74)
-    End Sub
-
     Private Sub Remit_PrintRequest(ByVal Id As Integer) Handles Remit.PrintRequest
         Dim Parameters() As Microsoft.Reporting.WinForms.ReportParameter = {New Microsoft.Reporting.WinForms.ReportParameter("ReportTitle", getLanguage(804)),
             New Microsoft.Reporting.WinForms.ReportParameter("FormatNumber", getFormatNumber(False)), New Microsoft.Reporting.WinForms.ReportParameter("FormatDate", ClsSetting.DateFormat),
@@ -87,6 +82,4 @@ Partial Public Class FrmRemitBank
         Viewer.RptViewer.RefreshReport()
         If ClsOption.GetOptionScalar(IntOption.ShowDialog) Then Viewer.Show() Else ClsReport.PrintReport(Viewer.RptViewer.LocalReport, ClsSetting.PrinterName)
     End Sub
-
-    Private TipBank As New ToolTip
 End Class
