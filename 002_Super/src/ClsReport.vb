@@ -73,12 +73,7 @@ Public Module ClsReport
 
         If PageSetup IsNot Nothing Then
             For Each Page As XElement In Report.Descendants(Ns + "Page").ToList
-                SetSize(Page, Ns + "PageWidth", If(PageSetup.Landscape, PageSetup.PaperSize.Height, PageSetup.PaperSize.Width))
-                SetSize(Page, Ns + "PageHeight", If(PageSetup.Landscape, PageSetup.PaperSize.Width, PageSetup.PaperSize.Height))
-                SetSize(Page, Ns + "LeftMargin", PageSetup.Margins.Left)
-                SetSize(Page, Ns + "RightMargin", PageSetup.Margins.Right)
-                SetSize(Page, Ns + "TopMargin", PageSetup.Margins.Top)
-                SetSize(Page, Ns + "BottomMargin", PageSetup.Margins.Bottom)
+                SetPage(Page, PageSetup, Ns + "PageWidth", Ns + "PageHeight", Ns + "LeftMargin", Ns + "RightMargin", Ns + "TopMargin", Ns + "BottomMargin")
             Next
         End If
 
@@ -89,12 +84,45 @@ Public Module ClsReport
         Return Target
     End Function
 
-    ' Printer sizes are in hundredths of an inch.
-    Private Sub SetSize(ByVal Page As XElement, ByVal Name As XName, ByVal Hundredths As Integer)
-        Page.SetElementValue(Name, (Hundredths / 100).ToString(Globalization.CultureInfo.InvariantCulture) & "in")
+    ' The width, height and left, right, top and bottom margins of the page, in inches, as the elements Names of Target.
+    Private Sub SetPage(ByVal Target As XElement, ByVal Page As PageSettings, ByVal ParamArray Names() As XName)
+        ' Printer sizes are in hundredths of an inch.
+        Dim Sizes() As Integer = {If(Page.Landscape, Page.PaperSize.Height, Page.PaperSize.Width), If(Page.Landscape, Page.PaperSize.Width, Page.PaperSize.Height),
+                                  Page.Margins.Left, Page.Margins.Right, Page.Margins.Top, Page.Margins.Bottom}
+        For i As Integer = 0 To Names.Length - 1
+            Target.SetElementValue(Names(i), (Sizes(i) / 100).ToString(Globalization.CultureInfo.InvariantCulture) & "in")
+        Next
     End Sub
 
+    ''' <summary>
+    ''' Prints the report on the printer named without showing it: each page rendered as an image
+    ''' at the size and margins of that printer's page, then printed page by page.
+    ''' </summary>
     Public Sub PrintReport(ByVal Report As LocalReport, ByVal PrinterName As String)
-        Report.Print(PrinterName)
+        Dim Pages As New List(Of Stream)
+        Dim Warnings As Warning() = Nothing
+        Using Document As New PrintDocument
+            If PrinterName <> "" Then Document.PrinterSettings.PrinterName = PrinterName
+            Dim DeviceInfo As New XElement("DeviceInfo", New XElement("OutputFormat", "EMF"))
+            SetPage(DeviceInfo, Document.DefaultPageSettings, "PageWidth", "PageHeight", "MarginLeft", "MarginRight", "MarginTop", "MarginBottom")
+            Report.Render("Image", DeviceInfo.ToString, Function(Name As String, Extension As String, Encoding As Text.Encoding, MimeType As String, WillSeek As Boolean)
+                                                            Pages.Add(New MemoryStream)
+                                                            Return Pages.Last
+                                                        End Function, Warnings)
+            Dim Index As Integer = 0
+            AddHandler Document.PrintPage, Sub(sender As Object, e As PrintPageEventArgs)
+                                               Pages(Index).Position = 0
+                                               Using Page As Image = Image.FromStream(Pages(Index))
+                                                   e.Graphics.DrawImage(Page, New Rectangle(e.PageBounds.Left - CInt(e.PageSettings.HardMarginX), e.PageBounds.Top - CInt(e.PageSettings.HardMarginY),
+                                                                                            e.PageBounds.Width, e.PageBounds.Height))
+                                               End Using
+                                               Index += 1
+                                               e.HasMorePages = Index < Pages.Count
+                                           End Sub
+            If Pages.Count > 0 Then Document.Print()
+        End Using
+        For Each Page As Stream In Pages
+            Page.Dispose()
+        Next
     End Sub
 End Module

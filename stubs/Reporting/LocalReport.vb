@@ -1,8 +1,10 @@
-' Stands in for Microsoft.Reporting.WinForms' LocalReport, ReportDataSource and ReportParameter: a
-' report is its name, its parameters (the DefaultValue of each ReportParameter in the report
-' definition at ReportPath, then the values given to SetParameters) and its data sources. No RDLC
-' layout is rendered: Print draws the name, the parameters and the rows of each data source through
-' a PrintDocument.
+' Stands in for Microsoft.Reporting.WinForms' LocalReport, ReportDataSource, ReportParameter,
+' CreateStreamCallback and Warning: a report is its name, its parameters (the DefaultValue of each
+' ReportParameter in the report definition at ReportPath, then the values given to SetParameters)
+' and its data sources. No RDLC layout is rendered: Render draws the name, the parameters and the
+' rows of each data source as pages, one PNG image per page into the streams it is given, whatever
+' the format and the device info's OutputFormat (Mono cannot write EMF); it gives no warnings. The
+' viewer prints the same pages through a PrintDocument.
 Imports System.Collections.ObjectModel
 Imports System.Collections.Specialized
 Imports System.Drawing.Printing
@@ -51,6 +53,11 @@ Public Class ReportParameterInfoCollection
     End Sub
 End Class
 
+Public Delegate Function CreateStreamCallback(Name As String, Extension As String, Encoding As Text.Encoding, MimeType As String, WillSeek As Boolean) As Stream
+
+Public Class Warning
+End Class
+
 Public Class LocalReport
     Private ReadOnly Values As New Dictionary(Of String, List(Of String))(StringComparer.OrdinalIgnoreCase)
 
@@ -90,12 +97,27 @@ Public Class LocalReport
         Return New ReportParameterInfoCollection(Names.Select(Function(n) New ReportParameterInfo(n, If(Values.ContainsKey(n), Values(n), Defaults(n)))).ToList)
     End Function
 
-    ''' <summary>Prints the report on the printer named (on the default printer when the name is empty).</summary>
-    Public Sub Print(PrinterName As String)
-        Using Document = CreatePrintDocument()
-            If PrinterName <> "" Then Document.PrinterSettings.PrinterName = PrinterName
-            Document.Print()
+    ''' <summary>
+    ''' Renders the report's pages at the PageWidth, PageHeight and MarginLeft, MarginRight, MarginTop,
+    ''' MarginBottom of DeviceInfo (in inches), each a PNG image written to a stream of CreateStream.
+    ''' </summary>
+    Public Sub Render(Format As String, DeviceInfo As String, CreateStream As CreateStreamCallback, ByRef Warnings As Warning())
+        Dim Info = XElement.Parse(DeviceInfo)
+        Dim Hundredths = Function(Name As String) CInt(Double.Parse(Info.Element(Name).Value.Replace("in", ""), Globalization.CultureInfo.InvariantCulture) * 100)
+        Dim Page As New Size(Hundredths("PageWidth"), Hundredths("PageHeight"))
+        Dim Bounds As New Rectangle(Hundredths("MarginLeft"), Hundredths("MarginTop"), Page.Width - Hundredths("MarginLeft") - Hundredths("MarginRight"),
+                                   Page.Height - Hundredths("MarginTop") - Hundredths("MarginBottom"))
+        Using Document As New ReportPrintDocument(Me)
+            Document.Start()
+            Dim Number As Integer = 0
+            Do
+                Number += 1
+                Using Image = Document.PageImage(Page, Bounds)
+                    Image.Save(CreateStream(DisplayName & "_" & Number, "png", Nothing, "image/png", True), Imaging.ImageFormat.Png)
+                End Using
+            Loop While Document.MorePages
         End Using
+        Warnings = New Warning() {}
     End Sub
 
     Friend Function CreatePrintDocument() As PrintDocument
@@ -135,6 +157,11 @@ Friend Class ReportPrintDocument
 
     Protected Overrides Sub OnBeginPrint(e As PrintEventArgs)
         MyBase.OnBeginPrint(e)
+        Start()
+    End Sub
+
+    ''' <summary>Lays the report out as lines, from the first page on.</summary>
+    Friend Sub Start()
         Lines = New List(Of PrintLine)
         Widths = Nothing
         Index = 0
@@ -155,23 +182,35 @@ Friend Class ReportPrintDocument
     End Sub
 
     ''' <summary>
-    ''' Draws the page on a 200 dpi bitmap and prints that: Mono's printer graphics place text at the
-    ''' wrong scale (and print none drawn into a rectangle), while images come out right.
+    ''' Draws the page as an image and prints that: Mono's printer graphics place text at the wrong
+    ''' scale (and print none drawn into a rectangle), while images come out right.
     ''' </summary>
     Protected Overrides Sub OnPrintPage(e As PrintPageEventArgs)
         MyBase.OnPrintPage(e)
-        Using Page As New Bitmap(e.PageBounds.Width * 2, e.PageBounds.Height * 2)
-            Page.SetResolution(200, 200)
-            Using G = Graphics.FromImage(Page)
-                G.Clear(Color.White)
-                G.PageUnit = GraphicsUnit.Pixel
-                G.ScaleTransform(2, 2)
-                DrawPage(G, e.MarginBounds)
-            End Using
+        Using Page = PageImage(e.PageBounds.Size, e.MarginBounds)
             e.Graphics.DrawImage(Page, e.PageBounds)
         End Using
-        e.HasMorePages = Index < Lines.Count
+        e.HasMorePages = MorePages
     End Sub
+
+    Friend ReadOnly Property MorePages As Boolean
+        Get
+            Return Index < Lines.Count
+        End Get
+    End Property
+
+    ''' <summary>The next page on a 200 dpi bitmap of PageSize, its lines within Bounds (hundredths of an inch).</summary>
+    Friend Function PageImage(PageSize As Size, Bounds As Rectangle) As Bitmap
+        Dim Page As New Bitmap(PageSize.Width * 2, PageSize.Height * 2)
+        Page.SetResolution(200, 200)
+        Using G = Graphics.FromImage(Page)
+            G.Clear(Color.White)
+            G.PageUnit = GraphicsUnit.Pixel
+            G.ScaleTransform(2, 2)
+            DrawPage(G, Bounds)
+        End Using
+        Return Page
+    End Function
 
     ''' <summary>Draws the lines that fit in Bounds (hundredths of an inch) from Index on.</summary>
     Private Sub DrawPage(G As Graphics, Bounds As Rectangle)

@@ -1,6 +1,6 @@
 ' Stands in for Microsoft.Reporting.WinForms' ReportViewer: RefreshReport shows the local report's
 ' name, its parameters and, one tab each, the rows of its data sources and the images its definition
-' embeds (such as a QR code); Print prints the name, parameters and rows.
+' embeds (such as a QR code); its Print button (PrintDialog) prints the name, parameters and rows.
 
 Public Class ReportViewer
     Inherits UserControl
