@@ -296,7 +296,7 @@ Friend Class ClsRemitPay
     ' The notice of the remittance shown: the remittance as it was received.
     Private Sub BtnNotice_Click(sender As Object, e As EventArgs) Handles BtnNotice.Click
         If Val(LblRemitGeneralNo.Tag) = 0 OrElse Not CheckActiveAndCountEntries() Then Exit Sub
-        Print("RptReceiptRemit.rdlc", "Viw_Rem_Storage", getLanguage(708), Val(LblRemitGeneralNo.Tag))
+        ClsReport.PreviewOrPrint("RptReceiptRemit.rdlc", "Viw_Rem_Storage", getLanguage(708), Val(LblRemitGeneralNo.Tag))
     End Sub
 
     Private Sub BtnPrint_Click(sender As Object, e As EventArgs) Handles BtnPrint.Click
@@ -304,19 +304,7 @@ Friend Class ClsRemitPay
     End Sub
 
     Private Sub Print(ByVal Id As Integer)
-        Print("RptPaidRemit.rdlc", "Viw_Rem_Paid", Frm.Text, Id)
-    End Sub
-
-    Private Sub Print(ByVal Report As String, ByVal View As String, ByVal Title As String, ByVal Id As Integer)
-        Dim Parameters() As Microsoft.Reporting.WinForms.ReportParameter = {New Microsoft.Reporting.WinForms.ReportParameter("ReportTitle", Title),
-            New Microsoft.Reporting.WinForms.ReportParameter("FormatNumber", getFormatNumber(False)),
-            New Microsoft.Reporting.WinForms.ReportParameter("FormatDate", ClsSetting.DateFormat),
-            New Microsoft.Reporting.WinForms.ReportParameter("FormatTime", ClsSetting.TimeFormat),
-            New Microsoft.Reporting.WinForms.ReportParameter("LoginName", currentLoginUserName)}
-        Dim Viewer As New FrmPrintViewer({New Microsoft.Reporting.WinForms.ReportDataSource("DataSet1", ClsDb.GetDataTable(View, "*", "ID = @0", "", {Id}))}, False)
-        Viewer.RptViewer.LocalReport.ReportPath = ClsReport.CreateReportWithFormat(Report, Application.StartupPath & "\report\", Parameters, Nothing)
-        Viewer.RptViewer.RefreshReport()
-        If ClsOption.GetOptionScalar(IntOption.ShowDialog) Then Viewer.Show() Else ClsReport.PrintReport(Viewer.RptViewer.LocalReport, ClsSetting.PrinterName)
+        ClsReport.PreviewOrPrint("RptPaidRemit.rdlc", "Viw_Rem_Paid", Frm.Text, Id)
     End Sub
 
 #End Region

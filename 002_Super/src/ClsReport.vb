@@ -95,6 +95,19 @@ Public Module ClsReport
     End Sub
 
     ''' <summary>
+    ''' The report ReportFile of the report folder, titled Title, on the row of View whose ID is Id:
+    ''' previewed, or printed on the chosen printer when the options say not to show it.
+    ''' </summary>
+    Public Sub PreviewOrPrint(ByVal ReportFile As String, ByVal View As String, ByVal Title As String, ByVal Id As Integer)
+        Dim Parameters() As ReportParameter = {New ReportParameter("ReportTitle", Title), New ReportParameter("FormatNumber", getFormatNumber(False)),
+            New ReportParameter("FormatDate", ClsSetting.DateFormat), New ReportParameter("FormatTime", ClsSetting.TimeFormat), New ReportParameter("LoginName", currentLoginUserName)}
+        Dim Viewer As New FrmPrintViewer({New ReportDataSource("DataSet1", ClsDb.GetDataTable(View, "*", "ID = @0", "", {Id}))}, False)
+        Viewer.RptViewer.LocalReport.ReportPath = CreateReportWithFormat(ReportFile, Application.StartupPath & "\report\", Parameters)
+        Viewer.RptViewer.RefreshReport()
+        If ClsOption.GetOptionScalar(IntOption.ShowDialog) Then Viewer.Show() Else PrintReport(Viewer.RptViewer.LocalReport, ClsSetting.PrinterName)
+    End Sub
+
+    ''' <summary>
     ''' Prints the report on the printer named without showing it: each page rendered as an image
     ''' at the size and margins of that printer's page, then printed page by page.
     ''' </summary>

@@ -363,28 +363,7 @@ Partial Public Class FrmGoldInvoice
 #Region "Function"
 
     Private Sub Print(ByVal IdMove As Integer)
-        Dim Rds As New Microsoft.Reporting.WinForms.ReportDataSource("DataSet1", ClsDb.GetDataTable("Viw_Gold_Invoice", "*", "Id = @0", "", {IdMove}))
-
-        Dim RptParameters(4) As Microsoft.Reporting.WinForms.ReportParameter
-        RptParameters(0) = New Microsoft.Reporting.WinForms.ReportParameter("ReportTitle", getLanguage(1038))
-        RptParameters(1) = New Microsoft.Reporting.WinForms.ReportParameter("FormatNumber", getFormatNumber(False))
-        RptParameters(2) = New Microsoft.Reporting.WinForms.ReportParameter("FormatDate", ClsSetting.DateFormat)
-        RptParameters(3) = New Microsoft.Reporting.WinForms.ReportParameter("FormatTime", ClsSetting.TimeFormat)
-        RptParameters(4) = New Microsoft.Reporting.WinForms.ReportParameter("LoginName", currentLoginUserName)
-
-        Dim PathReport As String = ClsReport.CreateReportWithFormat("RptGoldInvoice.rdlc", Application.StartupPath & "\report\", RptParameters, Nothing)
-
-        Dim FrmView As New FrmPrintViewer({Rds}, False)
-        FrmView.RptViewer.LocalReport.ReportPath = PathReport
-        FrmView.RptViewer.RefreshReport()
-
-        ' Option 6 shows the preview; otherwise the invoice goes straight to the printer.
-        If ClsOption.GetOptionScalar(6) Then
-            FrmView.Show()
-        Else
-            ClsReport.PrintReport(FrmView.RptViewer.LocalReport, ClsSetting.PrinterName)
-        End If
-        FrmView = Nothing
+        ClsReport.PreviewOrPrint("RptGoldInvoice.rdlc", "Viw_Gold_Invoice", getLanguage(1038), IdMove)
     End Sub
 
 #End Region

@@ -74,12 +74,6 @@ Partial Public Class FrmRemitBank
     End Sub
 
     Private Sub Remit_PrintRequest(ByVal Id As Integer) Handles Remit.PrintRequest
-        Dim Parameters() As Microsoft.Reporting.WinForms.ReportParameter = {New Microsoft.Reporting.WinForms.ReportParameter("ReportTitle", getLanguage(804)),
-            New Microsoft.Reporting.WinForms.ReportParameter("FormatNumber", getFormatNumber(False)), New Microsoft.Reporting.WinForms.ReportParameter("FormatDate", ClsSetting.DateFormat),
-            New Microsoft.Reporting.WinForms.ReportParameter("FormatTime", ClsSetting.TimeFormat), New Microsoft.Reporting.WinForms.ReportParameter("LoginName", currentLoginUserName)}
-        Dim Viewer As New FrmPrintViewer({New Microsoft.Reporting.WinForms.ReportDataSource("DataSet1", ClsDb.GetDataTable("Viw_Rem_Storage", "*", "ID = @0", "", {Id}))}, False)
-        Viewer.RptViewer.LocalReport.ReportPath = ClsReport.CreateReportWithFormat("RptRemitBank.rdlc", Application.StartupPath & "\report\", Parameters)
-        Viewer.RptViewer.RefreshReport()
-        If ClsOption.GetOptionScalar(IntOption.ShowDialog) Then Viewer.Show() Else ClsReport.PrintReport(Viewer.RptViewer.LocalReport, ClsSetting.PrinterName)
+        ClsReport.PreviewOrPrint("RptRemitBank.rdlc", "Viw_Rem_Storage", getLanguage(804), Id)
     End Sub
 End Class
