@@ -42,6 +42,21 @@ Friend Class ClsRemit
 
     Public Sub New(ByVal Screen As Form, ByVal RemitKind As Integer, ByVal Id As Long, ByVal Perm As ClsPermission)
         MyBase.New(Screen, RemitKind, Id, Perm, "Tb_Rem_Storage")
+        ' What the owner names for one of the two screens only: on the bank remittance Enter on an
+        ' account takes its price again and the country list moves on with Enter; on the receipt the
+        ' sending account chosen does, and the country and the incoming number show their focus.
+        If Kind = 74 Then
+            AddHandler CmbRecAccount.KeyDown, AddressOf Account_KeyDown
+            AddHandler CmbSenAccount.KeyDown, AddressOf Account_KeyDown
+            AddHandler CmbCountry.KeyPress, AddressOf Enter_KeyPress
+        Else
+            AddHandler CmbSenAccount.SelectedIndexChanged, AddressOf CmbSenAccount_SelectedIndexChanged
+            AddHandler TxtUIDIn.KeyPress, AddressOf Enter_KeyPress
+            For Each Box As Control In {CmbCountry, TxtUIDIn}
+                AddHandler Box.GotFocus, AddressOf Control_Focus
+                AddHandler Box.LostFocus, AddressOf Control_Focus
+            Next
+        End If
     End Sub
 
     ''' <summary>
@@ -210,7 +225,7 @@ Friend Class ClsRemit
         SetPrice(CmbRemitCurrency, CmbRecCurrency, CmbRecAccount, TxtRecPrice, CmbRecPriceMethod, KindPrice.Sale)
     End Sub
 
-    Private Sub CmbSenAccount_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbSenAccount.SelectedIndexChanged
+    Private Sub CmbSenAccount_SelectedIndexChanged(sender As Object, e As EventArgs)
         If Reading Then Exit Sub
         If CmbSenAgentBranch IsNot Nothing Then ClsDb.FillCombo(CmbSenAgentBranch, "Tb_Agents", "Agent_Name", "ID", "(" & getLanguage(100) & ")", 0,
                                                                 "Account_ID = @0", "Agent_Name", {Val(CmbSenAccount.SelectedValue)})
@@ -218,7 +233,7 @@ Friend Class ClsRemit
     End Sub
 
     ' Enter on an account takes its price again.
-    Private Sub Account_KeyDown(sender As Object, e As KeyEventArgs) Handles CmbRecAccount.KeyDown, CmbSenAccount.KeyDown
+    Private Sub Account_KeyDown(sender As Object, e As KeyEventArgs)
         If e.KeyCode <> Keys.Enter Then Exit Sub
         If sender Is CmbRecAccount Then CmbRecAccount_SelectedIndexChanged(sender, Nothing) Else CmbSenAccount_SelectedIndexChanged(sender, Nothing)
     End Sub
@@ -231,6 +246,7 @@ Friend Class ClsRemit
             CmbRecAccount.Tag = 0
             CmbRecAccount_SelectedIndexChanged(sender, Nothing)
         End If
+        Enter_KeyPress(sender, e)
     End Sub
 
     Private Sub Comm_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbRecCommCurrency.SelectedIndexChanged, CmbSenCommCurrency.SelectedIndexChanged
@@ -255,16 +271,11 @@ Friend Class ClsRemit
         CmbCity.KeyPress, CmbDeliveryType.KeyPress, CmbService.KeyPress, CmbReason.KeyPress, CmbRecMethod.KeyPress, CmbRecCurrency.KeyPress,
         CmbRecPriceMethod.KeyPress, CmbRecComm.KeyPress, CmbRecCommCurrency.KeyPress, CmbRecCommPriceMethod.KeyPress, CmbSenAccount.KeyPress,
         CmbSenAgentBranch.KeyPress, CmbSenCurrency.KeyPress, CmbSenPriceMethod.KeyPress, CmbSenComm.KeyPress, CmbSenCommCurrency.KeyPress,
-        CmbSenCommPriceMethod.KeyPress, OptCheck.KeyPress, OptPayment.KeyPress, TxtNote.KeyPress, TxtUID.KeyPress, TxtUIDIn.KeyPress,
+        CmbSenCommPriceMethod.KeyPress, OptCheck.KeyPress, OptPayment.KeyPress, TxtNote.KeyPress, TxtUID.KeyPress,
         TxtSenderAddress.KeyPress, TxtBeneficiaryAddress.KeyPress, TxtBeneficiaryPhone.KeyPress, CmbIntermediaryBank.KeyPress,
         DtpMaturityDate.KeyPress, CmbBank.KeyPress, TxtAccountNo.KeyPress, TxtIBANCode.KeyPress, TxtBankAddress.KeyPress, TxtBankCode.KeyPress,
-        TxtBankNote.KeyPress, TxtCountryOrigin.KeyPress, TxtInvoiceNo.KeyPress, CmbRecAccount.KeyPress
+        TxtBankNote.KeyPress, TxtCountryOrigin.KeyPress, TxtInvoiceNo.KeyPress
         If Asc(e.KeyChar) = 13 Then SendKeys.Send("{TAB}") : e.Handled = True
-    End Sub
-
-    ' The country list of a bank remittance; the typed country of a receipt moves on through its KeyDown.
-    Private Sub CmbCountry_KeyPress(sender As Object, e As KeyPressEventArgs) Handles CmbCountry.KeyPress
-        If CmbCountry.DropDownStyle = ComboBoxStyle.DropDownList Then Enter_KeyPress(sender, e)
     End Sub
 
     Private Sub Number_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxtRemitAmount.KeyPress, TxtRemitCommPercent.KeyPress,
@@ -283,10 +294,9 @@ Friend Class ClsRemit
     End Sub
 
     Private Sub Control_Focus(sender As Object, e As EventArgs) Handles CmbSender.GotFocus, CmbSender.LostFocus, CmbBeneficiary.GotFocus,
-        CmbBeneficiary.LostFocus, CmbCountry.GotFocus, CmbCountry.LostFocus, CmbRecAccount.GotFocus, CmbRecAccount.LostFocus, CmbSenAccount.GotFocus,
+        CmbBeneficiary.LostFocus, CmbRecAccount.GotFocus, CmbRecAccount.LostFocus, CmbSenAccount.GotFocus,
         CmbSenAccount.LostFocus, TxtBeneficiaryAddress.GotFocus, TxtBeneficiaryAddress.LostFocus, TxtBeneficiaryPhone.GotFocus,
-        TxtBeneficiaryPhone.LostFocus, TxtSenderAddress.GotFocus, TxtSenderAddress.LostFocus, TxtNote.GotFocus, TxtNote.LostFocus, TxtUIDIn.GotFocus,
-        TxtUIDIn.LostFocus, TxtRemitAmount.GotFocus, TxtRemitAmount.LostFocus, TxtRemitCommPercent.GotFocus, TxtRemitCommPercent.LostFocus,
+        TxtBeneficiaryPhone.LostFocus, TxtSenderAddress.GotFocus, TxtSenderAddress.LostFocus, TxtNote.GotFocus, TxtNote.LostFocus, TxtRemitAmount.GotFocus, TxtRemitAmount.LostFocus, TxtRemitCommPercent.GotFocus, TxtRemitCommPercent.LostFocus,
         TxtRemitCommValue.GotFocus, TxtRemitCommValue.LostFocus, TxtRecPrice.GotFocus, TxtRecPrice.LostFocus, TxtRecCommPercent.GotFocus,
         TxtRecCommPercent.LostFocus, TxtRecCommValue.GotFocus, TxtRecCommValue.LostFocus, TxtRecCommPrice.GotFocus, TxtRecCommPrice.LostFocus,
         TxtSenPrice.GotFocus, TxtSenPrice.LostFocus, TxtSenCommPercent.GotFocus, TxtSenCommPercent.LostFocus, TxtSenCommValue.GotFocus,

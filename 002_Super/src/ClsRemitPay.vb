@@ -40,6 +40,20 @@ Friend Class ClsRemitPay
 
     Public Sub New(ByVal Screen As Form, ByVal PayKind As Integer, ByVal Id As Long, ByVal Perm As ClsPermission, ByVal ParamArray Own() As String)
         MyBase.New(Screen, PayKind, Id, Perm, "Tb_Rem_Paid", Own)
+        ' What the owner names for some of the screens only: the account typed in and looked up with
+        ' Enter on the deposit and redirect screens (the paying screen has its own Enter), the agents
+        ' of the account chosen and the beneficiary typed in on the redirect screen.
+        If Kind <> 76 Then
+            AddHandler CmbPayAccount.GotFocus, AddressOf Control_GotFocus
+            AddHandler CmbPayAccount.LostFocus, AddressOf Control_LostFocus
+            AddHandler CmbPayAccount.KeyDown, AddressOf CmbPayAccount_KeyDown
+        End If
+        If Kind = 78 Then
+            AddHandler CmbPayAccount.SelectedIndexChanged, AddressOf CmbPayAccount_SelectedIndexChanged
+            AddHandler CmbBeneficiary.GotFocus, AddressOf Control_GotFocus
+            AddHandler CmbBeneficiary.LostFocus, AddressOf Control_LostFocus
+            AddHandler CmbBeneficiary.KeyPress, AddressOf Enter_KeyPress
+        End If
         CheckField = Screen.GetType.GetField("CheckData", BindingFlags.Instance Or BindingFlags.NonPublic)
         Reading = True
         If CmbPayMethod IsNot Nothing Then SetItems(CmbPayMethod, 143, 331)
@@ -181,14 +195,14 @@ Friend Class ClsRemitPay
     End Sub
 
     ' On the redirect screen the agent's offices of the account.
-    Private Sub CmbPayAccount_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbPayAccount.SelectedIndexChanged
+    Private Sub CmbPayAccount_SelectedIndexChanged(sender As Object, e As EventArgs)
         If CmbPayAgent IsNot Nothing Then ClsDb.FillCombo(CmbPayAgent, "Tb_Agents", "Agent_Name", "ID", "(" & getLanguage(100) & ")", 0,
                                                           "Account_ID = @0", "Agent_Name", {Val(CmbPayAccount.SelectedValue)})
         SetPrice()
     End Sub
 
     ' Enter on a typed account looks it up: any account to deposit into, an agent's account to redirect to.
-    Private Sub CmbPayAccount_KeyDown(sender As Object, e As KeyEventArgs) Handles CmbPayAccount.KeyDown
+    Private Sub CmbPayAccount_KeyDown(sender As Object, e As KeyEventArgs)
         If e.KeyCode <> Keys.Enter OrElse CmbPayAccount.DropDownStyle = ComboBoxStyle.DropDownList OrElse CmbPayAccount.Text.Trim.Length = 0 Then Exit Sub
         ClsDb.FillAccount(CmbPayAccount, "F_LoadAccountSearchBy(4, @0, @1, @2)", "Acc_No +'-'+ Acc_Serial_No +' '+Acc_Name",
                           "Acc_Kind = 0 AND Branch_ID = @1" & IIf(Kind = 78, " AND ID IN (SELECT Account_ID FROM Tb_Agents)", ""),
@@ -204,7 +218,7 @@ Friend Class ClsRemitPay
     Private Sub Enter_KeyPress(sender As Object, e As KeyPressEventArgs) Handles DtpPayDate.KeyPress, CmbReason.KeyPress, CmbPayMethod.KeyPress,
         CmbPayCurrency.KeyPress, CmbPayPriceMethod.KeyPress, CmbPayComm.KeyPress, OptCheck.KeyPress, TxtNote.KeyPress, TxtRelationship.KeyPress,
         TxtReceiverPhone.KeyPress, TxtReceiverAddress.KeyPress, TxtBeneficiaryPhone.KeyPress, TxtBeneficiaryAddress.KeyPress, CmbReceiver.KeyPress,
-        CmbBeneficiary.KeyPress, CmbBeneficiaryAlternative.KeyPress, CmbPayAccount.KeyPress, CmbSearchCurrency.KeyPress, CmbSearchSender.KeyPress,
+        CmbBeneficiaryAlternative.KeyPress, CmbPayAccount.KeyPress, CmbSearchCurrency.KeyPress, CmbSearchSender.KeyPress,
         CmbSearchBeneficiary.KeyPress
         If Asc(e.KeyChar) <> 13 Then Exit Sub
         If sender Is CmbPayAccount AndAlso (Val(CmbPayAccount.SelectedValue) = 0 Or CmbPayAccount.DroppedDown) Then Exit Sub
@@ -233,16 +247,16 @@ Friend Class ClsRemitPay
         e.Handled = True
     End Sub
 
-    Private Sub Control_GotFocus(sender As Object, e As EventArgs) Handles CmbReceiver.GotFocus, CmbBeneficiary.GotFocus, CmbBeneficiaryAlternative.GotFocus,
-        CmbPayAccount.GotFocus, CmbSearchSender.GotFocus, CmbSearchBeneficiary.GotFocus, TxtNote.GotFocus, TxtRelationship.GotFocus,
+    Private Sub Control_GotFocus(sender As Object, e As EventArgs) Handles CmbReceiver.GotFocus, CmbBeneficiaryAlternative.GotFocus,
+        CmbSearchSender.GotFocus, CmbSearchBeneficiary.GotFocus, TxtNote.GotFocus, TxtRelationship.GotFocus,
         TxtReceiverPhone.GotFocus, TxtReceiverAddress.GotFocus, TxtBeneficiaryPhone.GotFocus, TxtBeneficiaryAddress.GotFocus, TxtPayDeserve.GotFocus,
         TxtPayPrice.GotFocus, TxtPayCommPercent.GotFocus, TxtPayCommValue.GotFocus, TxtSearchGeneralNo.GotFocus, TxtSearchAmount.GotFocus,
         TxtSearchPhone.GotFocus, TxtSearchAddress.GotFocus
         colorText(sender, True)
     End Sub
 
-    Private Sub Control_LostFocus(sender As Object, e As EventArgs) Handles CmbReceiver.LostFocus, CmbBeneficiary.LostFocus, CmbBeneficiaryAlternative.LostFocus,
-        CmbPayAccount.LostFocus, CmbSearchSender.LostFocus, CmbSearchBeneficiary.LostFocus, TxtNote.LostFocus, TxtRelationship.LostFocus,
+    Private Sub Control_LostFocus(sender As Object, e As EventArgs) Handles CmbReceiver.LostFocus, CmbBeneficiaryAlternative.LostFocus,
+        CmbSearchSender.LostFocus, CmbSearchBeneficiary.LostFocus, TxtNote.LostFocus, TxtRelationship.LostFocus,
         TxtReceiverPhone.LostFocus, TxtReceiverAddress.LostFocus, TxtBeneficiaryPhone.LostFocus, TxtBeneficiaryAddress.LostFocus, TxtPayDeserve.LostFocus,
         TxtPayPrice.LostFocus, TxtPayCommPercent.LostFocus, TxtPayCommValue.LostFocus, TxtSearchGeneralNo.LostFocus, TxtSearchAmount.LostFocus,
         TxtSearchPhone.LostFocus, TxtSearchAddress.LostFocus

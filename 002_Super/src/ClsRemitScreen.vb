@@ -5,14 +5,15 @@ Imports System.Reflection
 ''' <summary>
 ''' What the handlers of the remittance screens (ClsRemit, ClsRemitPay) share. The screen's controls
 ''' of the names of their WithEvents fields are taken from it (ScreenName gives the name on the
-''' screen); those named in Own are taken without their events, which the screen has for itself.
+''' screen); those named in Own are taken without their events, which the screen has for itself or
+''' the owner does not name for it.
 ''' The documents of the screen, rows of Table of the kind Kind in the login branch, are moved
 ''' through with the record buttons, locked, confirmed and cancelled, deleted; the account menu
 ''' serves a box of accounts and a label whose Tag is an account.
 ''' </summary>
 Friend MustInherit Class ClsRemitScreen
 
-    Protected WithEvents Frm As Form
+    Protected Frm As Form
     Protected Kind As Integer
     Protected Permission As ClsPermission
     Protected Identities As New List(Of Long)
@@ -46,6 +47,12 @@ Friend MustInherit Class ClsRemitScreen
             T = T.BaseType
         Loop
         Frm = Screen
+        ' The owner names the window's own events for the receipt and the paying screen only.
+        If Kind = 71 OrElse Kind = 76 Then
+            AddHandler Frm.Activated, AddressOf Frm_Activated
+            AddHandler Frm.FormClosing, AddressOf Frm_FormClosing
+            AddHandler Frm.KeyDown, AddressOf Frm_KeyDown
+        End If
         ReadMoveId = Id
         Permission = Perm
         Table = DocumentTable
@@ -338,12 +345,12 @@ Friend MustInherit Class ClsRemitScreen
         Wages.ShowDialog()
     End Sub
 
-    Private Sub Frm_Activated(sender As Object, e As EventArgs) Handles Frm.Activated
+    Private Sub Frm_Activated(sender As Object, e As EventArgs)
         normalFormWindowState()
     End Sub
 
     ' What is typed in and not saved is lost only when the user agrees.
-    Private Sub Frm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Frm.FormClosing
+    Private Sub Frm_FormClosing(sender As Object, e As FormClosingEventArgs)
         If Val(BtnSave.Tag) = 0 AndAlso Unsaved() Then
             If MsgBox(getLanguage(936), vbYesNo + vbQuestion + msgBoxAlignment(), getLanguage(162)) = vbNo Then
                 If e IsNot Nothing Then e.Cancel = True
@@ -353,7 +360,7 @@ Friend MustInherit Class ClsRemitScreen
         Frm.Dispose()
     End Sub
 
-    Private Sub Frm_KeyDown(sender As Object, e As KeyEventArgs) Handles Frm.KeyDown
+    Private Sub Frm_KeyDown(sender As Object, e As KeyEventArgs)
         If e.KeyCode = Keys.Escape Then
             If MessageQuestionCloseWindows() = vbYes Then Frm_FormClosing(Nothing, Nothing)
         End If

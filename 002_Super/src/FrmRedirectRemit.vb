@@ -114,8 +114,9 @@ Partial Public Class FrmRedirectRemit
         ReadMoveId = Id
         Permission = Perm
         Text = getLanguage(773)
-        ' The account menu and the wages of this screen have no handlers.
-        Pay = New ClsRemitPay(Me, 78, ReadMoveId, Permission, "CMnuAccount", "CMnuCard", "CMnuLedger", "CMnuBalance", "LnkPayWages")
+        ' The account menu, the wages, the notice, the payments, the date and the remainder of this screen have no handlers.
+        Pay = New ClsRemitPay(Me, 78, ReadMoveId, Permission, "CMnuAccount", "CMnuCard", "CMnuLedger", "CMnuBalance", "LnkPayWages", "BtnNotice",
+                              "BtnPaidMovements", "DtpPayDate", "TxtPayRemainder")
         Pay.Start()
     End Sub
 

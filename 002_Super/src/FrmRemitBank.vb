@@ -32,9 +32,6 @@ Partial Public Class FrmRemitBank
         InitializeComponent()
         ReadMoveId = Id
         Permission = Perm
-    End Sub
-
-    Private Sub FrmRemitBank_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = getLanguage(804)
         BtnPrint.Text = getLanguage(250)
         ClsDb.FillCombo(CmbCountry, "Tb_Countries", "Country_name", "ID", "(" & getLanguage(100) & ")", 0, "", "Country_name")
