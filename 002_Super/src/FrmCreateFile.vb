@@ -141,8 +141,9 @@ Public Class FrmCreateFile
             Exit Sub
         End If
 
-        ' The file open until now stays open when the new one is refused.
-        Dim OpenConnection As ClsConnectionData = ClsDb.ConnectionData
+        ' The file open until now stays open when the new one is refused or fails.
+        Dim OpenConnection As ClsConnectionData = ClsDb.ConnectionData, OpenDatabase As String = currentDatabase, OpenStatus As Integer = currentDatabaseStatus
+        Dim SafeName As String = Replace(DatabaseName, "]", "]]")
         ClsDb.ConnectionData = New ClsConnectionData With {.Database = "master", .ServerName = ServerName, .AuthentictionWindows = AuthentictionWindows, .UserName = UserName, .Password = Password}
         Try
             If New Server(New ServerConnection(ClsDb.Connect)).Databases(DatabaseName) IsNot Nothing Then
@@ -151,7 +152,7 @@ Public Class FrmCreateFile
                 TxtFileName.Focus()
                 Exit Sub
             End If
-            Dim Cmd As New SqlCommand("CREATE DATABASE [" & Replace(DatabaseName, "]", "]]") & "]", ClsDb.Connect)
+            Dim Cmd As New SqlCommand("CREATE DATABASE [" & SafeName & "]", ClsDb.Connect)
             Cmd.ExecuteNonQuery()
         Catch ex As Exception
             ClsDb.ConnectionData = OpenConnection
@@ -162,9 +163,15 @@ Public Class FrmCreateFile
         BtnCreate.Enabled = False
         BtnCancel.Enabled = False
         If Not ClsCreateFile.CreateFileDb(DatabaseName) Then
-            currentDatabaseStatus = 0
-            currentDatabase = "---"
+            ' The half-made database goes, so that the name may be tried again.
+            ClsDb.ConnectionData.Database = "master"
+            Dim Cmd As New SqlCommand("ALTER DATABASE [" & SafeName & "] SET SINGLE_USER WITH ROLLBACK IMMEDIATE " & vbCrLf & "DROP DATABASE [" & SafeName & "]", ClsDb.Connect)
+            Cmd.ExecuteNonQuery()
+            ClsDb.ConnectionData = OpenConnection
+            currentDatabaseStatus = OpenStatus
+            currentDatabase = OpenDatabase
             MsgBox(getLanguage(578), 48 + msgBoxAlignment(), getLanguage(161))
+            BtnCreate.Enabled = True
             BtnCancel.Enabled = True
             Exit Sub
         End If
