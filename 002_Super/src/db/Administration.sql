@@ -150,9 +150,9 @@ CREATE OR REPLACE PROCEDURE dbo.P_BackupDB(baselocation text DEFAULT NULL, dbnam
 DECLARE f text;
 BEGIN
   backuppath := rtrim(baselocation, '/\') || '/' || lower(dbname) || to_char(LOCALTIMESTAMP, '_YYYYMMDD_HH24MISS') || '.bak';
-  f := '''' || replace(backuppath, '''', '''\''''') || '''';
+  f := F_ShellQuote(backuppath);
   EXECUTE format('COPY (SELECT 1 WHERE false) TO PROGRAM %L', format('%s/pg_dump -Fc -h %s -p %s -f %s %s && chmod a+r %s',
     (SELECT setting FROM pg_config WHERE name = 'BINDIR'), split_part(current_setting('unix_socket_directories'), ',', 1),
-    current_setting('port'), f, quote_ident(lower(dbname)), f));
+    current_setting('port'), f, F_ShellQuote(lower(dbname)), f));
   returnsuccess := true;
 END$$;
