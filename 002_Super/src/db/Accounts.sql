@@ -1,9 +1,12 @@
 -- Chart of accounts (levels 1 to 4; level 4 takes the entries, level 3 accounts may be default
 -- parents; Acc_Kind 3 is a final account), the branches and currencies each account is used in,
 -- default accounts by role, operation kinds, commission kinds, cost centers.
+-- FinalAccount_ID: the final account (Acc_Kind 3) the balance of an account goes into, given on the
+-- account or on its nearest ancestor; on a final account, the one its result goes into (none on the
+-- last, the balance sheet). Mobile and City of an account show in and filter the trial balance.
 CREATE TABLE dbo.Tb_AccountsChart (ID serial PRIMARY KEY, Acc_No text NOT NULL, Acc_Serial_No text NOT NULL DEFAULT '', Acc_Name text NOT NULL,
   Acc_Name_Latin text, ParentID int NOT NULL DEFAULT 0, Acc_Level int NOT NULL, Acc_Kind int NOT NULL DEFAULT 0,
-  Acc_ISDefault boolean NOT NULL DEFAULT false, ListNo numeric);
+  Acc_ISDefault boolean NOT NULL DEFAULT false, ListNo numeric, FinalAccount_ID int, Mobile text, City text);
 CREATE TABLE dbo.Tb_AccountsChart_Branches (Account_ID int REFERENCES Tb_AccountsChart ON DELETE CASCADE, Branch_ID int REFERENCES Tb_Branches,
   PRIMARY KEY (Account_ID, Branch_ID));
 CREATE TABLE dbo.Tb_AccountsChart_Currencies (Account_ID int REFERENCES Tb_AccountsChart ON DELETE CASCADE, Currency_ID int REFERENCES Tb_Currencies,

@@ -1,8 +1,4 @@
 -- Accounting reports: trial balance, final accounts, funds, documents without entry.
--- FinalAccount_ID: the final account (Acc_Kind 3) the balance of an account goes into, given on the
--- account or on its nearest ancestor; on a final account, the one its result goes into (none on the
--- last, the balance sheet). Mobile and City of an account show in and filter the trial balance.
-ALTER TABLE dbo.Tb_AccountsChart ADD COLUMN FinalAccount_ID int, ADD COLUMN Mobile text, ADD COLUMN City text;
 
 -- The lines of the entries that are not cancelled; Factor turns an amount of the line into the main
 -- currency of the entry's branch at the price of the line.

@@ -137,8 +137,8 @@ END$$;
 -- year go, and per branch an opening entry (kind 1, the title as its note, dated DateEnrty) takes
 -- the balances of the old database per account and currency at the break-even price; the balances
 -- of the income accounts go to the capital account and what leaves a currency unbalanced to the
--- cutting account (by default the first accounts of the roles 26 and 13). With stores, the stock of
--- each store of the old database, at its average price in the main currency of the branch, is
+-- cutting account (by default the first accounts of the roles 26 and 13). The stock of each store
+-- of the old database, at its average price in the main currency of the branch, is
 -- posted as first-time goods (103) against the capital account, in place of the store documents
 -- and of the balances of the store materials accounts (role 17 and AccountStoreMaterials).
 CREATE OR REPLACE PROCEDURE dbo.P_NewYearFileDatabase(olddatabasename text DEFAULT NULL, dateenrty timestamp DEFAULT NULL, userid int DEFAULT NULL,
@@ -151,7 +151,7 @@ DECLARE usr int := COALESCE(userid, user_id); old text := F_DbConnection(lower(o
   capital int := COALESCE(NULLIF(accountcapital, 0), (SELECT F_RoleAccounts(26) LIMIT 1));
   cutting int := COALESCE(NULLIF(accountcutting, 0), (SELECT F_RoleAccounts(13) LIMIT 1));
   goods text := COALESCE(NULLIF(trim(firsttimegoodstitle), ''), (SELECT o.Operate_Title FROM Tb_Operations_Acc o WHERE o.Operate_No = 103));
-  stores boolean := to_regclass('dbo.tb_material_invoice') IS NOT NULL; t record; e int; g int; ok boolean;
+  t record; e int; g int; ok boolean;
 BEGIN
   DROP TABLE IF EXISTS t_opening;
   CREATE TEMP TABLE t_opening ON COMMIT DROP AS SELECT * FROM dblink(old,
@@ -159,15 +159,13 @@ BEGIN
     'WHERE NOT e.Cancel_Status GROUP BY 1, 2, 3 HAVING sum(d.Debit - d.Credit) <> 0') AS x(Branch_ID int, Account_ID int, Currency_ID int, bal numeric);
   DROP TABLE IF EXISTS t_goods;
   CREATE TEMP TABLE t_goods (Branch_ID int, Store_ID int, Material_ID int, qty numeric, price numeric) ON COMMIT DROP;
-  IF stores THEN
-    INSERT INTO t_goods SELECT * FROM dblink(old, 'SELECT s.BranchId, d.InvoiceStoreId, d.InvoiceMaterialId, '
-      'sum((d.InvoiceInput - d.InvoiceOutput) * dbo.F_MaterialUnitFactor(d.InvoiceMaterialId, d.InvoiceMaterialUnit)), '
-      'dbo.F_GetAveragePriceMaterial(d.InvoiceMaterialId, 1, 0, dbo.F_Main_Currency(s.BranchId), s.BranchId, NULL) '
-      'FROM dbo.Tb_Material_Invoice_Det d JOIN dbo.Tb_Store s ON s.Id = d.InvoiceStoreId GROUP BY 1, 2, 3 '
-      'HAVING sum((d.InvoiceInput - d.InvoiceOutput) * dbo.F_MaterialUnitFactor(d.InvoiceMaterialId, d.InvoiceMaterialUnit)) > 0')
-      AS x(Branch_ID int, Store_ID int, Material_ID int, qty numeric, price numeric);
-    DELETE FROM Tb_Material_Invoice;
-  END IF;
+  INSERT INTO t_goods SELECT * FROM dblink(old, 'SELECT s.BranchId, d.InvoiceStoreId, d.InvoiceMaterialId, '
+    'sum((d.InvoiceInput - d.InvoiceOutput) * dbo.F_MaterialUnitFactor(d.InvoiceMaterialId, d.InvoiceMaterialUnit)), '
+    'dbo.F_GetAveragePriceMaterial(d.InvoiceMaterialId, 1, 0, dbo.F_Main_Currency(s.BranchId), s.BranchId, NULL) '
+    'FROM dbo.Tb_Material_Invoice_Det d JOIN dbo.Tb_Store s ON s.Id = d.InvoiceStoreId GROUP BY 1, 2, 3 '
+    'HAVING sum((d.InvoiceInput - d.InvoiceOutput) * dbo.F_MaterialUnitFactor(d.InvoiceMaterialId, d.InvoiceMaterialUnit)) > 0')
+    AS x(Branch_ID int, Store_ID int, Material_ID int, qty numeric, price numeric);
+  DELETE FROM Tb_Material_Invoice;
   FOR t IN SELECT DISTINCT c.oid::regclass AS tb FROM pg_class v JOIN pg_rewrite r ON r.ev_class = v.oid
       JOIN pg_depend dep ON dep.classid = 'pg_rewrite'::regclass AND dep.objid = r.oid AND dep.refclassid = 'pg_class'::regclass
       JOIN pg_class c ON c.oid = dep.refobjid AND c.relkind = 'r'
@@ -182,8 +180,8 @@ BEGIN
     INSERT INTO Tb_AccEntry_Det (Entry_ID, Account_ID, Currency_ID, Debit, Credit, ExchangePrice, Notes)
       SELECT e, x.a, x.c, greatest(sum(x.bal), 0), greatest(-sum(x.bal), 0),
         COALESCE((SELECT r.Price FROM F_Get_Exchange_Rate(x.c, F_Main_Currency(t.Branch_ID), 2, NULL, t.Branch_ID, 0, usr) r), 1), title
-      FROM (SELECT CASE WHEN o.Account_ID IN (SELECT ID FROM Viw_AccountsIncome) OR stores
-            AND (o.Account_ID IN (SELECT F_RoleAccounts(17)) OR o.Account_ID = accountstorematerials) THEN capital ELSE o.Account_ID END AS a,
+      FROM (SELECT CASE WHEN o.Account_ID IN (SELECT ID FROM Viw_AccountsIncome)
+            OR o.Account_ID IN (SELECT F_RoleAccounts(17)) OR o.Account_ID = accountstorematerials THEN capital ELSE o.Account_ID END AS a,
           o.Currency_ID AS c, o.bal
           FROM t_opening o WHERE o.Branch_ID = t.Branch_ID
         UNION ALL SELECT cutting, o.Currency_ID, -sum(o.bal) FROM t_opening o WHERE o.Branch_ID = t.Branch_ID GROUP BY o.Currency_ID) x
