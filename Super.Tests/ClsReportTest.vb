@@ -30,6 +30,6 @@ Public Class ClsReportTest
         End Using
         StringAssert.Contains("Old", File.ReadAllText(Path.Combine(Folder, "RptTest.rdlc")))
         Directory.Delete(Folder, True)
-        Directory.Delete(Path.GetDirectoryName(ReportPath), True)
+        File.Delete(ReportPath)
     End Sub
 End Class

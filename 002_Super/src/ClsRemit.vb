@@ -17,7 +17,6 @@ Friend Class ClsRemit
     ' Set while the controls are filled by the code, so their change handlers do not work again.
     Private Reading As Boolean
     Private Calculating As Boolean
-    Private Tip As New ToolTip
 
     Public Event PrintRequest(ByVal Id As Integer)
     Public Event RecordChanged()
@@ -317,17 +316,7 @@ Friend Class ClsRemit
 
     Private Sub LnkCheck_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LnkCheck.LinkClicked
         FrmCheckData.CheckData = CheckData
-        If FrmCheckData.ShowDialog() = DialogResult.OK Then
-            With FrmCheckData.CheckData
-                CheckData.CheckNo = .CheckNo
-                CheckData.DateCheck = .DateCheck
-                CheckData.DateMaturity = .DateMaturity
-                CheckData.BankName = .BankName
-                CheckData.BankBranch = .BankBranch
-                CheckData.BankAddress = .BankAddress
-                CheckData.BeneficiaryName = .BeneficiaryName
-            End With
-        End If
+        If FrmCheckData.ShowDialog() = DialogResult.OK Then CheckData = FrmCheckData.CheckData
     End Sub
 
     ' The wages of remittances, which the commissions follow.

@@ -17,7 +17,6 @@ Friend Class ClsRemitPay
     ' Set while the controls are filled by the code, so their change handlers do not work again.
     Private Reading As Boolean
     Private Calculating As Boolean
-    Private Tip As New ToolTip
 
     Public Event SearchRequest()
 

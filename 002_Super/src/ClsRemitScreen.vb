@@ -20,6 +20,7 @@ Friend MustInherit Class ClsRemitScreen
     Protected ReadMoveId As Long
     ' The date of the document as read or started, to tell when it was moved.
     Protected dateTime As Date
+    Protected Tip As New ToolTip
     Private Table As String
 
     Friend WithEvents BtnFirst, BtnBack, BtnNext, BtnLast, BtnSave, BtnDelete, BtnLock, BtnConfirm, BtnCancel As Button
@@ -172,9 +173,7 @@ Friend MustInherit Class ClsRemitScreen
         If BtnConfirm IsNot Nothing Then BtnConfirm.Enabled = Saved And Not BtnConfirm.Tag And Not CBool(If(BtnCancel?.Tag, False))
         BtnSave.Text = IIf(Saved, getLanguage(51), getLanguage(48))
         BtnLock.Text = IIf(BtnLock.Tag, getLanguage(348), getLanguage(347))
-        Dim ToolTip As New ToolTip
-        ToolTip.RemoveAll()
-        ToolTip.SetToolTip(TxtRecordNum, BtnSave.Tag)
+        Tip.SetToolTip(TxtRecordNum, BtnSave.Tag)
         Return Saved
     End Function
 

@@ -77,7 +77,7 @@ Public Module ClsReport
             Next
         End If
 
-        Dim Target As String = Path.Combine(Path.GetTempPath(), "Super", Guid.NewGuid.ToString("N"))
+        Dim Target As String = Path.Combine(Path.GetTempPath(), "Super")
         Directory.CreateDirectory(Target)
         Target = Path.Combine(Target, Path.GetFileName(ReportFile))
         Report.Save(Target)

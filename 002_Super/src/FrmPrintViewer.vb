@@ -1,8 +1,7 @@
 Imports Microsoft.Reporting.WinForms
 
 ''' <summary>
-''' Previews a report: the callers set RptViewer.LocalReport.ReportPath and call RefreshReport;
-''' PrintReport prints it without showing the window.
+''' Previews a report: the callers set RptViewer.LocalReport.ReportPath and call RefreshReport.
 ''' </summary>
 Public Class FrmPrintViewer
 
