@@ -293,9 +293,10 @@ Friend Class ClsRemit
     End Sub
 
     Private Sub Control_Focus(sender As Object, e As EventArgs) Handles CmbSender.GotFocus, CmbSender.LostFocus, CmbBeneficiary.GotFocus,
-        CmbBeneficiary.LostFocus, CmbRecAccount.GotFocus, CmbRecAccount.LostFocus, CmbSenAccount.GotFocus,
-        CmbSenAccount.LostFocus, TxtBeneficiaryAddress.GotFocus, TxtBeneficiaryAddress.LostFocus, TxtBeneficiaryPhone.GotFocus,
-        TxtBeneficiaryPhone.LostFocus, TxtSenderAddress.GotFocus, TxtSenderAddress.LostFocus, TxtNote.GotFocus, TxtNote.LostFocus, TxtRemitAmount.GotFocus, TxtRemitAmount.LostFocus, TxtRemitCommPercent.GotFocus, TxtRemitCommPercent.LostFocus,
+        CmbBeneficiary.LostFocus, CmbRecAccount.GotFocus, CmbRecAccount.LostFocus, CmbSenAccount.GotFocus, CmbSenAccount.LostFocus,
+        TxtBeneficiaryAddress.GotFocus, TxtBeneficiaryAddress.LostFocus, TxtBeneficiaryPhone.GotFocus, TxtBeneficiaryPhone.LostFocus,
+        TxtSenderAddress.GotFocus, TxtSenderAddress.LostFocus, TxtNote.GotFocus, TxtNote.LostFocus, TxtRemitAmount.GotFocus, TxtRemitAmount.LostFocus,
+        TxtRemitCommPercent.GotFocus, TxtRemitCommPercent.LostFocus,
         TxtRemitCommValue.GotFocus, TxtRemitCommValue.LostFocus, TxtRecPrice.GotFocus, TxtRecPrice.LostFocus, TxtRecCommPercent.GotFocus,
         TxtRecCommPercent.LostFocus, TxtRecCommValue.GotFocus, TxtRecCommValue.LostFocus, TxtRecCommPrice.GotFocus, TxtRecCommPrice.LostFocus,
         TxtSenPrice.GotFocus, TxtSenPrice.LostFocus, TxtSenCommPercent.GotFocus, TxtSenCommPercent.LostFocus, TxtSenCommValue.GotFocus,
