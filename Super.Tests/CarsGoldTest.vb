@@ -186,21 +186,39 @@ Public Class CarsGoldTest
         End Using
     End Sub
 
-    ' Saving, reading back and printing are InvoicesTest's; here the entry, the accounts left empty,
-    ' the refused date and the delete.
+    ' A ring bought at 1000 and a chain sold at 600: the net of 400 is saved with its entry and the
+    ' accounts left empty, read back, printed and cleared by New; refused on a later date; deleted.
     <Test>
-    Public Sub GoldInvoiceWithAPurchaseAndASalePostsItsEntryAndDeletes()
+    Public Sub GoldInvoiceIsSavedWithItsEntryReadBackPrintedAndDeleted()
         Using Frm As New FrmGoldInvoice(0, 221, New ClsPermission(currentLoginUserId, 7403, currentLoginBranchId))
             Frm.Show()
+            For Each Cmb As ComboBox In {Frm.CmbCurrency, Frm.CmbAccount, Frm.CmbCashAccount}
+                Assert.Greater(Cmb.Items.Count, 0, Cmb.Name)
+            Next
+            Assert.AreEqual("+", Frm.TxtRecordNum.Text)
             AddGold(Frm, 0, Ring, 20, 50)
             AddGold(Frm, 1, Chain, 10, 60)
+            Assert.AreEqual(400, N(Frm.TxtNet.Text))
+            Assert.AreEqual(ClsNumber.getWords(400, Frm.CmbCurrency.Text), Frm.LblNetWrite.Text)
             StringAssert.Contains(getLanguage(170), Said(Frm.BtnSave))
             Dim Invoice As Integer = Val(Value("SELECT max(Id) FROM Tb_Gold_Invoice"))
             Assert.AreEqual("1000|600|400", Value("SELECT PurchaseNet::int || '|' || SaleNet::int || '|' || Net::int FROM Tb_Gold_Invoice WHERE Id = @0", Invoice))
             Assert.AreEqual(1, Count("Tb_Gold_Invoice", "Id = @0 AND PurchaseAddedAccountId IS NULL AND SaleAddedAccountId IS NULL", Invoice))
             Assert.AreEqual("1000|1000", Value("SELECT sum(Debit)::int || '|' || sum(Credit)::int FROM Tb_AccEntry_Det d JOIN Tb_AccEntry e ON e.ID = d.Entry_ID WHERE e.KindEntry = 221 AND e.MoveID = @0", Invoice))
+            Assert.AreEqual(1, Frm.DgvDetails.Rows.Count)
 
-            Frm.BtnLast.PerformClick()
+            Browse(Frm)
+            Assert.AreEqual(3, Frm.DgvDetails.Rows.Count)
+            Assert.AreEqual(400, N(Frm.TxtNet.Text))
+            Frm.BtnPrint.PerformClick()
+            Dim Viewer As FrmPrintViewer = Application.OpenForms.OfType(Of FrmPrintViewer).Last
+            Assert.AreEqual(2, CType(Viewer.RptViewer.LocalReport.DataSources(0).Value, DataTable).Select("Id = " & Invoice).Length)
+            Viewer.Close()
+            Frm.BtnNew.PerformClick()
+            Assert.AreEqual("+", Frm.TxtRecordNum.Text)
+            Assert.AreEqual(1, Frm.DgvDetails.Rows.Count)
+
+            Browse(Frm)
             Frm.DtpDate.Value = Date.Today.AddDays(2)
             StringAssert.Contains(getLanguage(372), Said(Frm.BtnSave))
             Said(Frm.BtnDelete)

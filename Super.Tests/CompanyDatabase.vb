@@ -49,6 +49,12 @@ Public Class CompanyDatabase
         Return ClsDb.ExecuteQueryResultTable(Sql, Values).Rows(0)(0)
     End Function
 
+    ' What the entry of the document (its kind and id) leaves unbalanced in the main currency; it has two lines or more.
+    Public Shared Function Unbalanced(ByVal Kind As Integer, ByVal Id As Integer) As Decimal
+        Return Value("SELECT COALESCE(sum(d.ExchangeValue), 0) FROM Tb_AccEntry e JOIN Tb_AccEntry_Det d ON d.Entry_ID = e.ID " &
+                     "WHERE e.KindEntry = @0 AND e.MoveID = @1 HAVING count(*) > 1", Kind, Id)
+    End Function
+
     ' An entry of the kind through the journal function, its lines (account, currency, debit, credit, price); its id.
     Public Shared Function Post(ByVal Kind As Integer, ByVal EntryDate As String, ByVal ParamArray Lines()() As Object) As Integer
         Dim Entry As Integer = Value("SELECT F_AccEntry_New(@0, NULL, @1, @2, @3, 'test')", Kind, EntryDate, currentLoginBranchId, currentLoginUserId)

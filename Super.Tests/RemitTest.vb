@@ -135,10 +135,4 @@ Public Class RemitTest
     Private Function Remit(ByVal Column As String, ByVal Id As Integer) As Object
         Return Value("SELECT " & Column & " FROM Tb_Rem_Storage WHERE ID = @0", Id)
     End Function
-
-    ' What the entry of the remittance leaves unbalanced in the main currency.
-    Private Function Unbalanced(ByVal Kind As Integer, ByVal Id As Integer) As Decimal
-        Return Value("SELECT COALESCE(sum(d.ExchangeValue), 0) FROM Tb_AccEntry e JOIN Tb_AccEntry_Det d ON d.Entry_ID = e.ID " &
-                     "WHERE e.KindEntry = @0 AND e.MoveID = @1 HAVING count(*) > 1", Kind, Id)
-    End Function
 End Class

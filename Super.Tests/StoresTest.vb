@@ -32,13 +32,44 @@ Partial Public Class StoresTest
         Assert.AreEqual(0, ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Material WHERE Id = @0", Gone).Rows(0)(0))
     End Sub
 
+    ' A purchase of 2 cartons of 12 at 60 less 10 %, with an addition of 15 on the first default expense
+    ' account, read back and updated; a sale of 3 pieces at cost read back and deleted.
     <Test>
-    Public Sub PurchaseAndSaleMoveTheBalanceAndReadBack()
+    Public Sub PurchaseAndSaleMoveTheBalanceReadBackAndAreUpdatedAndDeleted()
         Dim Material As Integer = AddMaterial("P1", "Invoice water", AddGroup("P"), 4)
-        StringAssert.Contains(getLanguage(170), SaveInvoice(101, "Invoice water", 10))
+        ClsDb.ExecuteNonQuery("UPDATE Tb_Material SET MaterialUnit2 = 'Carton', MaterialUnit2ToUnit1 = 12, MaterialUnit2PriceCost = 60, DefaultUnitOnPurchase = 2 WHERE Id = @0", Material)
+        Using Frm As Form = Invoice(101)
+            FirstLine(Frm)
+            TypeIn(Frm, "ColMaterial", "Invoice water")
+            TypeIn(Frm, "ColCount", 2)
+            TypeIn(Frm, "ColDiscount", 10)
+            F(Of DataGridView)(Frm, "DgvExpenses").Rows(0).Cells("ColExAdded").Value = 15
+            Run(Frm, "DgvExpenses_CellEndEdit", Nothing, Nothing)
+            Assert.AreEqual(123, N(C(Frm, "TxtNet").Text))
+            StringAssert.Contains(getLanguage(170), Clicked(Frm, "BtnSave"))
+            Dim Id As Integer = Value("SELECT max(Id) FROM Tb_Material_Invoice WHERE InvoiceCode = 101")
+            Assert.AreEqual("+", C(Frm, "TxtRecordNum").Text)
+            Assert.AreEqual({2, 0, 2, 108, 1}, ClsDb.ExecuteQueryResultTable("SELECT InvoiceInput, InvoiceOutput, InvoiceMaterialUnit, InvoiceNet, (InvoiceNote IS NULL)::int " &
+                                                                            "FROM Tb_Material_Invoice_Det WHERE InvoiceId = @0", Id).Rows(0).ItemArray)
+            Assert.AreEqual({15, 15}, ClsDb.ExecuteQueryResultTable("SELECT InvoiceTaxValue, (SELECT AddedValue FROM Tb_Material_Invoice_Expenses WHERE InvoiceId = @0) " &
+                                                                    "FROM Tb_Material_Invoice WHERE Id = @0", Id).Rows(0).ItemArray)
+            Assert.AreEqual(0, Unbalanced(101, Id))
+
+            ' Browsed back to, the invoice shows its line and expense; a changed count is updated.
+            Browse(Frm)
+            Dim Line As DataGridViewRow = F(Of DataGridView)(Frm, "DgvDetails").Rows(0)
+            Assert.AreEqual("P1 Invoice water", Line.Cells("ColMaterial").Value)
+            Assert.AreEqual("Carton", Line.Cells("ColUnit").Value)
+            Assert.AreEqual(123, N(C(Frm, "TxtNet").Text))
+            TypeIn(Frm, "ColCount", 3)
+            StringAssert.Contains(getLanguage(170), Clicked(Frm, "BtnSave"))
+            Assert.AreEqual({3, 162}, ClsDb.ExecuteQueryResultTable("SELECT InvoiceInput, InvoiceNet FROM Tb_Material_Invoice_Det WHERE InvoiceId = @0", Id).Rows(0).ItemArray)
+            Assert.AreEqual(0, Unbalanced(101, Id))
+        End Using
         StringAssert.Contains(getLanguage(170), SaveInvoice(102, "Invoice water", 3))
-        Assert.AreEqual(7, Balance(Material))
-        ' The sale reads back with its line; its entry takes the sales account against the cash account.
+        Assert.AreEqual(36 - 3, Balance(Material))
+        ' The sale reads back with its line; its entry takes the sales account against the cash
+        ' account; deleted, it goes with its lines and entry.
         Using Frm As New FrmMaterialsInvoice(0, 102, New ClsPermission(currentLoginUserId, 7004, currentLoginBranchId))
             Frm.Show()
             F(Of Button)(Frm, "BtnLast").PerformClick()
@@ -46,8 +77,13 @@ Partial Public Class StoresTest
             Assert.AreEqual("P1 Invoice water", Line.Cells("ColMaterial").Value)
             Assert.AreEqual(3, Val(Line.Cells("ColCount").Value))
             Assert.AreEqual(12, Val(F(Of TextBox)(Frm, "TxtNet").Text))
-            Assert.AreEqual({"201 12 0", "209 0 12"}, EntryLines(102, F(Of Button)(Frm, "BtnSave").Tag))
+            Dim Id As Integer = F(Of Button)(Frm, "BtnSave").Tag
+            Assert.AreEqual({"201 12 0", "209 0 12"}, EntryLines(102, Id))
+            StringAssert.Contains(getLanguage(170), Clicked(Frm, "BtnDelete"))
+            Assert.AreEqual({0, 0}, ClsDb.ExecuteQueryResultTable("SELECT (SELECT count(*) FROM Tb_Material_Invoice_Det WHERE InvoiceId = @0), " &
+                                                                  "(SELECT count(*) FROM Tb_AccEntry WHERE KindEntry = 102 AND MoveID = @0)", Id).Rows(0).ItemArray)
         End Using
+        Assert.AreEqual(36, Balance(Material))
         ' A material a document uses is not deleted.
         Using Chart As Form = OpenChart()
             Dim Tree As TreeView = F(Of TreeView)(Chart, "TreMaterials")
@@ -55,6 +91,14 @@ Partial Public Class StoresTest
             StringAssert.Contains(getLanguage(177), Clicked(Chart, "BtnDelete"))
             Assert.AreEqual(1, Tree.Nodes.Find(Material, True).Length)
         End Using
+    End Sub
+
+    <Test>
+    Public Sub LineWithoutPriceIsRefused()
+        AddMaterial("Z1", "Priceless", AddGroup("Z"), 0)
+        Dim Before As Object = Value("SELECT count(*) FROM Tb_Material_Invoice")
+        StringAssert.Contains(getLanguage(955), SaveInvoice(101, "Priceless", 2))
+        Assert.AreEqual(Before, Value("SELECT count(*) FROM Tb_Material_Invoice"))
     End Sub
 
     <Test>

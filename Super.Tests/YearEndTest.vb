@@ -13,7 +13,7 @@ Imports System.Windows.Forms
 <TestFixture>
 Public Class YearEndTest
     Private Company As String
-    Private Folder As String = Path.Combine(Path.GetTempPath(), "yearend_test")
+    Private Folder As String = Path.Combine(Path.GetTempPath(), TestCompany.Name & "_yearend")
     Private Made As New List(Of String)
 
     <SetUp>
