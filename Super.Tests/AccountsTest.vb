@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 
 ''' <summary>
@@ -146,13 +145,13 @@ Public Class AccountsTest
     Public Sub BalanceListsTheAccountsBalancePerCurrency()
         Post(2, "2024-05-01", {Held, Main, 0, 25, 1}, {Contra, Main, 25, 0, 1}, {Held, Foreign, 40, 0, 2}, {Contra, Foreign, 0, 40, 2})
         Dim Shown() As String = Nothing
-        Dialog(Of FrmBalance)(Sub()
-                                  With TestCompany.Forms.FrmBalance
-                                      .AccountId = Held
-                                      .TxtAccount.Text = "99 AT held"
-                                      .ShowDialog()
-                                  End With
-                              End Sub, Sub(Frm) Shown = Frm.LstBalance.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & " " & getNumber(i.SubItems(1).Text)).ToArray)
+        Said(Of FrmBalance)(Sub()
+                                With TestCompany.Forms.FrmBalance
+                                    .AccountId = Held
+                                    .TxtAccount.Text = "99 AT held"
+                                    .ShowDialog()
+                                End With
+                            End Sub, Sub(Frm) Shown = Frm.LstBalance.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & " " & getNumber(i.SubItems(1).Text)).ToArray)
         Assert.AreEqual({Value("SELECT currency_name FROM Tb_Currencies WHERE ID = @0", Main) & " 25", "AccountsTest -40"}, Shown)
     End Sub
 
@@ -212,8 +211,8 @@ Public Class AccountsTest
             Frm.TxtRemitAmount.Text = "100"
             Said(Frm.BtnSave)
             Frm.BtnLast.PerformClick()
-            Dialog(Of FrmMovementInformation)(AddressOf Frm.BtnInformation.PerformClick,
-                                              Sub(Box) Info = Box.LstInfo.Items.Cast(Of ListViewItem).Where(Function(i) i.SubItems.Count > 1).Select(Function(i) i.SubItems(1).Text).ToArray)
+            Said(Of FrmMovementInformation)(AddressOf Frm.BtnInformation.PerformClick,
+                                            Sub(Box) Info = Box.LstInfo.Items.Cast(Of ListViewItem).Where(Function(i) i.SubItems.Count > 1).Select(Function(i) i.SubItems(1).Text).ToArray)
         End Using
         Dim Id As Integer = Value("SELECT max(ID) FROM Tb_Rem_Storage")
         Assert.AreEqual({Value("SELECT to_char(R_Date, 'DD/MM/YYYY') FROM Tb_Rem_Storage WHERE ID = @0", Id), Value("SELECT R_No FROM Tb_Rem_Storage WHERE ID = @0", Id) & "",
@@ -256,20 +255,5 @@ Public Class AccountsTest
         Grid.BeginEdit(False)
         Grid.EditingControl.Text = Text
         Grid.EndEdit()
-    End Sub
-
-    ' Runs Act, which shows a T modally: Look reads it, then Escape closes it.
-    Private Sub Dialog(Of T As Form)(ByVal Act As Action, ByVal Look As Action(Of T))
-        Dim Tmr As New Timer With {.Interval = 50}
-        AddHandler Tmr.Tick, Sub()
-                                 Dim Frm As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
-                                 If Frm Is Nothing Then Return
-                                 Tmr.Stop()
-                                 Look(Frm)
-                                 GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Frm, {New KeyEventArgs(Keys.Escape)})
-                             End Sub
-        Tmr.Start()
-        Act()
-        Tmr.Dispose()
     End Sub
 End Class

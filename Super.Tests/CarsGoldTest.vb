@@ -43,7 +43,7 @@ Public Class CarsGoldTest
             Tree.SelectedNode = Node.Nodes.Find(Lone.ToString, False)(0)
             Said(Frm.BtnDelete)
             Assert.AreEqual(2, Node.Nodes.Count)
-            Assert.AreEqual(0, Count("Tb_Car", "Id = @0", Lone))
+            Assert.AreEqual(0, Value("SELECT count(*) FROM Tb_Car WHERE Id = @0", Lone))
             ' A car with cards stays.
             Tree.SelectedNode = Node.Nodes.Find(Car.ToString, False)(0)
             StringAssert.Contains(getLanguage(177), Said(Frm.BtnDelete))
@@ -77,7 +77,7 @@ Public Class CarsGoldTest
             AddExpense(Frm, Type2, Card2, 50)
             StringAssert.Contains(getLanguage(170), Said(Frm.BtnSave))
             Dim Voucher As Integer = Val(Value("SELECT max(Id) FROM Tb_Car_Expense"))
-            Assert.AreEqual(2, Count("Tb_Car_Expense_Det", "ExpenseId = @0", Voucher))
+            Assert.AreEqual(2, Value("SELECT count(*) FROM Tb_Car_Expense_Det WHERE ExpenseId = @0", Voucher))
             Assert.AreEqual("200|200", Value("SELECT sum(Debit) || '|' || sum(Credit) FROM Tb_AccEntry_Det d JOIN Tb_AccEntry e ON e.ID = d.Entry_ID WHERE e.KindEntry = 203 AND e.MoveID = @0", Voucher))
 
             Frm.BtnLast.PerformClick()
@@ -87,8 +87,8 @@ Public Class CarsGoldTest
             Assert.AreEqual(CStr(Card2), CStr(Grid("ColProperties", 1).Tag))
 
             Said(Frm.BtnDelete)
-            Assert.AreEqual(0, Count("Tb_Car_Expense", "Id = @0", Voucher))
-            Assert.AreEqual(0, Count("Tb_AccEntry", "KindEntry = 203 AND MoveID = @0", Voucher))
+            Assert.AreEqual(0, Value("SELECT count(*) FROM Tb_Car_Expense WHERE Id = @0", Voucher))
+            Assert.AreEqual(0, Value("SELECT count(*) FROM Tb_AccEntry WHERE KindEntry = 203 AND MoveID = @0", Voucher))
         End Using
     End Sub
 
@@ -96,12 +96,12 @@ Public Class CarsGoldTest
     Public Sub CarExpenseVoucherWithoutLineOrOnARefusedDateIsNotSaved()
         Using Frm As New FrmCarsExpense(0, New ClsPermission(currentLoginUserId, 7206, currentLoginBranchId))
             Frm.Show()
-            Dim Before As Integer = Count("Tb_Car_Expense", "true")
+            Dim Before As Object = Value("SELECT count(*) FROM Tb_Car_Expense")
             StringAssert.Contains(getLanguage(192), Said(Frm.BtnSave))
             AddExpense(Frm, Type1, Card1, 10)
             Frm.DtpDate.Value = Date.Today.AddDays(2)
             StringAssert.Contains(getLanguage(372), Said(Frm.BtnSave))
-            Assert.AreEqual(Before, Count("Tb_Car_Expense", "true"))
+            Assert.AreEqual(Before, Value("SELECT count(*) FROM Tb_Car_Expense"))
         End Using
     End Sub
 
@@ -181,7 +181,7 @@ Public Class CarsGoldTest
             Assert.AreEqual({"G211 Ring", "G212 Chain", "G213 Bracelet"}, Node.Parent.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
             Tree.SelectedNode = Node
             Said(Frm.BtnDelete)
-            Assert.AreEqual(0, Count("Tb_Gold", "Id = @0", Spare))
+            Assert.AreEqual(0, Value("SELECT count(*) FROM Tb_Gold WHERE Id = @0", Spare))
             Assert.AreEqual(0, Tree.Nodes.Find(Spare.ToString, True).Length)
         End Using
     End Sub
@@ -203,7 +203,7 @@ Public Class CarsGoldTest
             StringAssert.Contains(getLanguage(170), Said(Frm.BtnSave))
             Dim Invoice As Integer = Val(Value("SELECT max(Id) FROM Tb_Gold_Invoice"))
             Assert.AreEqual("1000|600|400", Value("SELECT PurchaseNet::int || '|' || SaleNet::int || '|' || Net::int FROM Tb_Gold_Invoice WHERE Id = @0", Invoice))
-            Assert.AreEqual(1, Count("Tb_Gold_Invoice", "Id = @0 AND PurchaseAddedAccountId IS NULL AND SaleAddedAccountId IS NULL", Invoice))
+            Assert.AreEqual(1, Value("SELECT count(*) FROM Tb_Gold_Invoice WHERE Id = @0 AND PurchaseAddedAccountId IS NULL AND SaleAddedAccountId IS NULL", Invoice))
             Assert.AreEqual("1000|1000", Value("SELECT sum(Debit)::int || '|' || sum(Credit)::int FROM Tb_AccEntry_Det d JOIN Tb_AccEntry e ON e.ID = d.Entry_ID WHERE e.KindEntry = 221 AND e.MoveID = @0", Invoice))
             Assert.AreEqual(1, Frm.DgvDetails.Rows.Count)
 
@@ -222,8 +222,8 @@ Public Class CarsGoldTest
             Frm.DtpDate.Value = Date.Today.AddDays(2)
             StringAssert.Contains(getLanguage(372), Said(Frm.BtnSave))
             Said(Frm.BtnDelete)
-            Assert.AreEqual(0, Count("Tb_Gold_Invoice", "Id = @0", Invoice))
-            Assert.AreEqual(0, Count("Tb_AccEntry", "KindEntry = 221 AND MoveID = @0", Invoice))
+            Assert.AreEqual(0, Value("SELECT count(*) FROM Tb_Gold_Invoice WHERE Id = @0", Invoice))
+            Assert.AreEqual(0, Value("SELECT count(*) FROM Tb_AccEntry WHERE KindEntry = 221 AND MoveID = @0", Invoice))
         End Using
     End Sub
 
@@ -262,9 +262,4 @@ Public Class CarsGoldTest
         Grid.BeginEdit(False)
         Grid.EndEdit()
     End Sub
-
-    Private Shared Function Count(ByVal Table As String, ByVal Where As String, ByVal ParamArray Values() As Object) As Integer
-        Return Val(ClsDb.GetDataTable(Table, "COUNT(*)", Where, "", Values).Rows(0)(0))
-    End Function
-
 End Class

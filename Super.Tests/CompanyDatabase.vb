@@ -20,22 +20,38 @@ Public Class CompanyDatabase
     End Sub
 
     ''' <summary>
-    ''' Runs Act, closing each message box it shows; returns the texts they held.
+    ''' Runs Act, closing each message box it shows; returns their texts, each followed by "|".
     ''' </summary>
     Public Shared Function Said(ByVal Act As Action) As String
+        Return Said(Of Form)(Act, Nothing)
+    End Function
+
+    ''' <summary>
+    ''' Runs Act as Said does; each T it shows is handed to Answer (from the message loop, so that the
+    ''' message boxes Answer brings up are closed too) and then closed if still shown.
+    ''' </summary>
+    Public Shared Function Said(Of T As Form)(ByVal Act As Action, ByVal Answer As Action(Of T)) As String
         Dim Texts As String = ""
-        Dim Tmr As New Timer With {.Interval = 100}
+        Dim Answered As New List(Of T)
+        Dim Tmr As New Timer With {.Interval = 50}
         AddHandler Tmr.Tick, Sub()
                                  For Each Box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToList
-                                     For Each Field As FieldInfo In Box.GetType.GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String))
-                                         Texts &= Field.GetValue(Box) & "|"
-                                     Next
+                                     ' Mono's message box keeps its text in this field.
+                                     Texts &= Box.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Box) & "|"
                                      Box.Close()
+                                 Next
+                                 If Answer Is Nothing Then Return
+                                 For Each Frm As T In Application.OpenForms.OfType(Of T).Where(Function(f) f.Visible AndAlso Not Answered.Contains(f)).ToList
+                                     Answered.Add(Frm)
+                                     Frm.BeginInvoke(Sub()
+                                                         Answer(Frm)
+                                                         If Frm.Visible Then Frm.Close()
+                                                     End Sub)
                                  Next
                              End Sub
         Tmr.Start()
         Act()
-        Tmr.Stop()
+        Tmr.Dispose()
         Return Texts
     End Function
 

@@ -21,7 +21,7 @@ Public Class RemitPayTest
     Public Sub PaidInPartThenInFullTheRemainderFollows()
         Dim No As Long = Send(1000, 20, Main, 0)
         Using Frm As New FrmPaidRemit(0, New ClsPermission(currentLoginUserId, 6507, currentLoginBranchId))
-            Said(Sub() Frm.Show(), No)
+            Said(Of FrmSearchRemitToPaid)(AddressOf Frm.Show, Sub(Search) Choose(Search, No))
             Assert.AreEqual(980, N(C(Frm, "TxtPayDeserve").Text))
             C(Frm, "CmbReceiver").Text = "Rami Salem"
             C(Frm, "TxtPayDeserve").Text = "500"
@@ -30,19 +30,24 @@ Public Class RemitPayTest
             Assert.AreEqual(480, Owed(No))
 
             ' The next payment of the remittance settles what is left, by a bank cheque.
-            Said(Sub() Click(Frm, "BtnNew"), No)
+            Said(Of FrmSearchRemitToPaid)(Sub() Click(Frm, "BtnNew"), Sub(Search) Choose(Search, No))
             Assert.AreEqual(480, N(C(Frm, "TxtPayDeserve").Text))
             Assert.AreEqual(500, N(C(Frm, "LblRemitTotalPaid").Text))
             C(Frm, "CmbReceiver").Text = "Rami Salem"
             CType(C(Frm, "CmbPayMethod"), ComboBox).SelectedIndex = 1
             Dim Lnk As LinkLabel = C(Frm, "LnkCheck")
-            Said(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Lnk, {New LinkLabelLinkClickedEventArgs(Lnk.Links(0))}))
+            Said(Of FrmCheckData)(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Lnk, {New LinkLabelLinkClickedEventArgs(Lnk.Links(0))}),
+                                  Sub(Cheque)
+                                      C(Cheque, "TxtCheckNo").Text = "CH-1"
+                                      Click(Cheque, "BtnOk")
+                                  End Sub)
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
             Assert.AreEqual(0, Owed(No))
             Assert.AreEqual("CH-1 480", Value("SELECT c.Check_No || ' ' || c.Check_Value FROM Tb_Checks_Info c JOIN Tb_Rem_Paid p ON p.ID = c.Move_ID " &
                                                "JOIN Tb_Rem_Storage s ON s.ID = p.Rem_ID WHERE s.R_UID = @0", No))
-            Assert.AreEqual(0, Value("SELECT count(*) FROM Tb_AccEntry e JOIN Tb_Rem_Paid p ON e.KindEntry = 76 AND e.MoveID = p.ID " &
-                                      "JOIN Tb_Rem_Storage s ON s.ID = p.Rem_ID WHERE s.R_UID = @0 AND " & Unbalanced("e.ID") & " <> 0", No))
+            For Each Paid As DataRow In ClsDb.ExecuteQueryResultTable("SELECT p.ID FROM Tb_Rem_Paid p JOIN Tb_Rem_Storage s ON s.ID = p.Rem_ID WHERE s.R_UID = @0", No).Rows
+                Assert.AreEqual(0, Unbalanced(76, Paid(0)))
+            Next
 
             ' The last payment read back, and its receipt previewed.
             Click(Frm, "BtnLast")
@@ -69,7 +74,7 @@ Public Class RemitPayTest
     Public Sub WithoutReceiverBeyondWhatIsOwedOrWithoutChequeNoNothingIsPaid()
         Dim No As Long = Send(300, 0, Main, 0)
         Using Frm As New FrmPaidRemit(0, New ClsPermission(currentLoginUserId, 6507, currentLoginBranchId))
-            Said(Sub() Frm.Show(), No)
+            Said(Of FrmSearchRemitToPaid)(AddressOf Frm.Show, Sub(Search) Choose(Search, No))
             StringAssert.Contains(getLanguage(955), Said(Sub() Click(Frm, "BtnSave")))
             C(Frm, "CmbReceiver").Text = "Lina Haddad"
             C(Frm, "TxtPayDeserve").Text = "301"
@@ -97,7 +102,7 @@ Public Class RemitPayTest
         End Using
         Assert.AreEqual(0, Owed(No))
         Dim Id As Object = Value("SELECT p.ID FROM Tb_Rem_Paid p JOIN Tb_Rem_Storage s ON s.ID = p.Rem_ID WHERE p.P_Kind = 77 AND s.R_UID = @0", No)
-        Assert.AreEqual(0, Value("SELECT " & Unbalanced("e.ID") & " FROM Tb_AccEntry e WHERE e.KindEntry = 77 AND e.MoveID = @0", Id))
+        Assert.AreEqual(0, Unbalanced(77, Id))
         ' Non-posting finds every payment's entry.
         Assert.AreEqual(0, Value("SELECT count(*) FROM Viw_Documents_RemittancesPaid d WHERE NOT EXISTS (SELECT 1 FROM Tb_AccEntry e " &
                                   "WHERE e.KindEntry = d.KindEntry AND e.MoveID = d.ID)"))
@@ -109,7 +114,7 @@ Public Class RemitPayTest
         Dim Agent As Object = Value("INSERT INTO Tb_Agents (Agent_Name, Account_ID) VALUES ('Redirect Agent', 204) RETURNING ID")
         Using Frm As New FrmRedirectRemit(0, New ClsPermission(currentLoginUserId, 6509, currentLoginBranchId))
             Frm.Show()
-            Said(Sub() Click(Frm, "BtnNew"), No)
+            Said(Of FrmSearchRemitToPaid)(Sub() Click(Frm, "BtnNew"), Sub(Search) Choose(Search, No))
             Assert.AreEqual(400, N(C(Frm, "TxtRedDeserve").Text))
             C(Frm, "CmbBeneficiaryAlternative").Text = "Maya Khoury"
             Account(C(Frm, "CmbRedAccount"), "210101")
@@ -159,33 +164,16 @@ Public Class RemitPayTest
         Return Value("SELECT DeserveAmount FROM Viw_Rem_ReadyToPay WHERE R_UID = @0", No)
     End Function
 
-    ' What the entry Entry leaves unbalanced in the main currency.
-    Private Function Unbalanced(ByVal Entry As String) As String
-        Return "(SELECT COALESCE(sum(d.ExchangeValue), 0) FROM Tb_AccEntry_Det d WHERE d.Entry_ID = " & Entry & ")"
-    End Function
-
     ' A typed account looked up with Enter.
     Private Sub Account(ByVal Cmb As ComboBox, ByVal Text As String)
         Cmb.Text = Text
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Cmb, {New KeyEventArgs(Keys.Enter)})
     End Sub
 
-    ' Runs Act as CompanyDatabase.Said does, choosing the remittance No in the search for a remittance to pay and giving a cheque its number.
-    Private Function Said(ByVal Act As Action, Optional ByVal No As Long = 0) As String
-        Dim Tmr As New Timer With {.Interval = 100}
-        AddHandler Tmr.Tick, Sub()
-                                 For Each Search As Form In Application.OpenForms.OfType(Of FrmSearchRemitToPaid).Where(Function(f) f.Visible).ToList
-                                     C(Search, "TxtSearchGeneralNo").Text = No
-                                     Click(Search, "BtnPreview")
-                                     Click(Search, "BtnOk")
-                                 Next
-                                 For Each Cheque As Form In Application.OpenForms.OfType(Of FrmCheckData).Where(Function(f) f.Visible).ToList
-                                     C(Cheque, "TxtCheckNo").Text = "CH-1"
-                                     Click(Cheque, "BtnOk")
-                                 Next
-                             End Sub
-        Tmr.Start()
-        Said = CompanyDatabase.Said(Act)
-        Tmr.Stop()
-    End Function
+    ' The remittance No chosen in the search for a remittance to pay.
+    Private Sub Choose(ByVal Search As Form, ByVal No As Long)
+        C(Search, "TxtSearchGeneralNo").Text = No
+        Click(Search, "BtnPreview")
+        Click(Search, "BtnOk")
+    End Sub
 End Class

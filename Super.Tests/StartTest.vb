@@ -19,27 +19,32 @@ Public Class StartTest
 
     <Test>
     Public Sub LogInRefusesAWrongPasswordAndAnUnknownName()
-        TestCompany.Open()
         currentLoginUserId = 0
-        Dim Messages As List(Of String) = TestCompany.ShowDialog(TestCompany.Forms.FrmLogin, Sub()
-                                                                               TestCompany.Forms.FrmLogin.TxtLoginName.Text = TestCompany.AdminName
-                                                                               TestCompany.Forms.FrmLogin.TxtLoginPassword.Text = "wrong"
-                                                                           End Sub, "BtnLogin")
-        Messages.AddRange(TestCompany.ShowDialog(TestCompany.Forms.FrmLogin, Sub() TestCompany.Forms.FrmLogin.TxtLoginName.Text = "nobody", "BtnLogin"))
-        Assert.AreEqual({getLanguage(277), getLanguage(278)}, Messages)
+        Dim Messages As String = Said(Of FrmLogin)(Sub() TestCompany.Forms.FrmLogin.ShowDialog(), Sub(Frm)
+                                                                                                   Frm.TxtLoginName.Text = TestCompany.AdminName
+                                                                                                   Frm.TxtLoginPassword.Text = "wrong"
+                                                                                                   Frm.BtnLogin.PerformClick()
+                                                                                               End Sub)
+        Messages &= Said(Of FrmLogin)(Sub() TestCompany.Forms.FrmLogin.ShowDialog(), Sub(Frm)
+                                                                                      Frm.TxtLoginName.Text = "nobody"
+                                                                                      Frm.BtnLogin.PerformClick()
+                                                                                  End Sub)
+        Assert.AreEqual(getLanguage(277) & "|" & getLanguage(278) & "|", Messages)
         Assert.AreEqual(0, currentLoginUserId)
+        ' Logged in again for the tests that follow.
+        TestCompany.Open()
     End Sub
 
     <Test>
     Public Sub CreateFileRefusesAnEmptyNameAndAnExistingDatabase()
-        TestCompany.Open()
-        Dim Messages As List(Of String) = TestCompany.ShowDialog(TestCompany.Forms.FrmCreateFile, Sub() Return, "BtnCreate")
-        Messages.AddRange(TestCompany.ShowDialog(TestCompany.Forms.FrmCreateFile, Sub()
-                                                                    TestCompany.Forms.FrmCreateFile.TxtFileName.Text = TestCompany.Name
-                                                                    TestCompany.Forms.FrmCreateFile.TxtBranch.Text = "Main"
-                                                                    TestCompany.Forms.FrmCreateFile.TxtUserName.Text = "admin"
-                                                                End Sub, "BtnCreate"))
-        Assert.AreEqual({getLanguage(573), getLanguage(6)}, Messages)
+        Dim Messages As String = Said(Of FrmCreateFile)(Sub() TestCompany.Forms.FrmCreateFile.ShowDialog(), Sub(Frm) Frm.BtnCreate.PerformClick())
+        Messages &= Said(Of FrmCreateFile)(Sub() TestCompany.Forms.FrmCreateFile.ShowDialog(), Sub(Frm)
+                                                                                               Frm.TxtFileName.Text = TestCompany.Name
+                                                                                               Frm.TxtBranch.Text = "Main"
+                                                                                               Frm.TxtUserName.Text = "admin"
+                                                                                               Frm.BtnCreate.PerformClick()
+                                                                                           End Sub)
+        Assert.AreEqual(getLanguage(573) & "|" & getLanguage(6) & "|", Messages)
         ' The file open until then stays open.
         Assert.AreEqual(TestCompany.Name, ClsDb.ConnectionData.Database)
     End Sub

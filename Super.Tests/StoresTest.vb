@@ -18,14 +18,14 @@ Partial Public Class StoresTest
         Dim Kept As Integer = AddMaterial("C1", "Chart kept", Group, 0)
         Dim Gone As Integer = AddMaterial("C2", "Chart gone", Group, 0)
         Using Chart As Form = OpenChart()
-            Dim Tree As TreeView = F(Of TreeView)(Chart, "TreMaterials")
+            Dim Tree As TreeView = C(Chart, "TreMaterials")
             Dim Node As TreeNode = Tree.Nodes.Find(Gone, True)(0)
             Assert.AreEqual("C2 Chart gone", Node.Text)
             Assert.AreEqual(Group, Node.Parent.Tag)
             StringAssert.EndsWith("(" & ClsDb.ExecuteQueryResultTable("SELECT count(*) FROM Tb_Material m JOIN Tb_Material p ON p.Id = m.MaterialParent " &
                 "JOIN Tb_Material g ON g.Id = p.MaterialParent AND g.MaterialLevel = 1 WHERE m.MaterialLevel = 3").Rows(0)(0) & ")", Chart.Text)
             Tree.SelectedNode = Node
-            StringAssert.Contains(getLanguage(170), Clicked(Chart, "BtnDelete"))
+            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Chart, "BtnDelete")))
             Assert.AreEqual(0, Tree.Nodes.Find(Gone, True).Length)
             Assert.AreEqual(1, Tree.Nodes.Find(Kept, True).Length)
         End Using
@@ -43,10 +43,10 @@ Partial Public Class StoresTest
             TypeIn(Frm, "ColMaterial", "Invoice water")
             TypeIn(Frm, "ColCount", 2)
             TypeIn(Frm, "ColDiscount", 10)
-            F(Of DataGridView)(Frm, "DgvExpenses").Rows(0).Cells("ColExAdded").Value = 15
+            CType(C(Frm, "DgvExpenses"), DataGridView).Rows(0).Cells("ColExAdded").Value = 15
             Run(Frm, "DgvExpenses_CellEndEdit", Nothing, Nothing)
             Assert.AreEqual(123, N(C(Frm, "TxtNet").Text))
-            StringAssert.Contains(getLanguage(170), Clicked(Frm, "BtnSave"))
+            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
             Dim Id As Integer = Value("SELECT max(Id) FROM Tb_Material_Invoice WHERE InvoiceCode = 101")
             Assert.AreEqual("+", C(Frm, "TxtRecordNum").Text)
             Assert.AreEqual({2, 0, 2, 108, 1}, ClsDb.ExecuteQueryResultTable("SELECT InvoiceInput, InvoiceOutput, InvoiceMaterialUnit, InvoiceNet, (InvoiceNote IS NULL)::int " &
@@ -57,12 +57,12 @@ Partial Public Class StoresTest
 
             ' Browsed back to, the invoice shows its line and expense; a changed count is updated.
             Browse(Frm)
-            Dim Line As DataGridViewRow = F(Of DataGridView)(Frm, "DgvDetails").Rows(0)
+            Dim Line As DataGridViewRow = CType(C(Frm, "DgvDetails"), DataGridView).Rows(0)
             Assert.AreEqual("P1 Invoice water", Line.Cells("ColMaterial").Value)
             Assert.AreEqual("Carton", Line.Cells("ColUnit").Value)
             Assert.AreEqual(123, N(C(Frm, "TxtNet").Text))
             TypeIn(Frm, "ColCount", 3)
-            StringAssert.Contains(getLanguage(170), Clicked(Frm, "BtnSave"))
+            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
             Assert.AreEqual({3, 162}, ClsDb.ExecuteQueryResultTable("SELECT InvoiceInput, InvoiceNet FROM Tb_Material_Invoice_Det WHERE InvoiceId = @0", Id).Rows(0).ItemArray)
             Assert.AreEqual(0, Unbalanced(101, Id))
         End Using
@@ -72,23 +72,23 @@ Partial Public Class StoresTest
         ' account; deleted, it goes with its lines and entry.
         Using Frm As New FrmMaterialsInvoice(0, 102, New ClsPermission(currentLoginUserId, 7004, currentLoginBranchId))
             Frm.Show()
-            F(Of Button)(Frm, "BtnLast").PerformClick()
-            Dim Line As DataGridViewRow = F(Of DataGridView)(Frm, "DgvDetails").Rows(0)
+            Click(Frm, "BtnLast")
+            Dim Line As DataGridViewRow = CType(C(Frm, "DgvDetails"), DataGridView).Rows(0)
             Assert.AreEqual("P1 Invoice water", Line.Cells("ColMaterial").Value)
             Assert.AreEqual(3, Val(Line.Cells("ColCount").Value))
-            Assert.AreEqual(12, Val(F(Of TextBox)(Frm, "TxtNet").Text))
-            Dim Id As Integer = F(Of Button)(Frm, "BtnSave").Tag
+            Assert.AreEqual(12, Val(C(Frm, "TxtNet").Text))
+            Dim Id As Integer = C(Frm, "BtnSave").Tag
             Assert.AreEqual({"201 12 0", "209 0 12"}, EntryLines(102, Id))
-            StringAssert.Contains(getLanguage(170), Clicked(Frm, "BtnDelete"))
+            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnDelete")))
             Assert.AreEqual({0, 0}, ClsDb.ExecuteQueryResultTable("SELECT (SELECT count(*) FROM Tb_Material_Invoice_Det WHERE InvoiceId = @0), " &
                                                                   "(SELECT count(*) FROM Tb_AccEntry WHERE KindEntry = 102 AND MoveID = @0)", Id).Rows(0).ItemArray)
         End Using
         Assert.AreEqual(36, Balance(Material))
         ' A material a document uses is not deleted.
         Using Chart As Form = OpenChart()
-            Dim Tree As TreeView = F(Of TreeView)(Chart, "TreMaterials")
+            Dim Tree As TreeView = C(Chart, "TreMaterials")
             Tree.SelectedNode = Tree.Nodes.Find(Material, True)(0)
-            StringAssert.Contains(getLanguage(177), Clicked(Chart, "BtnDelete"))
+            StringAssert.Contains(getLanguage(177), Said(Sub() Click(Chart, "BtnDelete")))
             Assert.AreEqual(1, Tree.Nodes.Find(Material, True).Length)
         End Using
     End Sub
@@ -129,7 +129,7 @@ Partial Public Class StoresTest
         Using Frm As Form = Invoice(102, "MnuLastPurchase")
             FirstLine(Frm)
             TypeIn(Frm, "ColMaterial", "Boxed soap")
-            Assert.AreEqual(2.5, Val(F(Of DataGridView)(Frm, "DgvDetails").Rows(0).Cells("ColPrice").Value))
+            Assert.AreEqual(2.5, Val(CType(C(Frm, "DgvDetails"), DataGridView).Rows(0).Cells("ColPrice").Value))
         End Using
     End Sub
 
@@ -143,17 +143,17 @@ Partial Public Class StoresTest
         ' Minimums of 5 set through the balance range of the group.
         Using Range As New FrmMaterialsBalanceRange(Group)
             Range.Show()
-            For Each Row As DataGridViewRow In F(Of DataGridView)(Range, "DgvDetails").Rows
+            For Each Row As DataGridViewRow In CType(C(Range, "DgvDetails"), DataGridView).Rows
                 Row.Cells("ColMin").Value = 5
             Next
-            StringAssert.Contains("2 " & getLanguage(734) & " 2", Clicked(Range, "BtnSave"))
+            StringAssert.Contains("2 " & getLanguage(734) & " 2", Said(Sub() Click(Range, "BtnSave")))
         End Using
 
         Using Frm As New FrmMaterialsExceededBalance(New ClsPermission(currentLoginUserId, 7107, currentLoginBranchId))
             Frm.Show()
-            F(Of RadioButton)(Frm, "OptLess").Checked = True
-            Dim Dgv As DataGridView = F(Of DataGridView)(Frm, "DgvDetails")
-            F(Of Button)(Frm, "BtnDisplay").PerformClick()
+            CType(C(Frm, "OptLess"), RadioButton).Checked = True
+            Dim Dgv As DataGridView = C(Frm, "DgvDetails")
+            Click(Frm, "BtnDisplay")
             Dim Until As Date = Now.AddSeconds(20)
             While Dgv.DataSource Is Nothing AndAlso Now < Until
                 Application.DoEvents()
@@ -161,9 +161,9 @@ Partial Public Class StoresTest
             Dim Rows As DataTable = Dgv.DataSource
             Assert.AreEqual(2, Rows.Select("MaterialId = " & Low)(0)("BalanceUnit1"))
             Assert.AreEqual(0, Rows.Select("MaterialId = " & Enough).Length)
-            F(Of Button)(Frm, "BtnPrint").PerformClick()
+            Click(Frm, "BtnPrint")
             Dim Viewer As FrmPrintViewer = Application.OpenForms.OfType(Of FrmPrintViewer).Last
-            Dim Report As Microsoft.Reporting.WinForms.LocalReport = F(Of Microsoft.Reporting.WinForms.ReportViewer)(Viewer, "RptViewer").LocalReport
+            Dim Report As Microsoft.Reporting.WinForms.LocalReport = CType(C(Viewer, "RptViewer"), Microsoft.Reporting.WinForms.ReportViewer).LocalReport
             Assert.AreSame(Rows, Report.DataSources(0).Value)
             Viewer.Close()
         End Using
@@ -185,8 +185,7 @@ Partial Public Class StoresTest
 
     ' The chart measures itself against the main window's toolbar.
     Private Function OpenChart() As Form
-        Dim MyForms As Object = GetType(FrmMain).Assembly.GetType("Super.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
-        CType(MyForms.GetType.GetProperty("FrmMain").GetValue(MyForms), FrmMain).CreateControlsForToolsbar()
+        TestCompany.Forms.FrmMain.CreateControlsForToolsbar()
         Dim Chart As New FrmMaterialsChart
         Chart.Show()
         Return Chart
@@ -222,13 +221,13 @@ Partial Public Class StoresTest
             FirstLine(Frm)
             TypeIn(Frm, "ColMaterial", Material)
             TypeIn(Frm, Column, Value)
-            Return Clicked(Frm, "BtnSave")
+            Return Said(Sub() Click(Frm, "BtnSave"))
         End Using
     End Function
 
     ' A first line in the details, in the first store of the branch.
     Private Sub FirstLine(ByVal Frm As Form)
-        Dim Dgv As DataGridView = F(Of DataGridView)(Frm, "DgvDetails")
+        Dim Dgv As DataGridView = C(Frm, "DgvDetails")
         Dgv.Rows.Add()
         Dgv.Rows(0).Cells("ColStore").Value = CType(Dgv.Columns("ColStore"), DataGridViewComboBoxColumn).DataSource.Rows(0)("Id")
     End Sub
@@ -236,19 +235,9 @@ Partial Public Class StoresTest
     ' Puts the text into the cell of the first line and ends the edit as the grid does when the
     ' text is typed, which runs the form's handlers.
     Private Sub TypeIn(ByVal Frm As Form, ByVal Column As String, ByVal Text As String)
-        Dim Dgv As DataGridView = F(Of DataGridView)(Frm, "DgvDetails")
+        Dim Dgv As DataGridView = C(Frm, "DgvDetails")
         Dgv.CurrentCell = Dgv.Rows(0).Cells(Column)
         Dgv.CurrentCell.Value = Text
         GetType(DataGridView).GetMethod("OnCellEndEdit", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Dgv, {New DataGridViewCellEventArgs(Dgv.CurrentCell.ColumnIndex, 0)})
     End Sub
-
-    ' The control of the form with that name.
-    Private Function F(Of T As Control)(ByVal Frm As Form, ByVal Name As String) As T
-        Return C(Frm, Name)
-    End Function
-
-    ' Clicks the button, closing the message boxes that come up; returns their texts.
-    Private Function Clicked(ByVal Frm As Form, ByVal Name As String) As String
-        Return Said(F(Of Button)(Frm, Name))
-    End Function
 End Class

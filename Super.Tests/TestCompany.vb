@@ -11,8 +11,6 @@ Imports Microsoft.SqlServer.Management.Smo
 '''   ClsDb.ConnectionData at it as FrmOpenFile.OpenFile does and sets currentLoginUserId,
 '''   currentLoginBranchId and currentLoginUserName.
 ''' TestCompany.Forms: the program's default form instances (My.Forms), as its code uses them.
-''' TestCompany.ShowDialog(Frm, Edit, ButtonName): shows Frm modally, runs Edit, clicks the button,
-'''   closes the message boxes that come up and then Frm; returns the messages.
 ''' </summary>
 Public Class TestCompany
     ' One database per test run, so that runs side by side do not meet.
@@ -48,10 +46,11 @@ Public Class TestCompany
         currentDatabaseStatus = 1
         ClsDb.Connect()
         If UserId = 0 Then
-            ShowDialog(Forms.FrmLogin, Sub()
-                                     Forms.FrmLogin.TxtLoginName.Text = AdminName
-                                     Forms.FrmLogin.TxtLoginPassword.Text = AdminPassword
-                                 End Sub, "BtnLogin")
+            Said(Of FrmLogin)(Sub() Forms.FrmLogin.ShowDialog(), Sub(Frm)
+                                                              Frm.TxtLoginName.Text = AdminName
+                                                              Frm.TxtLoginPassword.Text = AdminPassword
+                                                              Frm.BtnLogin.PerformClick()
+                                                          End Sub)
             UserId = currentLoginUserId
             BranchId = currentLoginBranchId
         End If
@@ -59,29 +58,4 @@ Public Class TestCompany
         currentLoginBranchId = BranchId
         currentLoginUserName = AdminName
     End Sub
-
-    Public Shared Function ShowDialog(ByVal Frm As Form, ByVal Edit As Action, ByVal ButtonName As String) As List(Of String)
-        Dim Messages As New List(Of String)
-        Dim Clicked As Boolean
-        Dim Tmr As New Timer With {.Interval = 50}
-        AddHandler Tmr.Tick, Sub()
-                                 Dim Box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "MessageBoxForm")
-                                 If Box IsNot Nothing Then
-                                     ' Mono's message box keeps its text in this field.
-                                     Messages.Add(Box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box))
-                                     Box.Close()
-                                 ElseIf Not Clicked Then
-                                     Clicked = True
-                                     Edit()
-                                     ' Clicked from the message loop, so that the timer goes on ticking while a message shows.
-                                     Frm.BeginInvoke(New Action(AddressOf CType(Frm.Controls(ButtonName), Button).PerformClick))
-                                 ElseIf Frm.Visible Then
-                                     Frm.Close()
-                                 End If
-                             End Sub
-        Tmr.Start()
-        Frm.ShowDialog()
-        Tmr.Dispose()
-        Return Messages
-    End Function
 End Class
