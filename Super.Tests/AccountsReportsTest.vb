@@ -14,7 +14,6 @@ Public Class AccountsReportsTest
 
     <OneTimeSetUp>
     Public Sub PostEntries()
-        TestCompany.Open()
         Main = Value("SELECT F_Main_Currency(@0)", currentLoginBranchId)
         Usd = Value("INSERT INTO Tb_Currencies (currency_name, Currency_Method, Purchase_Price, Sale_Price) VALUES ('ReportsTest', 0, 1500, 1600) RETURNING ID")
         ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID, Currecny_Order) VALUES (@0, @1, 99); " &

@@ -11,7 +11,6 @@ Public Class AccountsTest
 
     <OneTimeSetUp>
     Public Sub AddAccounts()
-        TestCompany.Open()
         Main = Value("SELECT F_Main_Currency(@0)", currentLoginBranchId)
         Foreign = Value("INSERT INTO Tb_Currencies (currency_name, Currency_Method, Purchase_Price, Sale_Price) VALUES ('AccountsTest', 0, 2, 2) RETURNING ID")
         ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID, Currecny_Order) VALUES (@0, @1, 99)", currentLoginBranchId, Foreign)

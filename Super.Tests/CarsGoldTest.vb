@@ -10,7 +10,6 @@ Public Class CarsGoldTest
 
     <OneTimeSetUp>
     Public Sub Rows()
-        TestCompany.Open()
         If Not TestCompany.Forms.FrmMain.Controls.ContainsKey("ToolStripBar") Then TestCompany.Forms.FrmMain.CreateControlsForToolsbar()
         Gallery = Value("INSERT INTO Tb_Gallery (GalleryName, BranchId) VALUES ('G1', @0) RETURNING Id", currentLoginBranchId)
         Group = Value("INSERT INTO Tb_Car (CarNo, CarName, CarParent, CarLevel) VALUES ('T', 'Toyota', 0, 1) RETURNING Id")

@@ -7,11 +7,6 @@ Imports System.Windows.Forms
 ''' </summary>
 <TestFixture>
 Public Class ExchangeTest
-    <SetUp>
-    Public Sub Open()
-        TestCompany.Open()
-    End Sub
-
     <Test>
     Public Sub TellerIsAddedEditedAndDeleted()
         Using Frm As New FrmTellers

@@ -10,7 +10,6 @@ Imports Telerik.WinControls.UI
 Public Class FinalAccountsTest
     <Test>
     Public Sub FinalAccountsShowTheirSidesAndTheProfit()
-        TestCompany.Open()
         Post(2, "2004-03-01", {201, 1, 100000, 0, 1}, {205, 1, 0, 100000, 1})
         Post(2, "2004-05-01", {201, 1, 5000, 0, 1}, {209, 1, 0, 5000, 1})
         Post(2, "2004-06-01", {208, 1, 2000, 0, 1}, {201, 1, 0, 2000, 1})

@@ -6,11 +6,6 @@ Imports Telerik.WinControls.UI
 ''' </summary>
 <TestFixture>
 Public Class NonPostingTest
-    <SetUp>
-    Public Sub Open()
-        TestCompany.Open()
-    End Sub
-
     <Test>
     Public Sub NonPostingListsTheDocumentWhoseEntryIsMissing()
         Dim Voucher As String = "CALL P_Tb_Closing_Ins(code => 17, date => @0, accountid => 206, currencyid => 1, note => 'NonPosting', userid => @1, branchid => @2, details => @3)"

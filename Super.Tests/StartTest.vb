@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Public Class StartTest
     <Test>
     Public Sub CreateFileAndLogIn()
-        TestCompany.Open()
+        ' Made and logged in to by TestCompany.Open, as the tests begin.
         Assert.AreEqual(TestCompany.AdminName, ClsDb.GetDataTable("Tb_Users", "Login_Name", "ID = @0", "", {currentLoginUserId}).Rows(0)(0))
         Assert.AreEqual("Main", ClsDb.GetDataTable("Tb_Branches", "Branch_Name", "ID = @0", "", {currentLoginBranchId}).Rows(0)(0))
         ' Every currency of db\Currencies.xml, the main currency (the first one offered) first.

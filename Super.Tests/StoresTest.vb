@@ -7,11 +7,6 @@ Imports System.Windows.Forms
 ''' </summary>
 <TestFixture>
 Partial Public Class StoresTest
-    <SetUp>
-    Public Sub Open()
-        TestCompany.Open()
-    End Sub
-
     <Test>
     Public Sub MaterialsChartShowsTheMaterialsAndDeletesOne()
         Dim Group As Integer = AddGroup("C")

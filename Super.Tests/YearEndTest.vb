@@ -18,7 +18,6 @@ Public Class YearEndTest
 
     <SetUp>
     Public Sub CopyCompany()
-        TestCompany.Open()
         Company = currentDatabase
         If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
         Directory.CreateDirectory(Folder)
