@@ -202,18 +202,14 @@ Public Class AccountsTest
     ' A remittance's Information button: its date, number, entry, state, branch, user and number.
     <Test>
     Public Sub InformationShowsARecordsDetails()
+        Dim Id As Integer = Value("SELECT ID FROM Tb_Rem_Storage WHERE R_UID = @0", Send(100, 0, Main, 0))
         Dim Info() As String = Nothing
         Using Frm As New FrmReceiptRemit(0, New ClsPermission(currentLoginUserId, 6505, currentLoginBranchId))
             Frm.Show()
-            Frm.CmbSender.Text = "Ali"
-            Frm.CmbBeneficiary.Text = "Omar"
-            Frm.TxtRemitAmount.Text = "100"
-            Said(Frm.BtnSave)
             Frm.BtnLast.PerformClick()
             Said(Of FrmMovementInformation)(AddressOf Frm.BtnInformation.PerformClick,
                                             Sub(Box) Info = Box.LstInfo.Items.Cast(Of ListViewItem).Where(Function(i) i.SubItems.Count > 1).Select(Function(i) i.SubItems(1).Text).ToArray)
         End Using
-        Dim Id As Integer = Value("SELECT max(ID) FROM Tb_Rem_Storage")
         Assert.AreEqual({Value("SELECT to_char(R_Date, 'DD/MM/YYYY') FROM Tb_Rem_Storage WHERE ID = @0", Id), Value("SELECT R_No FROM Tb_Rem_Storage WHERE ID = @0", Id) & "",
                          Value("SELECT ID FROM Tb_AccEntry WHERE KindEntry = 71 AND MoveID = @0", Id) & "", ", " & getLanguage(346), "Main", TestCompany.AdminName,
                          Value("SELECT R_UID FROM Tb_Rem_Storage WHERE ID = @0", Id) & ""}, Info.Where(Function(s, i) i <> 1).ToArray)

@@ -149,16 +149,6 @@ Public Class RemitPayTest
         End Using
     End Sub
 
-    ' A remittance received in cash in the main currency and sent in Currency to the account of the
-    ' remittances our branches pay, through the office Agent (0 none); its general number.
-    Private Function Send(ByVal Amount As Double, ByVal Commission As Double, ByVal Currency As Object, ByVal Agent As Object) As Long
-        Dim Id As Object = Value("CALL P_Tb_Rem_Storage_Ins(r_kind => 71, r_date => LOCALTIMESTAMP::timestamp, r_currency_id => @0, r_amount => @1, r_commission_v => @2, " &
-                                 "sender_name => 'Adel Nasser', beneficiary_name => 'Hadi Salem', beneficiary_phones => '0933', account_id_in => 201, currency_id_in => @3, " &
-                                 "amount_in => @1, net_amount_in => @1, account_id_out => 221, agent_id => @4, currency_id_out => @0, amount_out => @5, net_amount_out => @5, " &
-                                 "userid => @6, branchid => @7)", Currency, Amount, Commission, Main, Agent, Amount - Commission, currentLoginUserId, currentLoginBranchId)
-        Return Value("SELECT R_UID FROM Tb_Rem_Storage WHERE ID = @0", Id)
-    End Function
-
     ' What the remittance still owes.
     Private Function Owed(ByVal No As Long) As Decimal
         Return Value("SELECT DeserveAmount FROM Viw_Rem_ReadyToPay WHERE R_UID = @0", No)
