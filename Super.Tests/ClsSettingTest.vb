@@ -1,11 +1,15 @@
 <TestFixture>
 Public Class ClsSettingTest
+    ' Where ClsSetting keeps the user's settings.
+    Private Const AppName As String = "SuperForAccounting", Section As String = "Setting"
+
     <Test>
     Public Sub SaveKeepsTheSettingsForTheNextRun()
+        Dim Kept(,) As String = GetAllSettings(AppName, Section)
         Dim Old As String = ClsSetting.DateFormat
         ClsSetting.DateFormat = "dd-MM-yyyy"
-        ClsSetting.Save()
         Try
+            ClsSetting.Save()
             ' A new application domain starts ClsSetting afresh, as the next run of the program does.
             Dim NextRun As AppDomain = AppDomain.CreateDomain("NextRun", Nothing, AppDomain.CurrentDomain.SetupInformation)
             Try
@@ -15,8 +19,12 @@ Public Class ClsSettingTest
                 AppDomain.Unload(NextRun)
             End Try
         Finally
+            ' The user's settings left as they were.
             ClsSetting.DateFormat = Old
-            ClsSetting.Save()
+            DeleteSetting(AppName, Section)
+            For i As Integer = 0 To If(Kept Is Nothing, -1, Kept.GetUpperBound(0))
+                SaveSetting(AppName, Section, Kept(i, 0), Kept(i, 1))
+            Next
         End Try
     End Sub
 
