@@ -15,9 +15,7 @@ Public Class AccountsReportsTest
     <OneTimeSetUp>
     Public Sub PostEntries()
         Main = Value("SELECT F_Main_Currency(@0)", currentLoginBranchId)
-        Usd = Value("INSERT INTO Tb_Currencies (currency_name, Currency_Method, Purchase_Price, Sale_Price) VALUES ('ReportsTest', 0, 1500, 1600) RETURNING ID")
-        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID, Currecny_Order) VALUES (@0, @1, 99); " &
-                              "INSERT INTO Tb_AccountsChart_Currencies (Account_ID, Currency_ID) SELECT ID, @1 FROM Tb_AccountsChart WHERE Acc_Level = 4", currentLoginBranchId, Usd)
+        Usd = AddCurrency("ReportsTest", 1500, 1600)
         Post(2, "2001-03-01", {201, Main, 100000, 0, 1}, {205, Main, 0, 100000, 1})
         Post(2, "2001-04-01", {202, Usd, 10, 0, 1500}, {207, Usd, 0, 10, 1500}, {207, Main, 15000, 0, 1}, {201, Main, 0, 15000, 1})
         Post(2, "2001-05-01", {201, Main, 5000, 0, 1}, {209, Main, 0, 5000, 1})

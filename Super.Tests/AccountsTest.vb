@@ -12,8 +12,7 @@ Public Class AccountsTest
     <OneTimeSetUp>
     Public Sub AddAccounts()
         Main = Value("SELECT F_Main_Currency(@0)", currentLoginBranchId)
-        Foreign = Value("INSERT INTO Tb_Currencies (currency_name, Currency_Method, Purchase_Price, Sale_Price) VALUES ('AccountsTest', 0, 2, 2) RETURNING ID")
-        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID, Currecny_Order) VALUES (@0, @1, 99)", currentLoginBranchId, Foreign)
+        Foreign = AddCurrency("AccountsTest", 2, 2)
         Expense = Account("AT expense") : Revenue = Account("AT revenue") : Profit = Account("AT profit") : Contra = Account("AT contra")
         Source = Account("AT source") : Target = Account("AT target") : Held = Account("AT held")
     End Sub

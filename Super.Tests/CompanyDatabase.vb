@@ -71,6 +71,15 @@ Public Class CompanyDatabase
                      "WHERE e.KindEntry = @0 AND e.MoveID = @1 HAVING count(*) > 1", Kind, Id)
     End Function
 
+    ' A currency of the test's own, bought and sold at the prices given in the main currency, offered
+    ' by the branch and on every account; its id.
+    Public Shared Function AddCurrency(ByVal Name As String, ByVal Purchase As Double, ByVal Sale As Double) As Integer
+        Dim Id As Integer = Value("INSERT INTO Tb_Currencies (currency_name, Currency_Method, Purchase_Price, Sale_Price) VALUES (@0, 0, @1, @2) RETURNING ID", Name, Purchase, Sale)
+        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID, Currecny_Order) VALUES (@0, @1, 99); " &
+                              "INSERT INTO Tb_AccountsChart_Currencies (Account_ID, Currency_ID) SELECT ID, @1 FROM Tb_AccountsChart WHERE Acc_Level = 4", currentLoginBranchId, Id)
+        Return Id
+    End Function
+
     ' An entry of the kind through the journal function, its lines (account, currency, debit, credit, price); its id.
     Public Shared Function Post(ByVal Kind As Integer, ByVal EntryDate As String, ByVal ParamArray Lines()() As Object) As Integer
         Dim Entry As Integer = Value("SELECT F_AccEntry_New(@0, NULL, @1, @2, @3, 'test')", Kind, EntryDate, currentLoginBranchId, currentLoginUserId)

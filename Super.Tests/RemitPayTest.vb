@@ -129,8 +129,7 @@ Public Class RemitPayTest
 
     <Test>
     Public Sub UndeliveredTotalShowsWhatIsStillToPayPerCurrencyAndAgent()
-        Dim Cur As Object = Value("INSERT INTO Tb_Currencies (currency_name, Purchase_Price, Sale_Price) VALUES ('UndelivTest', 1, 1) RETURNING ID")
-        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID) VALUES (@0, @1)", currentLoginBranchId, Cur)
+        Dim Cur As Integer = AddCurrency("UndelivTest", 1, 1)
         Dim Agent As Object = Value("INSERT INTO Tb_Agents (Agent_Name, Account_ID) VALUES ('Aleppo Office', 221) RETURNING ID")
         Send(100, 0, Cur, Agent)
         Dim No As Long = Send(250, 10, Cur, 0)

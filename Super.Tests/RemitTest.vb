@@ -13,11 +13,9 @@ Public Class RemitTest
     Private Reason As Integer
 
     <OneTimeSetUp>
-    Public Sub AddCurrency()
+    Public Sub AddCurrencyAndReason()
         Main = Value("SELECT F_Main_Currency(@0)", currentLoginBranchId)
-        Usd = Value("INSERT INTO Tb_Currencies (currency_name, Currency_Method, Purchase_Price, Sale_Price) VALUES ('RemitTest', 0, 1300, 1320) RETURNING ID")
-        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID) VALUES (@0, @1); " &
-                              "INSERT INTO Tb_AccountsChart_Currencies (Account_ID, Currency_ID) SELECT ID, @1 FROM Tb_AccountsChart WHERE Acc_Level = 4", currentLoginBranchId, Usd)
+        Usd = AddCurrency("RemitTest", 1300, 1320)
         Perm = New ClsPermission(currentLoginUserId, 6505, currentLoginBranchId)
         Reason = Value("INSERT INTO Tb_ExcReasons (Reason_Desc) VALUES ('Family') RETURNING ID")
     End Sub
