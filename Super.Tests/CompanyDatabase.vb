@@ -20,22 +20,38 @@ Public Class CompanyDatabase
     End Sub
 
     ''' <summary>
-    ''' Runs Act, closing each message box it shows; returns the texts they held.
+    ''' Runs Act, closing each message box it shows; returns their texts, each followed by "|".
     ''' </summary>
     Public Shared Function Said(ByVal Act As Action) As String
+        Return Said(Of Form)(Act, Nothing)
+    End Function
+
+    ''' <summary>
+    ''' Runs Act as Said does; each T it shows is handed to Answer (from the message loop, so that the
+    ''' message boxes Answer brings up are closed too) and then closed if still shown.
+    ''' </summary>
+    Public Shared Function Said(Of T As Form)(ByVal Act As Action, ByVal Answer As Action(Of T)) As String
         Dim Texts As String = ""
-        Dim Tmr As New Timer With {.Interval = 100}
+        Dim Answered As New List(Of T)
+        Dim Tmr As New Timer With {.Interval = 50}
         AddHandler Tmr.Tick, Sub()
                                  For Each Box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToList
-                                     For Each Field As FieldInfo In Box.GetType.GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String))
-                                         Texts &= Field.GetValue(Box) & "|"
-                                     Next
+                                     ' Mono's message box keeps its text in this field.
+                                     Texts &= Box.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Box) & "|"
                                      Box.Close()
+                                 Next
+                                 If Answer Is Nothing Then Return
+                                 For Each Frm As T In Application.OpenForms.OfType(Of T).Where(Function(f) f.Visible AndAlso Not Answered.Contains(f)).ToList
+                                     Answered.Add(Frm)
+                                     Frm.BeginInvoke(Sub()
+                                                         Answer(Frm)
+                                                         If Frm.Visible Then Frm.Close()
+                                                     End Sub)
                                  Next
                              End Sub
         Tmr.Start()
         Act()
-        Tmr.Stop()
+        Tmr.Dispose()
         Return Texts
     End Function
 
@@ -49,6 +65,21 @@ Public Class CompanyDatabase
         Return ClsDb.ExecuteQueryResultTable(Sql, Values).Rows(0)(0)
     End Function
 
+    ' What the entry of the document (its kind and id) leaves unbalanced in the main currency; it has two lines or more.
+    Public Shared Function Unbalanced(ByVal Kind As Integer, ByVal Id As Integer) As Decimal
+        Return Value("SELECT COALESCE(sum(d.ExchangeValue), 0) FROM Tb_AccEntry e JOIN Tb_AccEntry_Det d ON d.Entry_ID = e.ID " &
+                     "WHERE e.KindEntry = @0 AND e.MoveID = @1 HAVING count(*) > 1", Kind, Id)
+    End Function
+
+    ' A currency of the test's own, bought and sold at the prices given in the main currency, offered
+    ' by the branch and on every account; its id.
+    Public Shared Function AddCurrency(ByVal Name As String, ByVal Purchase As Double, ByVal Sale As Double) As Integer
+        Dim Id As Integer = Value("INSERT INTO Tb_Currencies (currency_name, Currency_Method, Purchase_Price, Sale_Price) VALUES (@0, 0, @1, @2) RETURNING ID", Name, Purchase, Sale)
+        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Branch_Currencies (Branch_ID, Currecny_ID, Currecny_Order) VALUES (@0, @1, 99); " &
+                              "INSERT INTO Tb_AccountsChart_Currencies (Account_ID, Currency_ID) SELECT ID, @1 FROM Tb_AccountsChart WHERE Acc_Level = 4", currentLoginBranchId, Id)
+        Return Id
+    End Function
+
     ' An entry of the kind through the journal function, its lines (account, currency, debit, credit, price); its id.
     Public Shared Function Post(ByVal Kind As Integer, ByVal EntryDate As String, ByVal ParamArray Lines()() As Object) As Integer
         Dim Entry As Integer = Value("SELECT F_AccEntry_New(@0, NULL, @1, @2, @3, 'test')", Kind, EntryDate, currentLoginBranchId, currentLoginUserId)
@@ -57,6 +88,18 @@ Public Class CompanyDatabase
                                   {CObj(Entry)}.Concat(Line).ToArray)
         Next
         Return Entry
+    End Function
+
+    ' A remittance received in cash in the main currency and sent in Currency to the account of the
+    ' remittances our branches pay, through the office Agent (0 none), by the procedure the receipt
+    ' screen saves with; its general number.
+    Public Shared Function Send(ByVal Amount As Double, ByVal Commission As Double, ByVal Currency As Object, ByVal Agent As Object) As Long
+        Dim Main As Object = Value("SELECT F_Main_Currency(@0)", currentLoginBranchId)
+        Dim Id As Object = Value("CALL P_Tb_Rem_Storage_Ins(r_kind => 71, r_date => LOCALTIMESTAMP::timestamp, r_currency_id => @0, r_amount => @1, r_commission_v => @2, " &
+                                 "sender_name => 'Adel Nasser', beneficiary_name => 'Hadi Salem', beneficiary_phones => '0933', account_id_in => 201, currency_id_in => @3, " &
+                                 "amount_in => @1, net_amount_in => @1, account_id_out => 221, agent_id => @4, currency_id_out => @0, amount_out => @5, net_amount_out => @5, " &
+                                 "userid => @6, branchid => @7)", Currency, Amount, Commission, Main, Agent, Amount - Commission, currentLoginUserId, currentLoginBranchId)
+        Return Value("SELECT R_UID FROM Tb_Rem_Storage WHERE ID = @0", Id)
     End Function
 
     ' A number as the screens show it.
