@@ -85,6 +85,16 @@ Public Class RemitTest
     End Sub
 
     <Test>
+    Public Sub TheSendingAccountsAgentsAreListedFromTheStart()
+        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Agents (Agent_Name, Account_ID) SELECT 'Homs Office', ID FROM Tb_AccountsChart WHERE Acc_No = '230501'")
+        Using Frm As New FrmReceiptRemit(0, Perm)
+            Frm.Show()
+            Dim Account As Object = CType(C(Frm, "CmbSenAccount"), ComboBox).SelectedValue
+            Assert.AreEqual(Value("SELECT count(*) + 1 FROM Tb_Agents WHERE Account_ID = @0", Account), CType(C(Frm, "CmbSenAgentBranch"), ComboBox).Items.Count)
+        End Using
+    End Sub
+
+    <Test>
     Public Sub BankRemittanceKeepsItsBankDataAndCancelsItsEntry()
         Using Frm As New FrmRemitBank(0, New ClsPermission(currentLoginUserId, 6510, currentLoginBranchId))
             Frm.Show()
