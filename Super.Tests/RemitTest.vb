@@ -95,6 +95,15 @@ Public Class RemitTest
     End Sub
 
     <Test>
+    Public Sub TheCountShowsBesideTheNumber()
+        Using Frm As New FrmReceiptRemit(0, Perm)
+            Frm.Show()
+            Application.DoEvents()
+            Assert.Less(C(Frm, "TxtRecordNum").Right, C(Frm, "LblRecordCount").Left)
+        End Using
+    End Sub
+
+    <Test>
     Public Sub BankRemittanceKeepsItsBankDataAndCancelsItsEntry()
         Using Frm As New FrmRemitBank(0, New ClsPermission(currentLoginUserId, 6510, currentLoginBranchId))
             Frm.Show()
