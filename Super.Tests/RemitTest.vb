@@ -130,6 +130,17 @@ Public Class RemitTest
     End Sub
 
     <Test>
+    Public Sub ABankFoundByItsNameBringsItsAddress()
+        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Banks (Bank_Name, Bank_Address, Code_No) VALUES ('Found Bank', 'Harbour Street', 'FNDBXX')")
+        Using Frm As New FrmRemitBank(0, New ClsPermission(currentLoginUserId, 6510, currentLoginBranchId))
+            Frm.Show()
+            C(Frm, "CmbBank").Text = "Found Bank"
+            Run(Frm, "CmbBank_KeyDown", C(Frm, "CmbBank"), New KeyEventArgs(Keys.Enter))
+            Assert.AreEqual("Harbour Street FNDBXX", C(Frm, "TxtBankAddress").Text & " " & C(Frm, "TxtBankCode").Text)
+        End Using
+    End Sub
+
+    <Test>
     Public Sub ProfitIsWhatTheReceiptBringsLessWhatTheSendingCosts()
         ' 1000 sold at 1320 with 1 % taken, 980 bought back at 1300 with 10 paid to the agent.
         Using Frm As New FrmRemitProfitCalc(Usd, "RemitTest", 1000, 20, Main, "Main", 1320000, 1320, 13200, 1,

@@ -95,9 +95,9 @@ Public Module ClsDb
             Row("value") = FirstItemText
             Dt.Rows.InsertAt(Row, 0)
         End If
-        Cmb.DataSource = Dt
         Cmb.DisplayMember = "value"
         Cmb.ValueMember = "id"
+        Cmb.DataSource = Dt
     End Sub
 
     ''' <summary>
@@ -117,9 +117,9 @@ Public Module ClsDb
     ''' </summary>
     Public Sub FillAccount(ByVal Cmb As ComboBox, ByVal Table As String, ByVal DisplayMember As String, ByVal Where As String, Optional ByVal Values() As Object = Nothing)
         Dim Dt As DataTable = SearchTable(Cmb.Text, Table, DisplayMember, "ID", Where, Values)
-        Cmb.DataSource = Dt
         Cmb.DisplayMember = "value"
         Cmb.ValueMember = "id"
+        Cmb.DataSource = Dt
         If Dt.Rows.Count > 1 Then Cmb.DroppedDown = True
     End Sub
 
@@ -256,9 +256,9 @@ Public Module ClsDb
         Dim Cmd As New SqlCommand(SelectText(Table, ValueMember & " AS id, " & DisplayMember & " AS value", "UPPER(" & DisplayMember & ") = UPPER(@Text)", ""), Connect)
         Cmd.Parameters.AddWithValue("@Text", Text.Trim)
         Dim Dt As DataTable = FillTable(Cmd)
-        Cmb.DataSource = Dt
         Cmb.DisplayMember = "value"
         Cmb.ValueMember = "id"
+        Cmb.DataSource = Dt
         If Dt.Rows.Count = 0 Then Cmb.Text = Text
     End Sub
 

@@ -201,8 +201,7 @@ Friend Class ClsRemit
                         "ID IN (SELECT Account_ID FROM Tb_Agents) OR ID IN (SELECT ID FROM F_LoadAccountsDefault(@3, 0, @1, @2))", "",
                         {Val(CmbSenCurrency.SelectedValue), currentLoginBranchId, currentLoginUserId, IIf(Kind = 74, "3, 4, 24", "24")})
         CmbSenCommCurrency.SelectedValue = CmbSenCurrency.SelectedValue
-        ' Its agents and price: the account's own handler, raised while the list is bound, fails before ValueMember is set.
-        CmbSenAccount_SelectedIndexChanged(CmbSenAccount, Nothing)
+        SetPrice(CmbRemitCurrency, CmbSenCurrency, CmbSenAccount, TxtSenPrice, CmbSenPriceMethod, KindPrice.Purchase)
         SetPrice(CmbSenCommCurrency, CmbSenCurrency, Nothing, TxtSenCommPrice, CmbSenCommPriceMethod, KindPrice.Breakeven)
     End Sub
 
