@@ -104,6 +104,22 @@ Public Class RemitTest
     End Sub
 
     <Test>
+    Public Sub TheNetIsWrittenInTheCurrencyOfTheRemittanceRead()
+        Using Frm As New FrmReceiptRemit(0, Perm)
+            Frm.Show()
+            Fill(Frm, "Ali Hasan", "Omar Khalid", "1000")
+            CType(C(Frm, "CmbRemitCurrency"), ComboBox).SelectedValue = Main
+            CType(C(Frm, "CmbSenCurrency"), ComboBox).SelectedValue = Main
+            Said(Sub() Click(Frm, "BtnSave"))
+            Click(Frm, "BtnNew")
+            CType(C(Frm, "CmbRemitCurrency"), ComboBox).SelectedValue = Usd
+            CType(C(Frm, "CmbSenCurrency"), ComboBox).SelectedValue = Usd
+            Browse(Frm)
+            Assert.AreEqual(ClsNumber.getWords(1000, C(Frm, "CmbSenCurrency").Text), C(Frm, "LblSenNetWrite").Text)
+        End Using
+    End Sub
+
+    <Test>
     Public Sub BankRemittanceKeepsItsBankDataAndCancelsItsEntry()
         Using Frm As New FrmRemitBank(0, New ClsPermission(currentLoginUserId, 6510, currentLoginBranchId))
             Frm.Show()

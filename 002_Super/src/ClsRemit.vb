@@ -122,6 +122,9 @@ Friend Class ClsRemit
         TxtSenCommResult.Text = Format(SenComm, getFormatNumber(False))
         LblRecNet.Text = Format(RecAmount + CommSign(CmbRecComm.SelectedValue) * RecComm, getFormatNumber(False))
         LblSenNet.Text = Format(SenAmount - CommSign(CmbSenComm.SelectedValue) * SenComm, getFormatNumber(False))
+        ' In words, in the sides' currencies also when only they have changed.
+        NetInWords(LblRecNet)
+        NetInWords(LblSenNet)
         Calculating = False
     End Sub
 
@@ -241,7 +244,7 @@ Friend Class ClsRemit
         End If
     End Sub
 
-    Private Sub LblNet_TextChanged(sender As Object, e As EventArgs) Handles LblRecNet.TextChanged, LblSenNet.TextChanged
+    Private Sub NetInWords(ByVal sender As Label)
         Dim Words As String = ClsNumber.getWords(getNumber(sender.Text), IIf(sender Is LblRecNet, CmbRecCurrency.Text, CmbSenCurrency.Text))
         Dim Write As Label = IIf(sender Is LblRecNet, LblRecNetWrite, LblSenNetWrite)
         If Write IsNot Nothing Then Write.Text = Words Else Tip.SetToolTip(sender, Words)
