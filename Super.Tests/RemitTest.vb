@@ -83,6 +83,41 @@ Public Class RemitTest
     End Sub
 
     <Test>
+    Public Sub TheSendingAccountsAgentsAreListedFromTheStart()
+        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Agents (Agent_Name, Account_ID) SELECT 'Homs Office', ID FROM Tb_AccountsChart WHERE Acc_No = '230501'")
+        Using Frm As New FrmReceiptRemit(0, Perm)
+            Frm.Show()
+            Dim Account As Object = CType(C(Frm, "CmbSenAccount"), ComboBox).SelectedValue
+            Assert.AreEqual(Value("SELECT count(*) + 1 FROM Tb_Agents WHERE Account_ID = @0", Account), CType(C(Frm, "CmbSenAgentBranch"), ComboBox).Items.Count)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub TheCountShowsBesideTheNumber()
+        Using Frm As New FrmReceiptRemit(0, Perm)
+            Frm.Show()
+            Application.DoEvents()
+            Assert.Less(C(Frm, "TxtRecordNum").Right, C(Frm, "LblRecordCount").Left)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub TheNetIsWrittenInTheCurrencyOfTheRemittanceRead()
+        Using Frm As New FrmReceiptRemit(0, Perm)
+            Frm.Show()
+            Fill(Frm, "Ali Hasan", "Omar Khalid", "1000")
+            CType(C(Frm, "CmbRemitCurrency"), ComboBox).SelectedValue = Main
+            CType(C(Frm, "CmbSenCurrency"), ComboBox).SelectedValue = Main
+            Said(Sub() Click(Frm, "BtnSave"))
+            Click(Frm, "BtnNew")
+            CType(C(Frm, "CmbRemitCurrency"), ComboBox).SelectedValue = Usd
+            CType(C(Frm, "CmbSenCurrency"), ComboBox).SelectedValue = Usd
+            Browse(Frm)
+            Assert.AreEqual(ClsNumber.getWords(1000, C(Frm, "CmbSenCurrency").Text), C(Frm, "LblSenNetWrite").Text)
+        End Using
+    End Sub
+
+    <Test>
     Public Sub BankRemittanceKeepsItsBankDataAndCancelsItsEntry()
         Using Frm As New FrmRemitBank(0, New ClsPermission(currentLoginUserId, 6510, currentLoginBranchId))
             Frm.Show()
@@ -105,6 +140,17 @@ Public Class RemitTest
             Assert.IsTrue(Value("SELECT Cancel_Status FROM Tb_AccEntry WHERE KindEntry = 74 AND MoveID = @0", Id))
             Assert.AreEqual(0, Value(NotPosted))
             Assert.IsFalse(C(Frm, "BtnSave").Enabled)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub ABankFoundByItsNameBringsItsAddress()
+        ClsDb.ExecuteNonQuery("INSERT INTO Tb_Banks (Bank_Name, Bank_Address, Code_No) VALUES ('Found Bank', 'Harbour Street', 'FNDBXX')")
+        Using Frm As New FrmRemitBank(0, New ClsPermission(currentLoginUserId, 6510, currentLoginBranchId))
+            Frm.Show()
+            C(Frm, "CmbBank").Text = "Found Bank"
+            Run(Frm, "CmbBank_KeyDown", C(Frm, "CmbBank"), New KeyEventArgs(Keys.Enter))
+            Assert.AreEqual("Harbour Street FNDBXX", C(Frm, "TxtBankAddress").Text & " " & C(Frm, "TxtBankCode").Text)
         End Using
     End Sub
 
