@@ -61,7 +61,9 @@ Public Class FrmCardSearch
         If DgvData.SelectedRows.Count > 0 Then DialogResult = DialogResult.OK
     End Sub
 
-    Private Sub DgvData_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles DgvData.KeyDown
+    ' Taken on the form (KeyPreview): Mono's grid moves to the next row on Enter whatever its own
+    ' KeyDown handler says, and the card below would be taken.
+    Private Sub DgvData_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles MyBase.KeyDown
         If DgvData.SelectedRows.Count > 0 Then
             If e.KeyCode = Keys.Enter Then : e.Handled = True : DialogResult = DialogResult.OK : End If
         End If
