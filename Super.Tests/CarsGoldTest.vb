@@ -60,6 +60,11 @@ Public Class CarsGoldTest
             Assert.AreEqual("Colour", Grid.Columns("Column1").HeaderText)
             Assert.AreEqual({"White", "Black"}, Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Column1").Value).ToArray)
             Assert.AreEqual(20000, CDec(Grid("ColPurchasePrice", 0).Value))
+            ' Enter, as the grid receives it, takes the highlighted card.
+            Dim Enter As Message = Message.Create(Grid.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero)
+            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Grid, {Enter})
+            Assert.AreEqual(DialogResult.OK, Frm.DialogResult)
+            Assert.AreEqual(Card1, Grid.SelectedRows(0).Cells("ColCardId").Value)
         End Using
         ' The only card of the sold car is out of stock.
         Using Frm As New FrmCardSearch
