@@ -96,6 +96,22 @@ Partial Public Class StoresTest
         Assert.AreEqual(Before, Value("SELECT count(*) FROM Tb_Material_Invoice"))
     End Sub
 
+    ' A count typed over the line's count of 1 is taken whole, shown with its thousands separator.
+    <Test>
+    Public Sub TypedCountOfThousandsIsTaken()
+        AddMaterial("T1", "Typed nails", AddGroup("T"), 2)
+        Using Frm As Form = Invoice(101)
+            FirstLine(Frm)
+            TypeIn(Frm, "ColMaterial", "Typed nails")
+            Dim Dgv As DataGridView = C(Frm, "DgvDetails")
+            Dgv.CurrentCell = Dgv.Rows(0).Cells("ColCount")
+            Dgv.BeginEdit(True)
+            Dgv.EditingControl.Text = "1000"
+            Dgv.CurrentCell = Dgv.Rows(0).Cells("ColPrice")
+            Assert.AreEqual(2000, N(C(Frm, "TxtNet").Text))
+        End Using
+    End Sub
+
     <Test>
     Public Sub AdjustmentSavesTheCountedDifferenceAndRefusesNone()
         Dim Material As Integer = AddMaterial("A1", "Counted salt", AddGroup("A"), 2)

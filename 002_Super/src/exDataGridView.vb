@@ -48,8 +48,20 @@ Public Class exDataGridView
     ' as .NET does.
     Protected Overrides Sub OnColumnAdded(ByVal e As DataGridViewColumnEventArgs)
         If TypeOf e.Column Is DataGridViewComboBoxColumn AndAlso Not TypeOf e.Column.CellTemplate Is ComboBoxCell Then e.Column.CellTemplate = New ComboBoxCell
+        If TypeOf e.Column Is DataGridViewTextBoxColumn AndAlso Not TypeOf e.Column.CellTemplate Is TextBoxCell Then e.Column.CellTemplate = New TextBoxCell
         MyBase.OnColumnAdded(e)
     End Sub
+
+    ' Mono parses the text typed into a cell of no value type as the type of the value it held, so a
+    ' count of 1 refuses "1,000" or "2.5" and stays 1; .NET keeps the text, as here.
+    Private Class TextBoxCell
+        Inherits DataGridViewTextBoxCell
+
+        Public Overrides Function ParseFormattedValue(ByVal formattedValue As Object, ByVal cellStyle As DataGridViewCellStyle, ByVal formattedValueTypeConverter As TypeConverter, ByVal valueTypeConverter As TypeConverter) As Object
+            If ValueType Is GetType(Object) Then Return formattedValue
+            Return MyBase.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter)
+        End Function
+    End Class
 
     Private Class ComboBoxCell
         Inherits DataGridViewComboBoxCell
