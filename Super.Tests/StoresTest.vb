@@ -112,6 +112,24 @@ Partial Public Class StoresTest
         End Using
     End Sub
 
+    ' A sale on account of 12 with 5 paid in cash leaves the customer 7 more in debit.
+    <Test>
+    Public Sub SaleOnAccountShowsTheRemainingAfterThePayment()
+        AddMaterial("K1", "Owed tea", AddGroup("K"), 4)
+        Using Frm As Form = Invoice(102)
+            CType(C(Frm, "CmbMethod"), ComboBox).SelectedIndex = 3
+            C(Frm, "CmbAccount").Text = "1102"
+            KeyPress(C(Frm, "CmbAccount"), ChrW(13))
+            FirstLine(Frm)
+            TypeIn(Frm, "ColMaterial", "Owed tea")
+            TypeIn(Frm, "ColCount", 3)
+            C(Frm, "TxtPayment").Text = "5"
+            Dim Remaining As Double = Val(C(Frm, "TxtAccountBalance").Tag) - 7
+            Assert.AreEqual(Math.Abs(Remaining), N(C(Frm, "TxtRemaining").Text))
+            StringAssert.EndsWith("(" & getLanguage(IIf(Remaining <= 0, 54, 55)) & ")", C(Frm, "Label12").Text)
+        End Using
+    End Sub
+
     <Test>
     Public Sub AdjustmentSavesTheCountedDifferenceAndRefusesNone()
         Dim Material As Integer = AddMaterial("A1", "Counted salt", AddGroup("A"), 2)

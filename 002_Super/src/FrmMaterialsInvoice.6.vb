@@ -251,9 +251,10 @@ Partial Public Class FrmMaterialsInvoice
     End Sub
     Private Sub TxtPayment_TextChanged(sender As Object, e As EventArgs) Handles TxtPayment.TextChanged
         setFormatNumber(sender, False)
-        ' The remaining amount is the account balance plus the net, plus the payment when it goes
-        ' through another account than the invoice's; its side is shown as text 54 or 55.
-        TxtRemaining.Tag = Val(TxtAccountBalance.Tag) + (getNumber(TxtNet.Text) + IIf(CmbAccount.SelectedValue <> CmbCashAccount.SelectedValue, getNumber(TxtPayment.Text), 0))
+        ' The remaining amount is the account balance (credit minus debit) with the net less the
+        ' payment, when it goes through another account than the invoice's, on the side the code
+        ' posts it (debit for 102 and 106); its side is shown as text 54 or 55.
+        TxtRemaining.Tag = Val(TxtAccountBalance.Tag) + IIf(InvoiceCode = 102 Or InvoiceCode = 106, -1, 1) * (getNumber(TxtNet.Text) - IIf(CmbAccount.SelectedValue <> CmbCashAccount.SelectedValue, getNumber(TxtPayment.Text), 0))
         TxtRemaining.Text = Format(Math.Abs(Val(TxtRemaining.Tag)), getFormatNumber(False))
         If Val(TxtRemaining.Tag) <= 0 Then
             Label12.Text = Label12.Tag & " (" & getLanguage(54) & ")"
