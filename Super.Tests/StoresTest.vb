@@ -103,13 +103,21 @@ Partial Public Class StoresTest
         Using Frm As Form = Invoice(101)
             FirstLine(Frm)
             TypeIn(Frm, "ColMaterial", "Typed nails")
-            Dim Dgv As DataGridView = C(Frm, "DgvDetails")
-            Dgv.CurrentCell = Dgv.Rows(0).Cells("ColCount")
-            Dgv.BeginEdit(True)
-            Dgv.EditingControl.Text = "1000"
-            Dgv.CurrentCell = Dgv.Rows(0).Cells("ColPrice")
+            Typed(C(Frm, "DgvDetails"), "ColCount", "1000", "ColPrice")
             Assert.AreEqual(2000, N(C(Frm, "TxtNet").Text))
         End Using
+    End Sub
+
+    <Test>
+    Public Sub BalanceRangeSavesATypedMaximumOfThousands()
+        Dim Group As Integer = AddGroup("B")
+        Dim Material As Integer = AddMaterial("B1", "Ranged flour", Group, 0)
+        Using Range As New FrmMaterialsBalanceRange(Group)
+            Range.Show()
+            Typed(C(Range, "DgvDetails"), "ColMax", "1000", "ColMin")
+            Said(Sub() Click(Range, "BtnSave"))
+        End Using
+        Assert.AreEqual(1000, Value("SELECT MaterialMax FROM Tb_Material WHERE Id = @0", Material))
     End Sub
 
     ' A sale on account of 12 with 5 paid in cash leaves the customer 7 more in debit.
@@ -259,6 +267,14 @@ Partial Public Class StoresTest
         Dim Dgv As DataGridView = C(Frm, "DgvDetails")
         Dgv.Rows.Add()
         Dgv.Rows(0).Cells("ColStore").Value = CType(Dgv.Columns("ColStore"), DataGridViewComboBoxColumn).DataSource.Rows(0)("Id")
+    End Sub
+
+    ' Types the text into the cell of the first line through its editing box, then moves on to Next.
+    Private Sub Typed(ByVal Dgv As DataGridView, ByVal Column As String, ByVal Text As String, ByVal [Next] As String)
+        Dgv.CurrentCell = Dgv.Rows(0).Cells(Column)
+        Dgv.BeginEdit(True)
+        Dgv.EditingControl.Text = Text
+        Dgv.CurrentCell = Dgv.Rows(0).Cells([Next])
     End Sub
 
     ' Puts the text into the cell of the first line and ends the edit as the grid does when the

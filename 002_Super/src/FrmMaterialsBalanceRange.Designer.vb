@@ -25,7 +25,7 @@ Partial Class FrmMaterialsBalanceRange
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmMaterialsBalanceRange))
         Me.BtnSave = New System.Windows.Forms.Button()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
-        Me.DgvDetails = New System.Windows.Forms.DataGridView()
+        Me.DgvDetails = New Super.exDataGridView()
         Me.ColId = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.ColMaterial = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.ColUnit1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -120,7 +120,7 @@ Partial Class FrmMaterialsBalanceRange
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents DgvDetails As System.Windows.Forms.DataGridView
+    Friend WithEvents DgvDetails As Super.exDataGridView
     Friend WithEvents BtnSave As System.Windows.Forms.Button
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents ColId As System.Windows.Forms.DataGridViewTextBoxColumn
