@@ -96,6 +96,48 @@ Partial Public Class StoresTest
         Assert.AreEqual(Before, Value("SELECT count(*) FROM Tb_Material_Invoice"))
     End Sub
 
+    ' A count typed over the line's count of 1 is taken whole, shown with its thousands separator.
+    <Test>
+    Public Sub TypedCountOfThousandsIsTaken()
+        AddMaterial("T1", "Typed nails", AddGroup("T"), 2)
+        Using Frm As Form = Invoice(101)
+            FirstLine(Frm)
+            TypeIn(Frm, "ColMaterial", "Typed nails")
+            Typed(C(Frm, "DgvDetails"), "ColCount", "1000", "ColPrice")
+            Assert.AreEqual(2000, N(C(Frm, "TxtNet").Text))
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub BalanceRangeSavesATypedMaximumOfThousands()
+        Dim Group As Integer = AddGroup("B")
+        Dim Material As Integer = AddMaterial("B1", "Ranged flour", Group, 0)
+        Using Range As New FrmMaterialsBalanceRange(Group)
+            Range.Show()
+            Typed(C(Range, "DgvDetails"), "ColMax", "1000", "ColMin")
+            Said(Sub() Click(Range, "BtnSave"))
+        End Using
+        Assert.AreEqual(1000, Value("SELECT MaterialMax FROM Tb_Material WHERE Id = @0", Material))
+    End Sub
+
+    ' A sale on account of 12 with 5 paid in cash leaves the customer 7 more in debit.
+    <Test>
+    Public Sub SaleOnAccountShowsTheRemainingAfterThePayment()
+        AddMaterial("K1", "Owed tea", AddGroup("K"), 4)
+        Using Frm As Form = Invoice(102)
+            CType(C(Frm, "CmbMethod"), ComboBox).SelectedIndex = 3
+            C(Frm, "CmbAccount").Text = "1102"
+            KeyPress(C(Frm, "CmbAccount"), ChrW(13))
+            FirstLine(Frm)
+            TypeIn(Frm, "ColMaterial", "Owed tea")
+            TypeIn(Frm, "ColCount", 3)
+            C(Frm, "TxtPayment").Text = "5"
+            Dim Remaining As Double = Val(C(Frm, "TxtAccountBalance").Tag) - 7
+            Assert.AreEqual(Math.Abs(Remaining), N(C(Frm, "TxtRemaining").Text))
+            StringAssert.EndsWith("(" & getLanguage(IIf(Remaining <= 0, 54, 55)) & ")", C(Frm, "Label12").Text)
+        End Using
+    End Sub
+
     <Test>
     Public Sub AdjustmentSavesTheCountedDifferenceAndRefusesNone()
         Dim Material As Integer = AddMaterial("A1", "Counted salt", AddGroup("A"), 2)
@@ -225,6 +267,14 @@ Partial Public Class StoresTest
         Dim Dgv As DataGridView = C(Frm, "DgvDetails")
         Dgv.Rows.Add()
         Dgv.Rows(0).Cells("ColStore").Value = CType(Dgv.Columns("ColStore"), DataGridViewComboBoxColumn).DataSource.Rows(0)("Id")
+    End Sub
+
+    ' Types the text into the cell of the first line through its editing box, then moves on to Next.
+    Private Sub Typed(ByVal Dgv As DataGridView, ByVal Column As String, ByVal Text As String, ByVal [Next] As String)
+        Dgv.CurrentCell = Dgv.Rows(0).Cells(Column)
+        Dgv.BeginEdit(True)
+        Dgv.EditingControl.Text = Text
+        Dgv.CurrentCell = Dgv.Rows(0).Cells([Next])
     End Sub
 
     ' Puts the text into the cell of the first line and ends the edit as the grid does when the
