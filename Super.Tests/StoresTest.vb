@@ -96,15 +96,18 @@ Partial Public Class StoresTest
         Assert.AreEqual(Before, Value("SELECT count(*) FROM Tb_Material_Invoice"))
     End Sub
 
-    ' A count typed over the line's count of 1 is taken whole, shown with its thousands separator.
+    ' A line typed into the empty grid takes the branch's first store; a count typed over its count
+    ' of 1 is taken whole, shown with its thousands separator.
     <Test>
     Public Sub TypedCountOfThousandsIsTaken()
         AddMaterial("T1", "Typed nails", AddGroup("T"), 2)
         Using Frm As Form = Invoice(101)
-            FirstLine(Frm)
-            TypeIn(Frm, "ColMaterial", "Typed nails")
+            Application.DoEvents()
+            Typed(C(Frm, "DgvDetails"), "ColMaterial", "Typed nails", "ColCount")
+            Application.DoEvents()
             Typed(C(Frm, "DgvDetails"), "ColCount", "1000", "ColPrice")
             Assert.AreEqual(2000, N(C(Frm, "TxtNet").Text))
+            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
         End Using
     End Sub
 

@@ -31,6 +31,13 @@ Public Class exDataGridView
         MyBase.OnRowsAdded(e)
     End Sub
 
+    ' Mono raises RowsAdded for no new row, where the documents preset its store, type or gallery;
+    ' it raises UserAddedRow each time it adds one, and RowsAdded follows once Mono is done with it.
+    Protected Overrides Sub OnUserAddedRow(ByVal e As DataGridViewRowEventArgs)
+        MyBase.OnUserAddedRow(e)
+        If IsHandleCreated Then BeginInvoke(Sub() If NewRowIndex >= 0 Then OnRowsAdded(New DataGridViewRowsAddedEventArgs(NewRowIndex, 1)))
+    End Sub
+
     Private Sub Watch(ByVal Row As DataGridViewRow)
         RemoveHandler Row.Cells.CollectionChanged, AddressOf Cells_CollectionChanged
         AddHandler Row.Cells.CollectionChanged, AddressOf Cells_CollectionChanged
