@@ -59,6 +59,23 @@ Public Class AccountsReportsTest
         End Using
     End Sub
 
+    ' An account typed in the new row of the filter is searched (at the level chosen) and is the only one shown.
+    <Test>
+    Public Sub AFilterAccountTypedInTheNewRowIsTheOneShown()
+        Using Frm As FrmTrailBalance = TrialBalance(Sub(f)
+                                                        CType(C(f, "CmbLevelAccount"), ComboBox).SelectedIndex = 2
+                                                        Dim Filter As DataGridView = C(f, "DgvFilterAccount")
+                                                        Filter.CurrentCell = Filter(0, 0)
+                                                        Filter.BeginEdit(False)
+                                                        Filter.EditingControl.Text = "1101"
+                                                        Filter.EndEdit()
+                                                        Pump(Function() Val(Filter(0, 0).Tag) > 0)
+                                                    End Sub)
+            Dim Accounts As DataTable = Grid(Frm).DataSource
+            Assert.AreEqual({65}, Accounts.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("Account_ID"))).ToArray)
+        End Using
+    End Sub
+
     <Test>
     Public Sub WithoutACurrencyTheTrialBalanceIsRefused()
         Using Frm As New FrmTrailBalance(New ClsPermission(currentLoginUserId, 1001, currentLoginBranchId))

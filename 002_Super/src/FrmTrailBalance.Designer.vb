@@ -59,7 +59,7 @@ Partial Class FrmTrailBalance
         Me.ImgLstButton = New System.Windows.Forms.ImageList(Me.components)
         Me.TxtAddress = New System.Windows.Forms.TextBox()
         Me.Label5 = New System.Windows.Forms.Label()
-        Me.DgvFilterAccount = New System.Windows.Forms.DataGridView()
+        Me.DgvFilterAccount = New Super.exDataGridView()
         Me.ColFilterAccount = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.CmbLevelAccount = New System.Windows.Forms.ComboBox()
