@@ -99,6 +99,22 @@ Public Class AccountsTest
         End Using
     End Sub
 
+    ' The default accounts search the parents (level 3); the template's search after it is again of the accounts themselves.
+    <Test>
+    Public Sub TemplateSearchAfterADefaultAccountSearchFindsTheAccount()
+        Using Frm As New FrmAccountsDefault
+            Frm.Show()
+            Pick(Frm.DgvAccounts, Frm.DgvAccounts("ColAccount", 0), "1104")
+        End Using
+        Using Frm As New FrmAccountsClosingTemplate
+            Frm.Show()
+            Frm.DgvDetails.Rows.Clear()
+            Frm.DgvDetails.Rows.Add()
+            Pick(Frm.DgvDetails, Frm.DgvDetails("ColAccount", 0), "AT revenue")
+            Assert.AreEqual(Revenue, Val(Frm.DgvDetails("ColAccount", 0).Tag))
+        End Using
+    End Sub
+
     ' Only the lines of the source account in the entries of the chosen kinds and dates move, and
     ' their matching marks with them.
     <Test>

@@ -21,6 +21,13 @@ Public Class FrmAccountSearch
         Text = getLanguage(46)
     End Sub
 
+    Private Sub FrmAccountSearch_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The form is shared: a caller that sets no level, condition or currency searches as on a first use.
+        WhereSearch = ""
+        Level = 4
+        Currency = 0
+    End Sub
+
     Private Sub LstResult_DoubleClick(sender As Object, e As EventArgs) Handles LstResult.DoubleClick
         If Val(LstResult.SelectedValue) > 0 Then
             DialogResult = Windows.Forms.DialogResult.OK
