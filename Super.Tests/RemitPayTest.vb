@@ -87,6 +87,20 @@ Public Class RemitPayTest
     End Sub
 
     <Test>
+    Public Sub ACommissionTypedInReadsBackAsSaved()
+        Dim No As Long = Send(220, 0, Main, 0)
+        Using Frm As New FrmPaidRemit(0, New ClsPermission(currentLoginUserId, 6507, currentLoginBranchId))
+            Said(Of FrmSearchRemitToPaid)(AddressOf Frm.Show, Sub(Search) Choose(Search, No))
+            C(Frm, "CmbReceiver").Text = "Rami Salem"
+            CType(C(Frm, "CmbPayComm"), ComboBox).SelectedIndex = 1
+            C(Frm, "TxtPayCommValue").Text = "5"
+            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
+            Click(Frm, "BtnLast")
+            Assert.AreEqual("5 215", N(C(Frm, "TxtPayCommValue").Text) & " " & N(C(Frm, "TxtPayNet").Text))
+        End Using
+    End Sub
+
+    <Test>
     Public Sub DepositedIntoAnAccountFromItsSearchTab()
         Dim No As Long = Send(700, 0, Main, 0)
         Using Frm As New FrmDepositRemit(0, New ClsPermission(currentLoginUserId, 6508, currentLoginBranchId))

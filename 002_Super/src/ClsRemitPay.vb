@@ -495,7 +495,8 @@ Friend Class ClsRemitPay
             TxtPayCommValue.Text = Format(R("Commission_Of_Amount_out"), getFormatNumber(False))
         End If
         Reading = False
-        Calculate(Nothing)
+        ' The commission as stored: its percent follows it, not the other way round.
+        Calculate(TxtPayCommValue)
         EnabledState()
         If TabPaid IsNot Nothing Then TabPaid.SelectedTab = TabPagePaid
         DtpPayDate.Focus()
