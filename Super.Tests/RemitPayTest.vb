@@ -88,7 +88,13 @@ Public Class RemitPayTest
 
     <Test>
     Public Sub ACommissionTypedInReadsBackAsSaved()
-        Dim No As Long = Send(220, 0, Main, 0)
+        ' A receipt of 227 less 7 (3.08 %) and its payment of 5 on 220.
+        Dim No As Long = Send(227, 7, Main, 0)
+        Dim Id As Object = Value("UPDATE Tb_Rem_Storage SET R_Commission_P = 3.08 WHERE R_UID = @0 RETURNING ID", No)
+        Using Frm As New FrmReceiptRemit(Id, New ClsPermission(currentLoginUserId, 6505, currentLoginBranchId))
+            Frm.Show()
+            Assert.AreEqual(7, N(C(Frm, "TxtRemitCommValue").Text))
+        End Using
         Using Frm As New FrmPaidRemit(0, New ClsPermission(currentLoginUserId, 6507, currentLoginBranchId))
             Said(Of FrmSearchRemitToPaid)(AddressOf Frm.Show, Sub(Search) Choose(Search, No))
             C(Frm, "CmbReceiver").Text = "Rami Salem"

@@ -112,14 +112,14 @@ Friend Class ClsRemit
 
     ''' <summary>
     ''' Works out the amounts of both sides, the commissions from their percents (or the percents
-    ''' from the commission typed in Source) and the nets. The box being typed in is not rewritten.
+    ''' from the commission typed in Source, from all of them when Source is the screen) and the nets. The box being typed in is not rewritten.
     ''' </summary>
     Friend Sub Calculate(ByVal Source As Object)
         If Reading Then Exit Sub
         Calculating = True
         Dim Amount As Double = getNumber(TxtRemitAmount.Text)
         If TxtRemitCommValue IsNot Nothing Then
-            If Source Is TxtRemitCommValue Then
+            If Source Is TxtRemitCommValue Or Source Is Frm Then
                 TxtRemitCommPercent.Text = Format(IIf(Amount = 0, 0, getNumber(TxtRemitCommValue.Text) / Amount * 100), getFormatNumber(False))
             ElseIf getNumber(TxtRemitCommPercent.Text) <> 0 Then
                 TxtRemitCommValue.Text = Format(Amount * getNumber(TxtRemitCommPercent.Text) / 100, getFormatNumber(False))
@@ -145,7 +145,7 @@ Friend Class ClsRemit
     ' The commission of a side in the side's currency; its percent is of the side's amount.
     Private Function SideCommission(ByVal Source As Object, ByVal SideAmount As Double, ByVal Percent As TextBox, ByVal Value As TextBox,
                                     ByVal Price As TextBox, ByVal Method As ComboBox) As Double
-        If Source Is Value Then
+        If Source Is Value Or Source Is Frm Then
             Percent.Text = Format(IIf(SideAmount = 0, 0, Exchange(getNumber(Value.Text), Price, Method) / SideAmount * 100), getFormatNumber(False))
         ElseIf getNumber(Percent.Text) <> 0 Then
             Value.Text = Format(ExchangeBack(SideAmount * getNumber(Percent.Text) / 100, Price, Method), getFormatNumber(False))
@@ -369,10 +369,6 @@ Friend Class ClsRemit
             CmbRemitType.SelectedIndex = DR("R_Method")
             CmbRemitCurrency.SelectedValue = DR("R_Currency_ID")
             TxtRemitAmount.Text = Format(DR("R_Amount"), getFormatNumber(False))
-            If TxtRemitCommValue IsNot Nothing Then
-                TxtRemitCommPercent.Text = Format(DR("R_Commission_P"), getFormatNumber(False))
-                TxtRemitCommValue.Text = Format(DR("R_Commission_V"), getFormatNumber(False))
-            End If
             If CmbDeliveryType IsNot Nothing Then
                 CmbDeliveryType.SelectedIndex = DR("Delivery_option")
                 CmbService.SelectedIndex = DR("OptInMinute")
@@ -450,9 +446,14 @@ Friend Class ClsRemit
                 TxtCountryOrigin.Text = DR("Origin_Country").ToString
                 TxtInvoiceNo.Text = DR("Invoice_No").ToString
             End If
+            If TxtRemitCommValue IsNot Nothing Then
+                TxtRemitCommPercent.Text = Format(DR("R_Commission_P"), getFormatNumber(False))
+                TxtRemitCommValue.Text = Format(DR("R_Commission_V"), getFormatNumber(False))
+            End If
             DR.Close()
             Reading = False
-            Calculate(Nothing)
+            ' The commissions as stored (the remittance's read after the prices were set): their percents follow them.
+            Calculate(Frm)
         Else
             NotFound()
         End If
