@@ -123,7 +123,8 @@ Public Class RemitPayTest
         Assert.AreEqual(0, Owed(No))
         Dim Id As Object = Value("SELECT p.ID FROM Tb_Rem_Paid p JOIN Tb_Rem_Storage s ON s.ID = p.Rem_ID WHERE p.P_Kind = 77 AND s.R_UID = @0", No)
         Assert.AreEqual(0, Unbalanced(77, Id))
-        ' Non-posting finds every payment's entry.
+        ' Non-posting finds every payment's entry, and a payment by the general number of its remittance.
+        Assert.AreEqual(CStr(No), Value("SELECT R_UID FROM Viw_Documents_RemittancesPaid WHERE ID = @0", Id))
         Assert.AreEqual(0, Value("SELECT count(*) FROM Viw_Documents_RemittancesPaid d WHERE NOT EXISTS (SELECT 1 FROM Tb_AccEntry e " &
                                   "WHERE e.KindEntry = d.KindEntry AND e.MoveID = d.ID)"))
     End Sub

@@ -128,10 +128,11 @@ CREATE OR REPLACE VIEW dbo.Viw_Rem_Paid AS
     LEFT JOIN Tb_ExcReasons re ON re.ID = p.Reason_ID LEFT JOIN Tb_Currencies pc ON pc.ID = p.Paid_Currency_ID
     LEFT JOIN Tb_CommissionsDefined cd ON cd.ID = p.Comm_ID LEFT JOIN Tb_AccountsChart a ON a.ID = p.Paid_Account_ID
     LEFT JOIN Tb_Agents ag ON ag.ID = p.Agent_ID LEFT JOIN Tb_Checks_Info ch ON ch.Move_ID = p.ID LEFT JOIN Tb_Users u ON u.ID = p.User_ID;
--- The payments as documents (see Reports.sql); a redirect needs no confirmation.
+-- The payments as documents (see Reports.sql), with the general number of the remittance paid; a
+-- redirect needs no confirmation.
 CREATE OR REPLACE VIEW dbo.Viw_Documents_RemittancesPaid AS
   SELECT P_Kind AS KindEntry, ID, Paid_Date AS DateEntry, Paid_No AS No_move, Branch_ID, Confirm_Status OR P_Kind = 78 AS Confirm_Status, Notes,
-    NULL::text AS R_UID
+    (SELECT s.R_UID::text FROM Tb_Rem_Storage s WHERE s.ID = Rem_ID) AS R_UID
   FROM Tb_Rem_Paid;
 
 -- What is still to pay per currency, then per agent and currency, of the remittances of the branch
