@@ -87,6 +87,41 @@ Public Class RemitPayTest
     End Sub
 
     <Test>
+    Public Sub ACommissionTypedInReadsBackAsSaved()
+        ' A receipt of 227 less 7 (3.08 %) and its payment of 5 on 220.
+        Dim No As Long = Send(227, 7, Main, 0)
+        Dim Id As Object = Value("UPDATE Tb_Rem_Storage SET R_Commission_P = 3.08 WHERE R_UID = @0 RETURNING ID", No)
+        Using Frm As New FrmReceiptRemit(Id, New ClsPermission(currentLoginUserId, 6505, currentLoginBranchId))
+            Frm.Show()
+            Assert.AreEqual(7, N(C(Frm, "TxtRemitCommValue").Text))
+        End Using
+        Using Frm As New FrmPaidRemit(0, New ClsPermission(currentLoginUserId, 6507, currentLoginBranchId))
+            Said(Of FrmSearchRemitToPaid)(AddressOf Frm.Show, Sub(Search) Choose(Search, No))
+            C(Frm, "CmbReceiver").Text = "Rami Salem"
+            CType(C(Frm, "CmbPayComm"), ComboBox).SelectedIndex = 1
+            C(Frm, "TxtPayCommValue").Text = "5"
+            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
+            Click(Frm, "BtnLast")
+            Assert.AreEqual("5 215", N(C(Frm, "TxtPayCommValue").Text) & " " & N(C(Frm, "TxtPayNet").Text))
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub APaidRemittanceIsNotCancelledNorCutBelowItsPayments()
+        Dim No As Long = Send(300, 0, Main, 0)
+        Dim Id As Object = Value("SELECT ID FROM Tb_Rem_Storage WHERE R_UID = @0", No)
+        Value("CALL P_Tb_Rem_Paid_Ins(p_kind => 76, paid_date => LOCALTIMESTAMP::timestamp, rem_id => @0, receiver_name => 'Part Payee', paid_account_id => 201, " &
+              "paid_currency_id => @1, amount_owed => 200, amount_paid => 200, total_paid_amount => 200, userid => @2, branchid => @3)", Id, Main, currentLoginUserId, currentLoginBranchId)
+        Using Frm As New FrmReceiptRemit(Id, New ClsPermission(currentLoginUserId, 6505, currentLoginBranchId))
+            Frm.Show()
+            StringAssert.Contains(getLanguage(174), Said(Sub() Click(Frm, "BtnCancel")))
+            C(Frm, "TxtRemitAmount").Text = "150"
+            StringAssert.Contains(getLanguage(174), Said(Sub() Click(Frm, "BtnSave")))
+        End Using
+        Assert.AreEqual("false 100", Value("SELECT Cancel_Status || ' ' || DeserveAmount FROM Tb_Rem_Storage s JOIN Viw_Rem_ReadyToPay r ON r.ID = s.ID WHERE s.ID = @0", Id))
+    End Sub
+
+    <Test>
     Public Sub DepositedIntoAnAccountFromItsSearchTab()
         Dim No As Long = Send(700, 0, Main, 0)
         Using Frm As New FrmDepositRemit(0, New ClsPermission(currentLoginUserId, 6508, currentLoginBranchId))
@@ -103,7 +138,8 @@ Public Class RemitPayTest
         Assert.AreEqual(0, Owed(No))
         Dim Id As Object = Value("SELECT p.ID FROM Tb_Rem_Paid p JOIN Tb_Rem_Storage s ON s.ID = p.Rem_ID WHERE p.P_Kind = 77 AND s.R_UID = @0", No)
         Assert.AreEqual(0, Unbalanced(77, Id))
-        ' Non-posting finds every payment's entry.
+        ' Non-posting finds every payment's entry, and a payment by the general number of its remittance.
+        Assert.AreEqual(CStr(No), Value("SELECT R_UID FROM Viw_Documents_RemittancesPaid WHERE ID = @0", Id))
         Assert.AreEqual(0, Value("SELECT count(*) FROM Viw_Documents_RemittancesPaid d WHERE NOT EXISTS (SELECT 1 FROM Tb_AccEntry e " &
                                   "WHERE e.KindEntry = d.KindEntry AND e.MoveID = d.ID)"))
     End Sub
