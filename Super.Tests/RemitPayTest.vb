@@ -107,21 +107,6 @@ Public Class RemitPayTest
     End Sub
 
     <Test>
-    Public Sub APaidRemittanceIsNotCancelledNorCutBelowItsPayments()
-        Dim No As Long = Send(300, 0, Main, 0)
-        Dim Id As Object = Value("SELECT ID FROM Tb_Rem_Storage WHERE R_UID = @0", No)
-        Value("CALL P_Tb_Rem_Paid_Ins(p_kind => 76, paid_date => LOCALTIMESTAMP::timestamp, rem_id => @0, receiver_name => 'Part Payee', paid_account_id => 201, " &
-              "paid_currency_id => @1, amount_owed => 200, amount_paid => 200, total_paid_amount => 200, userid => @2, branchid => @3)", Id, Main, currentLoginUserId, currentLoginBranchId)
-        Using Frm As New FrmReceiptRemit(Id, New ClsPermission(currentLoginUserId, 6505, currentLoginBranchId))
-            Frm.Show()
-            StringAssert.Contains(getLanguage(174), Said(Sub() Click(Frm, "BtnCancel")))
-            C(Frm, "TxtRemitAmount").Text = "150"
-            StringAssert.Contains(getLanguage(174), Said(Sub() Click(Frm, "BtnSave")))
-        End Using
-        Assert.AreEqual("false 100", Value("SELECT Cancel_Status || ' ' || DeserveAmount FROM Tb_Rem_Storage s JOIN Viw_Rem_ReadyToPay r ON r.ID = s.ID WHERE s.ID = @0", Id))
-    End Sub
-
-    <Test>
     Public Sub DepositedIntoAnAccountFromItsSearchTab()
         Dim No As Long = Send(700, 0, Main, 0)
         Using Frm As New FrmDepositRemit(0, New ClsPermission(currentLoginUserId, 6508, currentLoginBranchId))

@@ -10,7 +10,7 @@
 -- Ids come from Seq_Move (a bank receipt may carry a cheque); R_UID is the general number, the
 -- branch id followed by six digits; R_No counts per branch and kind.
 -- Lock_Status, Confirm_Status and Cancel_Status are set by p_UpdateSpecificColumn; cancelling
--- cancels the entry. A remittance with payments is not cancelled, nor changed to owe less than they settled.
+-- cancels the entry.
 CREATE TABLE dbo.Tb_CardInfo (ID serial PRIMARY KEY, F_Name text NOT NULL, FatherName text, L_Name text NOT NULL DEFAULT '', Card_Address text,
   Card_Mob1 text);
 CREATE TABLE dbo.Tb_ExcReasons (ID serial PRIMARY KEY, Reason_Desc text NOT NULL, IS_Active boolean NOT NULL DEFAULT true,
@@ -142,9 +142,6 @@ BEGIN
     IBANCode = ibancode, Beneficiary_AccNo = beneficiary_accno, BankMethod = bankmethod, Value_Date = value_date, BankNote = banknote,
     GoodInfo = goodinfo, Shipping_No = shipping_no, Origin_Country = origin_country, Invoice_No = invoice_no
   WHERE r.ID = id;
-  IF (SELECT sum(p.Amount_Owed) FROM Tb_Rem_Paid p WHERE p.Rem_ID = id) > r_amount - COALESCE(r_commission_v, 0) THEN
-    RAISE EXCEPTION 'remittance % owes less than its payments', id;
-  END IF;
   CALL P_Tb_Rem_Storage_Post(id, check_no, check_date, maturity_date, bank_name, bank_branch_name, bank_address, beneficiary_name_check);
   returnsuccess := true;
 END$$;
@@ -192,9 +189,6 @@ CREATE OR REPLACE PROCEDURE dbo.P_Tb_Rem_Storage_Del(id int DEFAULT NULL, INOUT 
 $$;
 CREATE OR REPLACE FUNCTION dbo.F_Rem_Storage_Cancel() RETURNS trigger LANGUAGE plpgsql AS $$
 BEGIN
-  IF NEW.Cancel_Status AND EXISTS (SELECT 1 FROM Tb_Rem_Paid p WHERE p.Rem_ID = NEW.ID) THEN
-    RAISE EXCEPTION 'remittance % has payments', NEW.R_UID;
-  END IF;
   UPDATE Tb_AccEntry SET Cancel_Status = NEW.Cancel_Status WHERE KindEntry = NEW.R_Kind AND MoveID = NEW.ID;
   RETURN NEW;
 END$$;
