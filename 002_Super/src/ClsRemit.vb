@@ -112,7 +112,8 @@ Friend Class ClsRemit
 
     ''' <summary>
     ''' Works out the amounts of both sides, the commissions from their percents (or the percents
-    ''' from the commission typed in Source, from all of them when Source is the screen) and the nets. The box being typed in is not rewritten.
+    ''' from the commission typed in Source, from all of them when Source is the screen) and the
+    ''' nets. The box being typed in is not rewritten.
     ''' </summary>
     Friend Sub Calculate(ByVal Source As Object)
         If Reading Then Exit Sub
@@ -259,10 +260,10 @@ Friend Class ClsRemit
         End If
     End Sub
 
-    Private Sub NetInWords(ByVal sender As Label)
-        Dim Words As String = ClsNumber.getWords(getNumber(sender.Text), IIf(sender Is LblRecNet, CmbRecCurrency.Text, CmbSenCurrency.Text))
-        Dim Write As Label = IIf(sender Is LblRecNet, LblRecNetWrite, LblSenNetWrite)
-        If Write IsNot Nothing Then Write.Text = Words Else Tip.SetToolTip(sender, Words)
+    Private Sub NetInWords(ByVal Net As Label)
+        Dim Words As String = ClsNumber.getWords(getNumber(Net.Text), IIf(Net Is LblRecNet, CmbRecCurrency.Text, CmbSenCurrency.Text))
+        Dim Write As Label = IIf(Net Is LblRecNet, LblRecNetWrite, LblSenNetWrite)
+        If Write IsNot Nothing Then Write.Text = Words Else Tip.SetToolTip(Net, Words)
     End Sub
 
 #End Region
