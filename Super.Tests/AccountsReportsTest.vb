@@ -65,10 +65,7 @@ Public Class AccountsReportsTest
         Using Frm As FrmTrailBalance = TrialBalance(Sub(f)
                                                         CType(C(f, "CmbLevelAccount"), ComboBox).SelectedIndex = 2
                                                         Dim Filter As DataGridView = C(f, "DgvFilterAccount")
-                                                        Filter.CurrentCell = Filter(0, 0)
-                                                        Filter.BeginEdit(False)
-                                                        Filter.EditingControl.Text = "1101"
-                                                        Filter.EndEdit()
+                                                        Pick(Filter, Filter(0, 0), "1101")
                                                         Pump(Function() Val(Filter(0, 0).Tag) > 0)
                                                     End Sub)
             Dim Accounts As DataTable = Grid(Frm).DataSource

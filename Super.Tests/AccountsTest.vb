@@ -258,12 +258,4 @@ Public Class AccountsTest
         Cmb.Text = Text
         KeyPress(Cmb, ChrW(13))
     End Sub
-
-    ' A grid cell's text edited, as typing in it does.
-    Private Sub Pick(ByVal Grid As DataGridView, ByVal Cell As DataGridViewCell, ByVal Text As String)
-        Grid.CurrentCell = Cell
-        Grid.BeginEdit(False)
-        Grid.EditingControl.Text = Text
-        Grid.EndEdit()
-    End Sub
 End Class

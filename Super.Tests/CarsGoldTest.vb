@@ -135,10 +135,7 @@ Public Class CarsGoldTest
             Frm.Show()
             AddExpense(Frm, Type1, Card1, 30)
             Dim Grid As DataGridView = Frm.DgvDetails
-            Grid.CurrentCell = Grid("ColCostCenter", 0)
-            Grid.BeginEdit(False)
-            Grid.EditingControl.Text = "none such"
-            Grid.EndEdit()
+            Pick(Grid, Grid("ColCostCenter", 0), "none such")
             Assert.AreEqual("", Grid("ColCostCenter", 0).Value)
             Assert.AreEqual(0, Grid("ColCostCenter", 0).Tag)
         End Using

@@ -119,6 +119,14 @@ Public Class CompanyDatabase
         GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Ctl, {New KeyPressEventArgs(Key)})
     End Sub
 
+    ' A grid cell's text edited, as typing in it does.
+    Public Shared Sub Pick(ByVal Grid As DataGridView, ByVal Cell As DataGridViewCell, ByVal Text As String)
+        Grid.CurrentCell = Cell
+        Grid.BeginEdit(False)
+        Grid.EditingControl.Text = Text
+        Grid.EndEdit()
+    End Sub
+
     ' The last document, reached by typing its number and Enter.
     Public Shared Sub Browse(ByVal Frm As Form)
         C(Frm, "TxtRecordNum").Text = Mid(C(Frm, "LblRecordCount").Text, 2)
