@@ -108,7 +108,11 @@ Public Class SQLExpressCombo
             ' A running process named sqlservr, in any letter case, counts as a local SQL Server.
             ' If none is running, the registry is never read and installed but stopped instances
             ' are not listed.
-            If myProcess.ProcessName.ToLower = "sqlservr" Then Return True
+            ' A process that ends during the scan has no name left to read (Mono reads it live).
+            Try
+                If myProcess.ProcessName.ToLower = "sqlservr" Then Return True
+            Catch ex As InvalidOperationException
+            End Try
         Next
         Return False
     End Function
