@@ -127,8 +127,8 @@ Public Class YearEndTest
         Post(2, "2002-04-01", {201, 1, 300, 0, 1}, {205, 1, 0, 300, 1})
         Dim OldCapital As Object = Value(Capital)
         Dim Old As DataTable = ClsDb.ExecuteQueryResultTable(Balances)
-        Using Frm As New FrmCreateFileMoveNewDb
-            Frm.Show()
+        Said(AddressOf TestCompany.Forms.FrmMain.MnuAccountsRotateDb.PerformClick)
+        Using Frm As Form = TestCompany.Forms.FrmMain.MdiChildren.OfType(Of FrmCreateFileMoveNewDb).Single
             C(Frm, "txtBackupPath").Text = Folder
             C(Frm, "TxtFileName").Text = currentDatabase & "_moved"
             C(Frm, "TxtFilePath").Text = Folder

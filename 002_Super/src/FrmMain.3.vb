@@ -205,6 +205,16 @@ Partial Public Class FrmMain
         FrmCloseFile.Show()
     End Sub
 
+    Private Sub MnuAccountsRotateDb_Click(sender As Object, e As EventArgs) Handles MnuAccountsRotateDb.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 1006, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
+        FrmCreateFileMoveNewDb.MdiParent = Me
+        FrmCreateFileMoveNewDb.Show()
+    End Sub
+
     Private Sub MnuStoresMaterialsExceededBalance_Click(sender As Object, e As EventArgs) Handles MnuStoresMaterialsExceededBalance.Click
         Dim myper As New ClsPermission(currentLoginUserId, 7107, currentLoginBranchId)
         If Not myper.Read Then
