@@ -228,6 +228,26 @@ Public Class CarsGoldTest
         End Using
     End Sub
 
+    ' On account the account is found by typing part of it and Enter, and picked among the matches: a chain
+    ' sold at 600 with 200 paid leaves the account 400 more in debit, as the remaining shows and the entry posts.
+    <Test>
+    Public Sub GoldInvoiceOnAccountTakesTheAccountFoundByItsText()
+        Dim Balance As Func(Of Object) = Function() Value("SELECT F_Get_Balance_Account(ID, 1, @0, @1) FROM Tb_AccountsChart WHERE Acc_No = '210101'", currentLoginUserId, currentLoginBranchId)
+        Dim Before As Double = Balance()
+        Using Frm As New FrmGoldInvoice(0, 221, New ClsPermission(currentLoginUserId, 7403, currentLoginBranchId))
+            Frm.Show()
+            Frm.CmbMethod.SelectedIndex = 3
+            Frm.CmbAccount.Text = "10101"
+            KeyPress(Frm.CmbAccount, ChrW(13))
+            Frm.CmbAccount.SelectedIndex = Frm.CmbAccount.FindString("210101")
+            AddGold(Frm, 1, Chain, 10, 60)
+            Frm.TxtPayment.Text = "200"
+            Assert.AreEqual(Before - 400, Val(Frm.TxtRemaining.Tag))
+            StringAssert.Contains(getLanguage(170), Said(Frm.BtnSave))
+        End Using
+        Assert.AreEqual(Before - 400, Balance())
+    End Sub
+
     Private Function SaveExpense(ByVal Card As Integer, ByVal Amount As Double) As Integer
         Using Frm As New FrmCarsExpense(0, New ClsPermission(currentLoginUserId, 7206, currentLoginBranchId))
             Frm.Show()

@@ -210,4 +210,15 @@ Partial Public Class FrmGoldInvoice
         End If
     End Sub
 
+    ' On account, Enter looks up the account typed, as FrmCarsExpense does; Tag is 1 only while the matches are bound.
+    Private Sub CmbAccount_KeyPress(sender As Object, e As KeyPressEventArgs) Handles CmbAccount.KeyPress
+        If Asc(e.KeyChar) = 13 AndAlso CmbAccount.DropDownStyle = ComboBoxStyle.DropDown AndAlso CmbAccount.Text.Trim.Length > 0 Then
+            CmbAccount.Tag = 1
+            ClsDb.FillAccount(CmbAccount, "F_LoadAccountSearchBy(4, @0, @1, @2)", "Acc_Serial_No +' '+Acc_Name", "Acc_Kind=0 AND Branch_ID=@1",
+                              {Val(CmbCurrency.SelectedValue), currentLoginBranchId, currentLoginUserId})
+            CmbAccount.Tag = 0
+            CmbAccount_SelectedIndexChanged(CmbAccount, Nothing)
+        End If
+    End Sub
+
 End Class
