@@ -115,8 +115,11 @@ Public Class CompanyDatabase
         CType(C(Frm, Name), Button).PerformClick()
     End Sub
 
+    ' A key typed in the control: its character (WM_CHAR) through the control's window procedure, as
+    ' the keyboard sends it; then the events it posts are run.
     Public Shared Sub KeyPress(ByVal Ctl As Control, ByVal Key As Char)
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Ctl, {New KeyPressEventArgs(Key)})
+        GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Ctl, {Message.Create(Ctl.Handle, &H102, New IntPtr(AscW(Key)), IntPtr.Zero)})
+        Application.DoEvents()
     End Sub
 
     ' A grid cell's text edited, as typing in it does.

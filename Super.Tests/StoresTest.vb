@@ -111,6 +111,18 @@ Partial Public Class StoresTest
         End Using
     End Sub
 
+    ' The chart's search with a single match: Enter shows it and "..." selects its node.
+    <Test>
+    Public Sub ChartSearchWithOneMatchSelectsItsNode()
+        Dim Material As Integer = AddMaterial("S1", "Lone search", AddGroup("S"), 0)
+        Using Chart As Form = OpenChart()
+            C(Chart, "CmbSearch").Text = "Lone search"
+            KeyPress(C(Chart, "CmbSearch"), ChrW(13))
+            Click(Chart, "BtnSearch")
+            Assert.AreEqual(Material, CType(C(Chart, "TreMaterials"), TreeView).SelectedNode?.Tag)
+        End Using
+    End Sub
+
     <Test>
     Public Sub BalanceRangeSavesATypedMaximumOfThousands()
         Dim Group As Integer = AddGroup("B")

@@ -113,7 +113,9 @@ Public Module ClsDb
 
     ''' <summary>
     ''' Search in a combo box: the text typed in it is looked up and the matches replace its list
-    ''' (the first one selected); the list drops down when there is more than one.
+    ''' (the first one selected); the list drops down when there is more than one. Under Mono the
+    ''' Enter that ran the search goes on to the box's text, which drops the selection, so a single
+    ''' match is selected again once that key press is done, as .NET keeps it.
     ''' </summary>
     Public Sub FillAccount(ByVal Cmb As ComboBox, ByVal Table As String, ByVal DisplayMember As String, ByVal Where As String, Optional ByVal Values() As Object = Nothing)
         Dim Dt As DataTable = SearchTable(Cmb.Text, Table, DisplayMember, "ID", Where, Values)
@@ -121,6 +123,7 @@ Public Module ClsDb
         Cmb.ValueMember = "id"
         Cmb.DataSource = Dt
         If Dt.Rows.Count > 1 Then Cmb.DroppedDown = True
+        If Dt.Rows.Count = 1 Then Cmb.BeginInvoke(Sub() Cmb.SelectedIndex = 0)
     End Sub
 
     ''' <summary>
