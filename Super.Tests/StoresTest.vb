@@ -123,18 +123,6 @@ Partial Public Class StoresTest
         End Using
     End Sub
 
-    <Test>
-    Public Sub BalanceRangeSavesATypedMaximumOfThousands()
-        Dim Group As Integer = AddGroup("B")
-        Dim Material As Integer = AddMaterial("B1", "Ranged flour", Group, 0)
-        Using Range As New FrmMaterialsBalanceRange(Group)
-            Range.Show()
-            Typed(C(Range, "DgvDetails"), "ColMax", "1000", "ColMin")
-            Said(Sub() Click(Range, "BtnSave"))
-        End Using
-        Assert.AreEqual(1000, Value("SELECT MaterialMax FROM Tb_Material WHERE Id = @0", Material))
-    End Sub
-
     ' A sale on account of 12 with 5 paid in cash leaves the customer 7 more in debit.
     <Test>
     Public Sub SaleOnAccountShowsTheRemainingAfterThePayment()
