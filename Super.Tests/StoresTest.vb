@@ -111,16 +111,16 @@ Partial Public Class StoresTest
         End Using
     End Sub
 
+    ' The chart's search with a single match: Enter shows it and "..." selects its node.
     <Test>
-    Public Sub BalanceRangeSavesATypedMaximumOfThousands()
-        Dim Group As Integer = AddGroup("B")
-        Dim Material As Integer = AddMaterial("B1", "Ranged flour", Group, 0)
-        Using Range As New FrmMaterialsBalanceRange(Group)
-            Range.Show()
-            Typed(C(Range, "DgvDetails"), "ColMax", "1000", "ColMin")
-            Said(Sub() Click(Range, "BtnSave"))
+    Public Sub ChartSearchWithOneMatchSelectsItsNode()
+        Dim Material As Integer = AddMaterial("S1", "Lone search", AddGroup("S"), 0)
+        Using Chart As Form = OpenChart()
+            C(Chart, "CmbSearch").Text = "Lone search"
+            KeyPress(C(Chart, "CmbSearch"), ChrW(13))
+            Click(Chart, "BtnSearch")
+            Assert.AreEqual(Material, CType(C(Chart, "TreMaterials"), TreeView).SelectedNode?.Tag)
         End Using
-        Assert.AreEqual(1000, Value("SELECT MaterialMax FROM Tb_Material WHERE Id = @0", Material))
     End Sub
 
     ' A sale on account of 12 with 5 paid in cash leaves the customer 7 more in debit.
