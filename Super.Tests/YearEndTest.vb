@@ -66,6 +66,23 @@ Public Class YearEndTest
     End Sub
 
     <Test>
+    Public Sub BackupIsLockedUntilAFolderIsKnownAndRestoreUntilABackupIsVerified()
+        Using Frm As New FrmBackup
+            Frm.Show()
+            Assert.AreEqual({False, False, False}, {C(Frm, "BtnBackup").Enabled, C(Frm, "txtFileName_2").Enabled, C(Frm, "btnAdd_2").Enabled})
+        End Using
+        ClsDb.ExecuteNonQuery("UPDATE Tb_Options SET BackupPath_1 = @0", Folder)
+        Using Frm As New FrmBackup
+            Frm.Show()
+            Assert.AreEqual({True, True, True}, {C(Frm, "BtnBackup").Enabled, C(Frm, "txtFileName_2").Enabled, C(Frm, "btnAdd_2").Enabled})
+        End Using
+        Using Frm As New FrmRetoreBackup
+            Frm.Show()
+            Assert.IsFalse(C(Frm, "BtnRestore").Enabled)
+        End Using
+    End Sub
+
+    <Test>
     Public Sub RotationClosesTheYearAndCarriesTheBalancesIntoANewFileThatOpensAndLogsIn()
         ClsDb.ExecuteNonQuery("UPDATE Tb_AccountsDefault SET Default_Acc_No = 61 WHERE Default_ID = 17")
         Dim Usd As Integer = Value("INSERT INTO Tb_Currencies (currency_name, Currency_Method, Purchase_Price, Sale_Price) VALUES ('YearEndTest', 0, 1500, 1500) RETURNING ID")
