@@ -85,6 +85,22 @@ Public Class AccountsReportsTest
         End Using
     End Sub
 
+    ' Print, its question answered No (one line per account): the preview shows the report's name and rows.
+    <Test>
+    Public Sub ThePrintedTrialBalanceShowsItsNameAndALinePerAccount()
+        Using Frm As FrmTrailBalance = TrialBalance(Nothing)
+            Dim Answer As New Timer With {.Interval = 50, .Enabled = True}
+            AddHandler Answer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToList.ForEach(Sub(Box) Box.DialogResult = DialogResult.No)
+            Click(Frm, "BtnPrint")
+            Answer.Dispose()
+            Using Viewer As FrmPrintViewer = Application.OpenForms.OfType(Of FrmPrintViewer).Last
+                Assert.AreEqual("RptTrailBalance", Viewer.RptViewer.Controls.OfType(Of Label).Single.Text)
+                Dim Pages As TabControl = Viewer.RptViewer.Controls.OfType(Of TabControl).Single
+                Assert.AreEqual({1, Grid(Frm).DataSource.Rows.Count}, {Pages.TabPages.Count, CType(Pages.TabPages(0).Controls(0), DataGridView).Rows.Count})
+            End Using
+        End Using
+    End Sub
+
     <Test>
     Public Sub FundsShowTheCashPerCurrencyAndTheirTotalInTheAdjustingCurrency()
         Using Frm As New FrmFunds(New ClsPermission(currentLoginUserId, 1007, currentLoginBranchId))

@@ -1,7 +1,7 @@
 Imports Microsoft.Reporting.WinForms
 
 ''' <summary>
-''' Previews a report: the callers set RptViewer.LocalReport.ReportPath and call RefreshReport.
+''' Previews a report: the callers set RptViewer.LocalReport.ReportPath; it shows when the form loads.
 ''' </summary>
 Public Class FrmPrintViewer
 
@@ -15,5 +15,6 @@ Public Class FrmPrintViewer
 
     Private Sub FrmPrintViewer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Text = getLanguage(250) & " - " & RptViewer.LocalReport.DisplayName
+        RptViewer.RefreshReport()
     End Sub
 End Class
