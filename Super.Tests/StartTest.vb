@@ -48,4 +48,26 @@ Public Class StartTest
         ' The file open until then stays open.
         Assert.AreEqual(TestCompany.Name, ClsDb.ConnectionData.Database)
     End Sub
+
+    ' File > Exit closes the main window as its close box does; the main window's closing (FrmMain_FormClosing)
+    ' then saves the settings and ends the program, which Window stops short of.
+    <Test>
+    Public Sub FileExitClosesTheMainWindow()
+        Using Main As New Window
+            ' Its window made, not loaded (loading opens a file).
+            Dim Made As IntPtr = Main.Handle
+            Main.MnuFileExit.PerformClick()
+            Assert.AreEqual(CloseReason.UserClosing, Main.Reason)
+        End Using
+    End Sub
+
+    Private Class Window
+        Inherits FrmMain
+        Public Reason As CloseReason = CloseReason.None
+
+        Protected Overrides Sub OnFormClosing(e As FormClosingEventArgs)
+            Reason = e.CloseReason
+            e.Cancel = True
+        End Sub
+    End Class
 End Class

@@ -44,8 +44,11 @@ Partial Public Class FrmMain
         If Not Me.Controls.ContainsKey("ToolStripBar") Then CreateControlsForToolsbar()
     End Sub
 
+    ''' <summary>
+    ''' File > Exit closes the main window, whose closing saves the settings and comes back here to end.
+    ''' </summary>
     Private Sub MnuFileExit_Click(sender As Object, e As EventArgs) Handles MnuFileExit.Click
-        End
+        If sender IsNot Nothing Then Close() Else End
     End Sub
 
     ''' <summary>
