@@ -107,6 +107,20 @@ Public Class RemitPayTest
     End Sub
 
     <Test>
+    Public Sub TheAccountMenuServesTheReceiptAccountShown()
+        Dim No As Long = Send(200, 0, Main, 0)
+        Using Frm As New FrmPaidRemit(0, New ClsPermission(currentLoginUserId, 6507, currentLoginBranchId))
+            Said(Of FrmSearchRemitToPaid)(AddressOf Frm.Show, Sub(Search) Choose(Search, No))
+            Dim Lbl As Control = C(Frm, "LblRemitReceiptAccount")
+            ' The menu key on the label (WM_CONTEXTMENU), as a right click sends it.
+            GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Lbl, {Message.Create(Lbl.Handle, &H7B, Lbl.Handle, New IntPtr(-1))})
+            Dim Account As Integer
+            Said(Of FrmBalance)(AddressOf CType(Lbl.ContextMenuStrip.Items("CMnuBalance"), ToolStripMenuItem).PerformClick, Sub(Balance) Account = Balance.AccountId)
+            Assert.AreEqual(201, Account)
+        End Using
+    End Sub
+
+    <Test>
     Public Sub DepositedIntoAnAccountFromItsSearchTab()
         Dim No As Long = Send(700, 0, Main, 0)
         Using Frm As New FrmDepositRemit(0, New ClsPermission(currentLoginUserId, 6508, currentLoginBranchId))

@@ -298,7 +298,7 @@ Friend MustInherit Class ClsRemitScreen
     ' The account of the box or label the menu was opened on.
     Private Function MenuAccount() As Integer
         Dim Source As Control = CMnuAccount.SourceControl
-        Return IIf(TypeOf Source Is ComboBox, Val(CType(Source, ComboBox).SelectedValue), Val(Source.Tag))
+        Return If(TypeOf Source Is ComboBox, Val(CType(Source, ComboBox).SelectedValue), Val(Source.Tag))
     End Function
 
     Private Sub CMnuAccount_Opening(sender As Object, e As CancelEventArgs) Handles CMnuAccount.Opening
