@@ -144,6 +144,23 @@ Public Class RemitTest
     End Sub
 
     <Test>
+    Public Sub ANewBankRemittanceKeepsNoBankDataOfTheLast()
+        Dim Bank As Object = Value("INSERT INTO Tb_Banks (Bank_Name, Code_Type, Code_No) VALUES ('Middle Bank', 'SWIFT', 'MIDBXX') RETURNING ID")
+        Using Frm As New FrmRemitBank(0, New ClsPermission(currentLoginUserId, 6510, currentLoginBranchId))
+            Frm.Show()
+            Dim Maturity As DateTimePicker = C(Frm, "DtpMaturityDate")
+            Dim Fresh As String = C(Frm, "CmbIntermediaryBank").Text & " " & Maturity.Value.Date & " " & C(Frm, "LblCodeType").Text
+            Fill(Frm, "Sami Adel", "Nour Issa", "500")
+            C(Frm, "CmbBank").Text = "Middle Bank"
+            Run(Frm, "CmbBank_KeyDown", C(Frm, "CmbBank"), New KeyEventArgs(Keys.Enter))
+            CType(C(Frm, "CmbIntermediaryBank"), ComboBox).SelectedValue = Bank
+            Maturity.Value = Today.AddDays(2)
+            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
+            Assert.AreEqual(Fresh, C(Frm, "CmbIntermediaryBank").Text & " " & Maturity.Value.Date & " " & C(Frm, "LblCodeType").Text)
+        End Using
+    End Sub
+
+    <Test>
     Public Sub ABankFoundByItsNameBringsItsAddress()
         ClsDb.ExecuteNonQuery("INSERT INTO Tb_Banks (Bank_Name, Bank_Address, Code_No) VALUES ('Found Bank', 'Harbour Street', 'FNDBXX')")
         Using Frm As New FrmRemitBank(0, New ClsPermission(currentLoginUserId, 6510, currentLoginBranchId))

@@ -24,7 +24,7 @@ Friend Class ClsRemit
     Friend WithEvents BtnNew, BtnInformation, BtnSender, BtnBeneficiary, BtnPrint As Button
     Friend WithEvents TxtUID, TxtUIDIn, TxtNote, TxtRemitAmount, TxtRemitCommPercent, TxtRemitCommValue, TxtSenderAddress,
         TxtBeneficiaryAddress, TxtBeneficiaryPhone As TextBox
-    Friend WithEvents LblTitle, LblRecNet, LblRecNetWrite, LblSenNet, LblSenNetWrite As Label
+    Friend WithEvents LblTitle, LblRecNet, LblRecNetWrite, LblSenNet, LblSenNetWrite, LblCodeType As Label
     Friend WithEvents DtpDate, DtpMaturityDate As DateTimePicker
     Friend WithEvents CmbRemitType, CmbRemitCurrency, CmbCountry, CmbCity, CmbDeliveryType, CmbService, CmbSender, CmbBeneficiary, CmbReason,
         CmbKind As ComboBox
@@ -74,6 +74,8 @@ Friend Class ClsRemit
         CMnuBalance.Text = getLanguage(82) & "..."
         setFormatDateTimePicker(DtpDate, False)
         If DtpMaturityDate IsNot Nothing Then setFormatDateTimePicker(DtpMaturityDate, False)
+        ' The caption of the bank's code, shown again on a new remittance.
+        If LblCodeType IsNot Nothing Then LblCodeType.Tag = LblCodeType.Text
         SetItems(CmbRemitType, 683, 684)
         SetItems(CmbRecMethod, 143, 331, 144)
         For Each Cmb As ComboBox In {CmbRecPriceMethod, CmbRecCommPriceMethod, CmbSenPriceMethod, CmbSenCommPriceMethod}
@@ -501,6 +503,11 @@ Friend Class ClsRemit
         For Each Cmb As ComboBox In {CmbSender, CmbBeneficiary, CmbBank}
             If Cmb IsNot Nothing Then Cmb.DataSource = Nothing : Cmb.Text = ""
         Next
+        If CmbIntermediaryBank IsNot Nothing Then
+            CmbIntermediaryBank.SelectedIndex = 0
+            DtpMaturityDate.Value = Date.Now
+            LblCodeType.Text = LblCodeType.Tag
+        End If
         If CmbCountry.DropDownStyle <> ComboBoxStyle.DropDownList Then
             CmbCountry.DataSource = Nothing
             CmbCountry.Text = ""
