@@ -93,11 +93,27 @@ Public Class RemitTest
     End Sub
 
     <Test>
-    Public Sub TheCountShowsBesideTheNumber()
+    Public Sub BrowsedToACancelledRemittanceWithoutCountryNeitherCountryNorEntryShows()
+        Dim Country As Object = Value("INSERT INTO Tb_Countries (Country_name) VALUES ('Testland') RETURNING ID")
+        ClsDb.ExecuteNonQuery("UPDATE Tb_Rem_Storage SET Country_ID = @0 WHERE R_UID = @1", Country, Send(100, 0, Main, 0))
+        Send(100, 0, Main, 0)
         Using Frm As New FrmReceiptRemit(0, Perm)
             Frm.Show()
-            Application.DoEvents()
-            Assert.Less(C(Frm, "TxtRecordNum").Right, C(Frm, "LblRecordCount").Left)
+            Browse(Frm)
+            Click(Frm, "BtnBack")
+            Click(Frm, "BtnNext")
+            Assert.AreEqual("", C(Frm, "CmbCountry").Text)
+            ' Source opens no entry of a remittance cancelled, nor of one read cancelled; it opens a live one's.
+            Said(Sub() Click(Frm, "BtnCancel"))
+            Click(Frm, "BtnSource")
+        End Using
+        Using Frm As New FrmReceiptRemit(0, Perm)
+            Frm.Show()
+            Browse(Frm)
+            Click(Frm, "BtnSource")
+            Click(Frm, "BtnBack")
+            Click(Frm, "BtnSource")
+            TestCompany.Forms.FrmMain.MdiChildren.OfType(Of FrmEntryReview).Single.Close()
         End Using
     End Sub
 

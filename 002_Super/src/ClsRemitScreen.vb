@@ -79,7 +79,7 @@ Friend MustInherit Class ClsRemitScreen
         Cmb.SelectedIndex = 0
     End Sub
 
-    ' Binds the box to the one row stored (a bank typed without a card has id 0), for a box whose list is looked up by what is typed in it.
+    ' Binds the box to the one row stored (a bank typed without a card has id 0), for a box whose list is looked up by what is typed in it; none stored shows nothing.
     Protected Sub OneRow(ByVal Cmb As ComboBox, ByVal Id As Object, ByVal Text As String, ByVal ParamArray Extra() As String)
         Dim DT As New DataTable("Table")
         DT.Columns.Add("id")
@@ -90,6 +90,7 @@ Friend MustInherit Class ClsRemitScreen
         Cmb.DataSource = DT
         Cmb.DisplayMember = "value"
         Cmb.ValueMember = "id"
+        If DT.Rows.Count = 0 Then Cmb.Text = ""
     End Sub
 
     ''' <summary>

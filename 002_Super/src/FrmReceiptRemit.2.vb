@@ -7,6 +7,8 @@ Partial Public Class FrmReceiptRemit
         Me.Text = getLanguage(706)
         BtnPrint.Text = getLanguage(250)
         Remit = New ClsRemit(Me, IntVoucherEntry.Rem_Storage, ReadMoveId, Permission)
+        ' Added after the handler of Remit, so the remittance is cancelled (or not) by then.
+        AddHandler BtnCancel.Click, Sub() Re_Cycled = BtnCancel.Tag
         Remit.Start()
     End Sub
 
@@ -17,6 +19,8 @@ Partial Public Class FrmReceiptRemit
 
     Private Sub Remit_RecordChanged() Handles Remit.RecordChanged
         HideQrCode()
+        ' A cancelled remittance has no entry left for Source to open.
+        Re_Cycled = BtnCancel.Tag
     End Sub
 
     ''' <summary>
