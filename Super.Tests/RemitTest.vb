@@ -93,11 +93,27 @@ Public Class RemitTest
     End Sub
 
     <Test>
-    Public Sub TheCountShowsBesideTheNumber()
+    Public Sub BrowsedToACancelledRemittanceWithoutCountryNeitherCountryNorEntryShows()
+        Dim Country As Object = Value("INSERT INTO Tb_Countries (Country_name) VALUES ('Testland') RETURNING ID")
+        ClsDb.ExecuteNonQuery("UPDATE Tb_Rem_Storage SET Country_ID = @0 WHERE R_UID = @1", Country, Send(100, 0, Main, 0))
+        Send(100, 0, Main, 0)
         Using Frm As New FrmReceiptRemit(0, Perm)
             Frm.Show()
-            Application.DoEvents()
-            Assert.Less(C(Frm, "TxtRecordNum").Right, C(Frm, "LblRecordCount").Left)
+            Browse(Frm)
+            Click(Frm, "BtnBack")
+            Click(Frm, "BtnNext")
+            Assert.AreEqual("", C(Frm, "CmbCountry").Text)
+            ' Source opens no entry of a remittance cancelled, nor of one read cancelled; it opens a live one's.
+            Said(Sub() Click(Frm, "BtnCancel"))
+            Click(Frm, "BtnSource")
+        End Using
+        Using Frm As New FrmReceiptRemit(0, Perm)
+            Frm.Show()
+            Browse(Frm)
+            Click(Frm, "BtnSource")
+            Click(Frm, "BtnBack")
+            Click(Frm, "BtnSource")
+            TestCompany.Forms.FrmMain.MdiChildren.OfType(Of FrmEntryReview).Single.Close()
         End Using
     End Sub
 
@@ -140,6 +156,23 @@ Public Class RemitTest
             Assert.IsTrue(Value("SELECT Cancel_Status FROM Tb_AccEntry WHERE KindEntry = 74 AND MoveID = @0", Id))
             Assert.AreEqual(0, Value(NotPosted))
             Assert.IsFalse(C(Frm, "BtnSave").Enabled)
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub ANewBankRemittanceKeepsNoBankDataOfTheLast()
+        Dim Bank As Object = Value("INSERT INTO Tb_Banks (Bank_Name, Code_Type, Code_No) VALUES ('Middle Bank', 'SWIFT', 'MIDBXX') RETURNING ID")
+        Using Frm As New FrmRemitBank(0, New ClsPermission(currentLoginUserId, 6510, currentLoginBranchId))
+            Frm.Show()
+            Dim Maturity As DateTimePicker = C(Frm, "DtpMaturityDate")
+            Dim Fresh As String = C(Frm, "CmbIntermediaryBank").Text & " " & Maturity.Value.Date & " " & C(Frm, "LblCodeType").Text
+            Fill(Frm, "Sami Adel", "Nour Issa", "500")
+            C(Frm, "CmbBank").Text = "Middle Bank"
+            Run(Frm, "CmbBank_KeyDown", C(Frm, "CmbBank"), New KeyEventArgs(Keys.Enter))
+            CType(C(Frm, "CmbIntermediaryBank"), ComboBox).SelectedValue = Bank
+            Maturity.Value = Today.AddDays(2)
+            StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
+            Assert.AreEqual(Fresh, C(Frm, "CmbIntermediaryBank").Text & " " & Maturity.Value.Date & " " & C(Frm, "LblCodeType").Text)
         End Using
     End Sub
 

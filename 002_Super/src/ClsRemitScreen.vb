@@ -79,7 +79,7 @@ Friend MustInherit Class ClsRemitScreen
         Cmb.SelectedIndex = 0
     End Sub
 
-    ' Binds the box to the one row stored (a bank typed without a card has id 0), for a box whose list is looked up by what is typed in it.
+    ' Binds the box to the one row stored (a bank typed without a card has id 0), for a box whose list is looked up by what is typed in it; none stored shows nothing.
     Protected Sub OneRow(ByVal Cmb As ComboBox, ByVal Id As Object, ByVal Text As String, ByVal ParamArray Extra() As String)
         Dim DT As New DataTable("Table")
         DT.Columns.Add("id")
@@ -90,6 +90,7 @@ Friend MustInherit Class ClsRemitScreen
         Cmb.DataSource = DT
         Cmb.DisplayMember = "value"
         Cmb.ValueMember = "id"
+        If DT.Rows.Count = 0 Then Cmb.Text = ""
     End Sub
 
     ''' <summary>
@@ -298,7 +299,7 @@ Friend MustInherit Class ClsRemitScreen
     ' The account of the box or label the menu was opened on.
     Private Function MenuAccount() As Integer
         Dim Source As Control = CMnuAccount.SourceControl
-        Return IIf(TypeOf Source Is ComboBox, Val(CType(Source, ComboBox).SelectedValue), Val(Source.Tag))
+        Return If(TypeOf Source Is ComboBox, Val(CType(Source, ComboBox).SelectedValue), Val(Source.Tag))
     End Function
 
     Private Sub CMnuAccount_Opening(sender As Object, e As CancelEventArgs) Handles CMnuAccount.Opening
