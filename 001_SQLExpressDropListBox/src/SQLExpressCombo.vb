@@ -133,8 +133,12 @@ Public Class SQLExpressCombo
             If Instance IsNot Nothing Then
                 For Each strInstance In Instance
                     ' "." in a SQL Server name means the local machine, so a value name SQLEXPRESS
-                    ' becomes the entry .\SQLEXPRESS.
-                    ComboBox1.Items.Add(".\" & strInstance)
+                    ' becomes the entry .\SQLEXPRESS. The default instance, MSSQLSERVER, becomes ".".
+                    If String.Equals(strInstance, "MSSQLSERVER", StringComparison.OrdinalIgnoreCase) Then
+                        ComboBox1.Items.Add(".")
+                    Else
+                        ComboBox1.Items.Add(".\" & strInstance)
+                    End If
                 Next
             End If
         End If
@@ -173,7 +177,7 @@ Public Class SQLExpressCombo
                 Dim l As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine
                 ' The key is opened read-only. Its value names are used as the instance names, and
                 ' the values themselves are never read.
-                Dim lkey As Microsoft.Win32.RegistryKey = l.OpenSubKey("Software\Microsoft\Microsoft SQL Server\Instance Names\SQL\", False)
+                Using lkey As Microsoft.Win32.RegistryKey = l.OpenSubKey("Software\Microsoft\Microsoft SQL Server\Instance Names\SQL\", False)
                 If Not IsNothing(lkey) Then
                     ' A key with no values returns Nothing rather than an empty array, so the
                     ' caller must test for Nothing.
@@ -182,6 +186,7 @@ Public Class SQLExpressCombo
                         Return names
                     End If
                 End If
+                End Using
             Catch x As Exception
                 ' Registry errors are shown to the user and not thrown, and the function still
                 ' returns Nothing.
