@@ -26,6 +26,9 @@ Public Class ClsCreateFile
             FilesList(FilesList.Length - 1) = Reader.ReadLine()
         End While
 
+        Reader.Close()
+        If FilesList Is Nothing Then Return False
+
         currentServer = ClsDb.ConnectionData.ServerName
         currentDatabaseStatus = 1
         currentDatabase = DatabaseName
@@ -427,6 +430,8 @@ Public Class ClsCreateFile
         Do While sr.Peek <> -1
             text &= sr.ReadLine() & vbNewLine
         Loop
+
+        sr.Close()
 
         Return text
     End Function
