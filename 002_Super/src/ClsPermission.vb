@@ -106,7 +106,7 @@ Public Class ClsPermission
     ''' </summary>
     Public Function GetPermissionExceedDateDaily(ByVal InputDate As Date) As Boolean
 
-        Dim Query As New SqlCommand("SELECT dbo.F_Checkup_EntryDate('" & Format(InputDate, "yyyy/MM/dd") & "', " & _
+        Dim Query As New SqlCommand("SELECT dbo.F_Checkup_EntryDate('" & InputDate.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) & "', " & _
                                     currentLoginBranchId & ", " & currentLoginUserId & ")", ClsDb.Connect)
 
         Select Case Query.ExecuteScalar
