@@ -21,6 +21,8 @@ Public Class FrmAccountsBulletins
         Next
     End Sub
     Private Sub DgvData_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DgvData.EditingControlShowing
+        RemoveHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
+        RemoveHandler DirectCast(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
         AddHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
         AddHandler DirectCast(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
     End Sub
