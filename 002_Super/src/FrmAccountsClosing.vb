@@ -104,6 +104,7 @@ Tb_Closing_Det.CurrencyId, Tb_Currencies.currency_name AS CurrencyName
             Call SumRecords()
 
         Else
+            If Dr IsNot Nothing Then Dr.Close()
             MsgBox(ModValues.getLanguage(178), MsgBoxStyle.Exclamation + ModValues.msgBoxAlignment, ModValues.getLanguage(161))
             Dim OldRecordNum As Integer = Val(TxtRecordNum.Text)
             ' LblRecordCount holds "/" followed by the count, so Mid from position 2 gives the
@@ -227,7 +228,7 @@ Tb_Closing_Det.CurrencyId, Tb_Currencies.currency_name AS CurrencyName
         'Check if in mode Adding
         BtnSave.Text = IIf(BtnNew.Enabled, ModValues.getLanguage(51), ModValues.getLanguage(48))
 
-        Dim SaveTip As New Windows.Forms.ToolTip()
+        Static SaveTip As New Windows.Forms.ToolTip()
         SaveTip.RemoveAll()
         SaveTip.SetToolTip(TxtRecordNum, BtnSave.Tag)
     End Sub
@@ -347,10 +348,13 @@ Tb_Closing_Det.CurrencyId, Tb_Currencies.currency_name AS CurrencyName
             DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColCredit Or
             DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColNote Then
 
+            RemoveHandler CType(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
+            RemoveHandler CType(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
             AddHandler CType(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
             AddHandler CType(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
         End If
 
+        If DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColAccount Then RemoveHandler CType(e.Control, TextBox).PreviewKeyDown, AddressOf TextColumn_PreviewKeyDown
         If DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColAccount Then AddHandler CType(e.Control, TextBox).PreviewKeyDown, AddressOf TextColumn_PreviewKeyDown
 
     End Sub
