@@ -34,6 +34,7 @@ Public Class FrmAccountsClosingTemplate
                 .Rows(i).Cells(ColCurrency.Name).Value = SqlRd("CurrencyId")
             End With
         Loop
+        SqlRd.Close()
 
     End Sub
 
@@ -105,11 +106,14 @@ Public Class FrmAccountsClosingTemplate
 
     Private Sub DgvDetails_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DgvDetails.EditingControlShowing
         If DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColAccount Then
+            RemoveHandler CType(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
+            RemoveHandler CType(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
             AddHandler CType(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
             AddHandler CType(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
         End If
 
         If DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColAccount Then
+            RemoveHandler CType(e.Control, TextBox).PreviewKeyDown, AddressOf TextColumn_PreviewKeyDown
             AddHandler CType(e.Control, TextBox).PreviewKeyDown, AddressOf TextColumn_PreviewKeyDown
         End If
     End Sub
@@ -146,7 +150,8 @@ Public Class FrmAccountsClosingTemplate
 
             ' Only rows whose Tag is a positive account id are written.
             If Val(DgvDetails.Rows(i).Cells(ColAccount.Name).Tag) > 0 Then
-                Sql &= String.Format("INSERT INTO Tb_Closing_Template (BranchId, AccountId) VALUES ({0}, {1})", currentLoginBranchId, Val(DgvDetails.Rows(i).Cells(ColAccount.Name).Tag)) & vbNewLine
+                Dim CurrencyId As Double = Val(Convert.ToString(DgvDetails.Rows(i).Cells(ColCurrency.Name).Value))
+                Sql &= String.Format("INSERT INTO Tb_Closing_Template (BranchId, AccountId, CurrencyId) VALUES ({0}, {1}, {2})", currentLoginBranchId, Val(DgvDetails.Rows(i).Cells(ColAccount.Name).Tag), IIf(CurrencyId > 0, CurrencyId.ToString, "NULL")) & vbNewLine
             End If
         Next
 
