@@ -44,9 +44,14 @@ Public Class FrmBackup
         If ClsDbManagement.Backup_DB_withoutSMO(ModValues.currentDatabase, Me.txtFileName.Text) Then
             If txtFileName_2.Text.Length > 0 Then
                 ' GetDirectoryName yields the parent of the chosen folder, so this checks that the
-                ' parent exists, and the second backup is attempted only then.
-                If IO.Directory.Exists(IO.Path.GetDirectoryName(txtFileName_2.Text)) Then
+                ' parent exists (a drive root has no parent, so the root itself is checked), and the
+                ' second backup is attempted only then.
+                If IO.Directory.Exists(If(IO.Path.GetDirectoryName(txtFileName_2.Text), txtFileName_2.Text)) Then
                     If ClsDbManagement.Backup_DB_withoutSMO(ModValues.currentDatabase, Me.txtFileName_2.Text) Then
+                    Else
+                        MessageBox.Show(ModValues.getLanguage(1009), ModValues.getLanguage(692), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+                        BtnBackup.Enabled = True
+                        Exit Sub
                     End If
                 End If
             End If
@@ -58,6 +63,8 @@ Public Class FrmBackup
 
             MessageBox.Show(ModValues.getLanguage(698), ModValues.getLanguage(692), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
             Me.Dispose()
+        Else
+            BtnBackup.Enabled = True
         End If
 
     End Sub
