@@ -24,6 +24,7 @@ Public Class FrmBalance
             ' Balances are stored formatted; the copy handlers read them back with getNumber.
             LstBalance.Items.Add(rd("Currency_name")).SubItems.Add(Strings.Format(rd("Balance"), getFormatNumber(False)))
         End While
+        rd.Close()
     End Sub
     Private Sub LstBalance_DoubleClick(sender As Object, e As EventArgs) Handles LstBalance.DoubleClick
         Try
@@ -97,5 +98,8 @@ Public Class FrmBalance
         If pointX < 0 Then pointX = 0
         gr.DrawString(dte, font2, Brushes.Blue, New Rectangle(pointX, cal, mySize.Width, mySize.Height))
         Clipboard.SetImage(bmp)
+        gr.Dispose()
+        font1.Dispose()
+        font2.Dispose()
     End Sub
 End Class
