@@ -8,6 +8,7 @@ Public Class FrmCarsExpense
     Private ReadMoveId As Long = 0
     Private GalleryIds As List(Of Long)
     Private dateTime As Date
+    Private RecordToolTip As New ToolTip
 
     Public Sub New(ByVal Id As Long, ByVal Perm As ClsPermission)
         InitializeComponent()
@@ -118,6 +119,7 @@ Public Class FrmCarsExpense
             DR.Close()
             SumRecords()
         Else
+            If DR IsNot Nothing Then DR.Close()
             MsgBox(getLanguage(178), vbExclamation + msgBoxAlignment(), getLanguage(161))
             ' When the voucher can't be read, this falls back to the last record. If that is the
             ' record that just failed, a new voucher is started instead, so the retry cannot loop.
@@ -127,6 +129,7 @@ Public Class FrmCarsExpense
                 ReadMoveId = 0
                 Call ReadData()
             Else
+                ReadMoveId = 0
                 Call BtnNew_Click(Nothing, Nothing)
             End If
         End If
@@ -197,7 +200,7 @@ Public Class FrmCarsExpense
         ' The Save label depends on whether a stored voucher is shown.
         BtnSave.Text = IIf(BtnNew.Enabled, getLanguage(51), getLanguage(48))
         BtnLock.Text = IIf(BtnLock.Tag, getLanguage(348), getLanguage(347))
-        Dim ToolTip As New ToolTip
+        Dim ToolTip As ToolTip = RecordToolTip
         ToolTip.RemoveAll()
         ' The record-number box's tooltip shows the voucher's database id.
         ToolTip.SetToolTip(TxtRecordNum, BtnSave.Tag)
@@ -279,6 +282,7 @@ Public Class FrmCarsExpense
             End If
         End If
         ' The form is disposed on every close that isn't cancelled.
+        RecordToolTip.Dispose()
         MyBase.Dispose()
     End Sub
 
@@ -442,6 +446,7 @@ Public Class FrmCarsExpense
             If Val(DgvDetails.Rows(e.RowIndex).Cells("ColProperties").Tag) > 0 Then
                 Dim Form As New FrmCarProperties(Val(DgvDetails.Rows(e.RowIndex).Cells("ColProperties").Tag))
                 Form.ShowDialog()
+                Form.Dispose()
             End If
         End If
     End Sub
@@ -465,6 +470,7 @@ Public Class FrmCarsExpense
                     DgvDetails.CurrentCell.Value = ""
                     DgvDetails.CurrentCell.Tag = 0
                     DgvDetails.Rows(e.RowIndex).Tag = 0
+                    DgvDetails.Rows(e.RowIndex).Cells("ColProperties").Tag = 0
                     Exit Sub
                 Else
                     ' The row Tag holds the card cost, purchase price plus expenses so far, which
@@ -476,6 +482,7 @@ Public Class FrmCarsExpense
             Else
                 DgvDetails.CurrentCell.Value = ""
                 DgvDetails.CurrentCell.Tag = 0
+                DgvDetails.Rows(e.RowIndex).Cells("ColProperties").Tag = 0
             End If
         ElseIf DgvDetails.Columns(e.ColumnIndex) Is ColCostCenter Then
             FrmCostCentersSearch.TextSearch = DgvDetails.CurrentCell.Value
@@ -502,6 +509,8 @@ Public Class FrmCarsExpense
         ' Only text columns reach DirectCast; ColType edits in a ComboBox and would not cast to
         ' TextBox.
         If DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColCar Or DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColAmount Or DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColCostCenter Then
+            RemoveHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
+            RemoveHandler DirectCast(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
             AddHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
             AddHandler DirectCast(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
         End If
