@@ -72,8 +72,8 @@ Public Class FrmCarsExpensesInquiry
         ClsDb.FillCombo(CmbCurrency, "Viw_Branch_Currencies", "currency_name", "Currecny_ID", "", 0, "Branch_ID=" & Val(currentLoginBranchId), "Currecny_Order")
         setFormatDateTimePicker(DtpFromDate, False)
         ' Moves the start date back to day 1 of the month the picker shows, so 15 March becomes 1
-        ' March; the text is turned into a Date by the current culture's rules.
-        DtpFromDate.Value = "1/" & DtpFromDate.Value.Month & "/" & DtpFromDate.Value.Year
+        ' March; the date is built from the year and month, whatever the current culture.
+        DtpFromDate.Value = New Date(DtpFromDate.Value.Year, DtpFromDate.Value.Month, 1)
         setFormatDateTimePicker(DtpToDate, False)
         ClsDb.FillCombo(CmbExpesesType, "Tb_Car_Expense_Type", "ExpenseName", "Id", getLanguage(107), 0, "BranchId = " & Val(currentLoginBranchId), "")
 
