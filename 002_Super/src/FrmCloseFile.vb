@@ -289,6 +289,7 @@ Public Class FrmCloseFile
         LblEntrySum.Text = Format(sumDebit, getFormatNumber(False)) & " - " & Format(sumCredit, getFormatNumber(False)) & " = " & Format(sumDebit - sumCredit, getFormatNumber(False))
     End Sub
     Private Sub BtnInsertEntry_Click(sender As Object, e As EventArgs) Handles BtnInsertEntry.Click
+        Dim Failed As Boolean = False
         For Each TabPageCurrent As TabPage In TabEntries.TabPages
             Try
                 Dim DgvEntry As DataGridView = TabPageCurrent.Controls(0)
@@ -327,13 +328,14 @@ Public Class FrmCloseFile
                     ArSpValue(9) = New SqlParameter("@User_ID", currentLoginUserId)
                     ArSpValue(10) = New SqlParameter("@AccEntry_Det", Tabel1)
                     ArSpValue(0).Direction = ParameterDirection.Output
-                    executeProcedure("p_Tb_AccEntry_Ins", ArSpValue)
+                    If executeProcedure("p_Tb_AccEntry_Ins", ArSpValue) = False Then Failed = True
                 End If
             Catch ex As Exception
+                Failed = True
 
             End Try
         Next
-        MsgBox(getLanguage(170), 64 + msgBoxAlignment, getLanguage(114))
+        If Not Failed Then MsgBox(getLanguage(170), 64 + msgBoxAlignment, getLanguage(114)) Else MsgBox(getLanguage(172), 48 + msgBoxAlignment, getLanguage(161))
 
         BtnBack_Click(Nothing, Nothing)
         BtnNext_Click(Nothing, Nothing)
@@ -370,7 +372,10 @@ Public Class FrmCloseFile
         ArSpValue(9) = New SqlParameter("@User_ID", currentLoginUserId)
         ArSpValue(10) = New SqlParameter("@ValuationCutting_Det", Table)
         ArSpValue(0).Direction = ParameterDirection.Output
-        executeProcedure("p_Tb_AccValuationCutting_Ins", ArSpValue)
+        If executeProcedure("p_Tb_AccValuationCutting_Ins", ArSpValue) = False Then
+            MsgBox(getLanguage(172), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
 
         MsgBox(getLanguage(170), 64 + msgBoxAlignment, getLanguage(114))
 
@@ -429,6 +434,16 @@ Public Class FrmCloseFile
                                          Label22.Invoke(New Action(Sub() Label22.Text = getLanguage(170)))
                                          Label23.Invoke(New Action(Sub() Label23.Visible = False))
                                          ProgressBar1.Invoke(New Action(Sub() ProgressBar1.Visible = False))
+                                     Else
+                                         ClsDb.ConnectionData.Database = currentDatabase
+                                         ClsDb.Connect()
+                                         Me.Invoke(New Action(Sub()
+                                                                  ProgressBar1.Visible = False
+                                                                  BtnBack.Enabled = True
+                                                                  BtnRotate.Enabled = True
+                                                                  If MsgBox(getLanguage(578) & vbNewLine & getLanguage(579), 52 + msgBoxAlignment, getLanguage(161)) = MsgBoxResult.Yes Then DisposeNewFile(NewDatabase)
+                                                              End Sub))
+                                         Return
                                      End If
                                      Dim DtConnection As New DataTable("Connection")
                                      With DtConnection
@@ -454,6 +469,8 @@ Public Class FrmCloseFile
     End Sub
 
     Private Sub DisposeNewFile(ByVal DatabaseName As String)
+        Dim PrevStatus = currentDatabaseStatus
+        Dim PrevDatabase As String = currentDatabase
         On Error Resume Next
         currentDatabaseStatus = 1
         currentDatabase = "master"
@@ -462,7 +479,7 @@ Public Class FrmCloseFile
         cmdNewDataBase.ExecuteNonQuery()
         File.Delete(TxtFilePath.Text)
         FolderFile.Delete(True)
-        currentDatabaseStatus = 0
-        currentDatabase = "---"
+        currentDatabaseStatus = PrevStatus
+        currentDatabase = PrevDatabase
     End Sub
 End Class
