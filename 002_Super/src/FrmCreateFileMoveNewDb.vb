@@ -94,7 +94,7 @@ Public Class FrmCreateFileMoveNewDb
 
         If txtBackupPath.Text.Trim.Length = 0 Then
             MsgBox("يجب تحديد مسار النسخ الاحتياطي", 48 + msgBoxAlignment(), getLanguage(161))
-            TxtFilePath.Focus()
+            txtBackupPath.Focus()
             Exit Sub
         End If
         If TxtFileName.Text.Trim.Length = 0 Then
@@ -118,13 +118,16 @@ Public Class FrmCreateFileMoveNewDb
             Exit Sub
         End If
 
-        If Not IO.Directory.Exists(System.IO.Path.GetDirectoryName(txtBackupPath.Text)) Then
+        If Not IO.Directory.Exists(txtBackupPath.Text) AndAlso Not IO.Directory.Exists(System.IO.Path.GetDirectoryName(txtBackupPath.Text)) Then
+            MsgBox("يجب تحديد مسار النسخ الاحتياطي", 48 + msgBoxAlignment(), getLanguage(161))
+            txtBackupPath.Focus()
             Exit Sub
         End If
 
         PrgBarNew.Increment(20)
         ClsDbManagement.Dbname = Mid(currentDatabase, 1, Len(currentDatabase))
         If ClsDbManagement.Backup_DB_withoutSMO(ClsDbManagement.Dbname, txtBackupPath.Text) = False Then
+            MsgBox(getLanguage(578), 48 + msgBoxAlignment(), getLanguage(161))
             Exit Sub
         End If
 
@@ -154,6 +157,11 @@ Public Class FrmCreateFileMoveNewDb
                 If executeProcedure("P_NewYearFileDatabase", arParms) Then
                     PrgBarNew.Increment(100)
                     MsgBox(" تم نقل الحسابات والحركات والارصدةالى الملف الجديد بنجاح", MsgBoxStyle.Information)
+                Else
+                    ClsDb.ConnectionData.Database = ClsDbManagement.Dbname
+                    ClsDb.Connect()
+                    DisposeNewFile(NewFile, "P_NewYearFileDatabase")
+                    Exit Sub
                 End If
 
 
@@ -184,11 +192,14 @@ Public Class FrmCreateFileMoveNewDb
         Catch ex As Exception
             ClsDb.ConnectionData.Database = ClsDbManagement.Dbname
             ClsDb.Connect()
+            DisposeNewFile(NewFile, ex.Message)
         End Try
     End Sub
 
     Private Sub DisposeNewFile(ByVal DatabaseName As String, Optional ErrorMsg As String = "")
         MsgBox(getLanguage(578) & vbCrLf & getLanguage(581) & vbCrLf & ErrorMsg, 48 + msgBoxAlignment(), getLanguage(161))
+        Dim PrevStatus = currentDatabaseStatus
+        Dim PrevDatabase As String = currentDatabase
         On Error Resume Next
         currentDatabaseStatus = 1
         currentDatabase = "master"
@@ -199,8 +210,8 @@ Public Class FrmCreateFileMoveNewDb
         FolderFile.Delete(True)
         TxtFileName.Text = ""
         TxtFilePath.Text = ""
-        currentDatabaseStatus = 0
-        currentDatabase = "---"
+        currentDatabaseStatus = PrevStatus
+        currentDatabase = PrevDatabase
     End Sub
 #End Region
 
