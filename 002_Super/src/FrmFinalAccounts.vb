@@ -11,7 +11,7 @@ Public Class FrmFinalAccounts
     Private Sub FrmFinalAccounts_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             ' KeyPreview is on, so Escape reaches the form even while a control has focus.
-            If MessageQuestionCloseWindows() = MsgBoxResult.Yes Then Dispose()
+            If MessageQuestionCloseWindows() = MsgBoxResult.Yes Then Close()
         End If
     End Sub
     Private Sub FrmFinalAccounts_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -183,7 +183,7 @@ Public Class FrmFinalAccounts
             If ChkShowBalanced.Checked Then
                 DgvFinalDebit.Templates.Item(0).DataSource = DS.Tables(1)
             Else
-                DgvFinalDebit.Templates.Item(0).DataSource = DS.Tables(1).Select("Total_Balance <> 0").CopyToDataTable()
+                DgvFinalDebit.Templates.Item(0).DataSource = New DataView(DS.Tables(1), "Total_Balance <> 0", "", DataViewRowState.CurrentRows).ToTable()
             End If
             ValueDebit = CDbl(DS.Tables(0).Select("Type_Acc = 1").CopyToDataTable().Compute("SUM(Exch_Balance)", Nothing))
         End If
@@ -196,7 +196,7 @@ Public Class FrmFinalAccounts
             If ChkShowBalanced.Checked Then
                 DgvFinalCredit.Templates.Item(0).DataSource = DS.Tables(1)
             Else
-                DgvFinalCredit.Templates.Item(0).DataSource = DS.Tables(1).Select("Total_Balance <> 0").CopyToDataTable()
+                DgvFinalCredit.Templates.Item(0).DataSource = New DataView(DS.Tables(1), "Total_Balance <> 0", "", DataViewRowState.CurrentRows).ToTable()
             End If
             ValueCredit = CDbl(DS.Tables(0).Select("Type_Acc = 0").CopyToDataTable().Compute("SUM(Exch_Balance)", Nothing))
         End If
@@ -220,6 +220,7 @@ Public Class FrmFinalAccounts
             Label13.Text = getLanguage(61) & " (" & IIf(getNumber(LblDifference.Text) < 0, getLanguage(553), getLanguage(554)) & ") "
             LblDifference.ForeColor = IIf(getNumber(LblDifference.Text) < 0, Color.Red, Color.Green)
         Else
+            Label13.Text = getLanguage(61)
             LblDifference.ForeColor = Color.Black
         End If
     End Sub
