@@ -146,12 +146,15 @@ Public Class FrmFunds
                                     ' stays, and its title shows message 1009 in red.
                                     Me.Invoke(Sub() Me.Controls.RemoveByKey("waitPanal"))
                                 Catch ex As Exception
+                                    Try
                                     Me.Invoke(Sub()
                                                   If Me.Controls.Find("waitTitle", True).Length > 0 Then
                                                       Me.Controls.Find("waitTitle", True)(0).Text = ModValues.getLanguage(1009)
                                                       Me.Controls.Find("waitTitle", True)(0).ForeColor = ModValues.colorRed
                                                   End If
                                               End Sub)
+                                    Catch ex2 As InvalidOperationException
+                                    End Try
                                 End Try
                             End Sub)
         t1.Start()
@@ -225,7 +228,7 @@ Public Class FrmFunds
         ' A branch value above zero lists that branch's currencies. Otherwise every currency is
         ' listed.
         If Val(CmbBranch.SelectedValue) > 0 Then
-            FillCombo(CmbAdjustingCurrency, "Viw_Branch_Currencies", "currency_name", "Currecny_ID", "", 0, "Branch_ID=" & Val(currentLoginBranchId), "Currecny_Order")
+            FillCombo(CmbAdjustingCurrency, "Viw_Branch_Currencies", "currency_name", "Currecny_ID", "", 0, "Branch_ID=" & Val(CmbBranch.SelectedValue), "Currecny_Order")
         Else
             FillCombo(CmbAdjustingCurrency, "Tb_Currencies", "currency_name", "id", "", 0, "", "id")
         End If
