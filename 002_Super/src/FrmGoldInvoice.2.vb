@@ -197,6 +197,7 @@ Check_No, Check_Date, Maturity_Date, Bank_Name, Bank_Branch_Name, Bank_Address, 
             ' Totals are recomputed from the grid only after every line has been added.
             Call SumRecords()
         Else
+            If DR IsNot Nothing Then DR.Close()
             MsgBox(getLanguage(178), vbOKOnly + vbExclamation + msgBoxAlignment(), getLanguage(161))
             Dim RecordNum As Integer = Val(TxtRecordNum.Text)
             ' On a failed load it jumps to the last record, taken from the label without its first
@@ -262,7 +263,7 @@ Check_No, Check_Date, Maturity_Date, Bank_Name, Bank_Branch_Name, Bank_Address, 
         BtnSave.Text = IIf(BtnNew.Enabled, getLanguage(51), getLanguage(48))
         BtnLock.Text = IIf(CBool(BtnLock.Tag), getLanguage(348), getLanguage(347))
 
-        Dim ToolTipNumber As New ToolTip
+        Static ToolTipNumber As New ToolTip
         ToolTipNumber.RemoveAll()
         ' The tooltip shows the invoice Id held in BtnSave.Tag.
         ToolTipNumber.SetToolTip(TxtRecordNum, BtnSave.Tag)
