@@ -96,15 +96,18 @@ Partial Public Class FrmGoldInvoice
     End Sub
 
     Private Sub DgvDetails_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DgvDetails.EditingControlShowing
-        If DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColMaterial Or DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColCount Or _
+        If DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColMaterial Or DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColCount Or DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColWeight Or _
                                                                                    DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColPrice Or DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColDiscountValue Or _
                                                                                    DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColDiscountWeight Or DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColAddedValue Or _
                                                                                    DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColAddedWeight Then
             ' e.Control is cast to TextBox, so this only works for text columns.
+            RemoveHandler CType(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
             AddHandler CType(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
+            RemoveHandler CType(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
             AddHandler CType(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
         End If
         If DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColMaterial Then
+            RemoveHandler CType(e.Control, TextBox).PreviewKeyDown, AddressOf TextColumn_PreviewKeyDown
             AddHandler CType(e.Control, TextBox).PreviewKeyDown, AddressOf TextColumn_PreviewKeyDown
         End If
     End Sub
