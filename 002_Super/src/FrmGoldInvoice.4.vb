@@ -339,7 +339,7 @@ Partial Public Class FrmGoldInvoice
                     End If
                     ' The balance is rounded up, so 12.3 becomes 13. The Tag keeps the signed
                     ' value that the remaining total in TxtPayment_TextChanged adds on.
-                    TxtAccountBalance.Tag = Math.Ceiling(balance)
+                    TxtAccountBalance.Tag = Math.Sign(balance) * Math.Ceiling(Math.Abs(balance))
                     TxtAccountBalance.Text = Format(Math.Ceiling(Math.Abs(balance)), getFormatNumber(False))
                 End If
             End If
