@@ -35,7 +35,7 @@ Partial Public Class FrmLogDetails
             LIST.Items.Add(ModValues.getLanguage(710)).SubItems.Add(RowItem("R_Amount"))
 
             Dim Bol = RowItem("R_Commission_V") > 0
-            IIf(Bol, LIST.Items.Add(ModValues.getLanguage(410)).SubItems.Add(RowItem("R_Commission_V")), "")
+            If Bol Then LIST.Items.Add(ModValues.getLanguage(410)).SubItems.Add(RowItem("R_Commission_V"))
 
             LIST.Items.Add(ModValues.getLanguage(715)).SubItems.Add(RowItem("FullSender"))
             LIST.Items.Add(ModValues.getLanguage(716)).SubItems.Add(RowItem("Sender_Address"))
@@ -138,7 +138,7 @@ Partial Public Class FrmLogDetails
                 LIST.Items.Add(ModValues.getLanguage(710)).SubItems.Add(RowItem("R_Amount"))
 
                 Dim Bol = RowItem("R_Commission_V") > 0
-                IIf(Bol, LIST.Items.Add(ModValues.getLanguage(410)).SubItems.Add(RowItem("R_Commission_V")), "")
+                If Bol Then LIST.Items.Add(ModValues.getLanguage(410)).SubItems.Add(RowItem("R_Commission_V"))
 
                 LIST.Items.Add(ModValues.getLanguage(715)).SubItems.Add(RowItem("FullSender"))
                 LIST.Items.Add(ModValues.getLanguage(716)).SubItems.Add(RowItem("Sender_Address"))
