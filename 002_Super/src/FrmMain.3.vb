@@ -160,6 +160,11 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub MnuStoresManufacturingModels_Click(sender As Object, e As EventArgs) Handles MnuStoresManufacturingModels.Click
+        Dim myper As New ClsPermission(currentLoginUserId, 7007, currentLoginBranchId)
+        If Not myper.Read Then
+            MsgBox(getLanguage(364), 48 + msgBoxAlignment, getLanguage(161))
+            Exit Sub
+        End If
         ' The form is taken from My.Forms, so this is the single default instance. After it is
         ' closed and disposed, the next access creates a new one.
         Dim FrmManufacturingModels As FrmManufacturingModels = My.Forms.FrmManufacturingModels
