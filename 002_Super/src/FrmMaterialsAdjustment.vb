@@ -92,6 +92,7 @@ Public Class FrmMaterialsAdjustment
             End While
             dr.Close()
         Else
+            If dr IsNot Nothing Then dr.Close()
             MsgBox(getLanguage(178), MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161))
             ' When the record is missing, fall back to the last position. Recurse only when that
             ' position differs from the one that just failed, otherwise start a new document, so
@@ -132,7 +133,7 @@ Public Class FrmMaterialsAdjustment
         BtnNew.Enabled = TxtRecordNum.Text <> "+" AndAlso Val(TxtRecordNum.Text) <= LastRecord
         BtnDelete.Enabled = BtnNew.Enabled
         BtnSave.Text = IIf(BtnNew.Enabled, getLanguage(51), getLanguage(48))
-        Dim toolTipControl As New ToolTip
+        Static toolTipControl As New ToolTip
         toolTipControl.RemoveAll()
         ' The tooltip on the position box shows the document id.
         toolTipControl.SetToolTip(TxtRecordNum, BtnSave.Tag)
@@ -375,6 +376,8 @@ Public Class FrmMaterialsAdjustment
         If DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColMaterial _
             Or DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColRealBalance _
             Or DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColNote Then
+            RemoveHandler CType(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
+            RemoveHandler CType(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
             AddHandler CType(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
             AddHandler CType(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
         End If
