@@ -53,6 +53,8 @@ Public Class FrmMaterialsBalanceRange
     Private Sub DgvDetails_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DgvDetails.EditingControlShowing
         If DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColMin Or
             DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColMax Then
+            RemoveHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
+            RemoveHandler DirectCast(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
             AddHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
             AddHandler DirectCast(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
         End If
