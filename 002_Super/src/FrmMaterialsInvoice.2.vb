@@ -32,7 +32,8 @@ Partial Public Class FrmMaterialsInvoice
         dt2 = ClsDb.GetDataTable("Tb_Material_Invoice_Det INNER JOIN Tb_Material ON Tb_Material_Invoice_Det.InvoiceMaterialId = Tb_Material.Id",
                                         "Tb_Material_Invoice_Det.*, Tb_Material.MaterialNo, Tb_Material.MaterialName, Tb_Material.MaterialUnit1, Tb_Material.MaterialUnit2, Tb_Material.MaterialUnit3, Tb_Material.MaterialUnit2ToUnit1, Tb_Material.MaterialUnit3ToUnit1 ",
                                  "InvoiceId = " & Val(BtnSave.Tag), "")
-        ' Only as many grid rows as there are saved lines are compared, in the same order.
+        ' A different number of lines counts as a change. Otherwise the lines are compared in the same order.
+        If IIf(DgvDetails.AllowUserToAddRows, DgvDetails.RowCount - 1, DgvDetails.RowCount) <> dt2.Rows.Count Then Return True
         For i = 0 To dt2.Rows.Count - 1
             With DgvDetails
                 ' The stored unit is 1-based and the cell index is 0-based, hence the +1. Numbers
@@ -194,6 +195,7 @@ Partial Public Class FrmMaterialsInvoice
             ' Recomputes the expense values once every row is loaded.
             DgvExpenses_CellEndEdit(Nothing, Nothing)
         Else
+            dr?.Close()
             MsgBox(getLanguage(178), 48 + msgBoxAlignment, getLanguage(161))
             Dim oRece As Integer = Val(TxtRecordNum.Text)
             ' Drops the first character of the count label and uses the rest as the record number.
