@@ -1,6 +1,8 @@
 Partial Public Class FrmMaterialsInvoice
     Inherits System.Windows.Forms.Form
 
+    Private ReadOnly RecordNumToolTip As New ToolTip
+
     Public Sub showInvoiceProfit()
 
         Try
@@ -223,7 +225,7 @@ Partial Public Class FrmMaterialsInvoice
         BtnSave.Text = IIf(BtnNew.Enabled, getLanguage(51), getLanguage(48))
         BtnLock.Text = IIf(CBool(BtnLock.Tag), getLanguage(348), getLanguage(347))
 
-        Dim TooL As New ToolTip
+        Dim TooL As ToolTip = RecordNumToolTip
         TooL.RemoveAll()
         TooL.SetToolTip(TxtRecordNum, BtnSave.Tag)
 
@@ -318,6 +320,7 @@ Partial Public Class FrmMaterialsInvoice
         End If
         ' Disposing here also closes the form when this is called directly from the Escape
         ' handler.
+        RecordNumToolTip.Dispose()
         Me.Dispose()
     End Sub
 
