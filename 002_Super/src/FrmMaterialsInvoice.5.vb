@@ -24,7 +24,7 @@ Partial Public Class FrmMaterialsInvoice
                 Total = ModFunction.getNumber(DgvDetails.Rows(e.RowIndex).Cells("ColPrice").Value) * ModFunction.getNumber(DgvDetails.Rows(e.RowIndex).Cells("ColCount").Value)
 
             Else
-                Price = ModFunction.getNumber(DgvDetails.Rows(e.RowIndex).Cells("ColTotal").Value) / ModFunction.getNumber(DgvDetails.Rows(e.RowIndex).Cells("ColCount").Value)
+                If ModFunction.getNumber(DgvDetails.Rows(e.RowIndex).Cells("ColCount").Value) > 0 Then Price = ModFunction.getNumber(DgvDetails.Rows(e.RowIndex).Cells("ColTotal").Value) / ModFunction.getNumber(DgvDetails.Rows(e.RowIndex).Cells("ColCount").Value)
                 Total = ModFunction.getNumber(DgvDetails.Rows(e.RowIndex).Cells("ColTotal").Value)
             End If
             ' The discount is a percent of the total. A total of 50 at 10 percent gives a discount
@@ -125,9 +125,9 @@ Partial Public Class FrmMaterialsInvoice
                             ' Only a positive default discount overwrites the cell, so a zero
                             ' leaves any discount already entered.
                             If Dt(0)("Discount") > 0 Then DgvDetails.Rows(DgvDetails.CurrentCell.RowIndex).Cells("ColDiscount").Value = Dt(0)("Discount")
-                            ' Price types 5 and 6 are taken as returned. Every other type, 7 and 8
-                            ' included, is converted from the material's currency.
-                            If Val(LnkPriceType.Tag) <> 5 And Val(LnkPriceType.Tag) <> 6 Then
+                            ' Price types 5 to 8 are taken as returned. Every other type is
+                            ' converted from the material's currency.
+                            If Val(LnkPriceType.Tag) <> 5 And Val(LnkPriceType.Tag) <> 6 And Val(LnkPriceType.Tag) <> 7 And Val(LnkPriceType.Tag) <> 8 Then
                                 Dim mte As Integer = 0
                                 Dim Exch As Double = ModFunction.getExchangeRate(Dt(0)("MaterialCurrencyId"), CmbCurrency.SelectedValue, mte, ModFunction.KindPrice.Breakeven, ModValues.currentLoginBranchId, 0, ModValues.currentLoginUserId, Nothing)
                                 ' getExchangeRate sets mte. Zero means multiply by the rate and
