@@ -64,16 +64,21 @@ Partial Public Class FrmMaterialsInvoice
             DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColPrice Or
             DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColDiscount Or
             DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColNote Then
+            RemoveHandler CType(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
+            RemoveHandler CType(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
             AddHandler CType(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
             AddHandler CType(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
         End If
         If DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColMaterial Then
+            RemoveHandler CType(e.Control, TextBox).PreviewKeyDown, AddressOf TextColumn_PreviewKeyDown
             AddHandler CType(e.Control, TextBox).PreviewKeyDown, AddressOf TextColumn_PreviewKeyDown
         End If
     End Sub
     Private Sub DgvExpenses_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles DgvExpenses.EditingControlShowing
         If DgvExpenses.Columns(DgvExpenses.CurrentCell.ColumnIndex) Is ColExDiscount Or
             DgvExpenses.Columns(DgvExpenses.CurrentCell.ColumnIndex) Is ColExAdded Then
+            RemoveHandler CType(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
+            RemoveHandler CType(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
             AddHandler CType(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
             AddHandler CType(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
         End If
@@ -211,17 +216,17 @@ Partial Public Class FrmMaterialsInvoice
         For Each row As DataGridViewRow In DgvExpenses.Rows
             Dim _discountPrice, _discountValue As Double
             Dim _methodPrice As Integer = 0
-            ' _methodPrice starts at 0. When it is 0 the added amount is multiplied by the rate,
-            ' otherwise divided, so an addition of 50 at rate 4 becomes 200 or 12.5. The discount
-            ' amount is taken as entered, without conversion.
+            ' _methodPrice starts at 0. When it is 0 the discount or added amount is multiplied by
+            ' the rate, otherwise divided, so an addition of 50 at rate 4 becomes 200 or 12.5. The
+            ' discount amount is converted the same way.
             _discountPrice = getExchangeRate(Val(row.Cells("ColExCurrency").Value), CmbCurrency.SelectedValue, _methodPrice,
                                              ModFunction.KindPrice.Breakeven, ModValues.currentLoginBranchId,
                                              CmbAccount.SelectedValue, ModValues.currentLoginUserId, Nothing)
             _discountValue = 0
             If _methodPrice = 0 Then
-                _discountValue = getNumber(row.Cells("ColExDiscount").Value) + (getNumber(row.Cells("ColExAdded").Value) * _discountPrice)
+                _discountValue = (getNumber(row.Cells("ColExDiscount").Value) + getNumber(row.Cells("ColExAdded").Value)) * _discountPrice
             Else
-                _discountValue = getNumber(row.Cells("ColExDiscount").Value) + (getNumber(row.Cells("ColExAdded").Value) / _discountPrice)
+                _discountValue = (getNumber(row.Cells("ColExDiscount").Value) + getNumber(row.Cells("ColExAdded").Value)) / _discountPrice
             End If
             _dt.Rows.Add(getNumber(row.Cells("ColExDiscount").Value),
                                        getNumber(row.Cells("ColExAdded").Value),
