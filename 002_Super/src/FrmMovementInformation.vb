@@ -84,7 +84,7 @@ Public Class FrmMovementInformation
         ' Lock, Cancel and Confirm are trimmed, so they must not be Nothing; an empty name leaves
         ' that column out. Entry_ID is left out only when it is Nothing. Only the row whose ID
         ' equals MovementId is asked for.
-        Dim Rst As SqlClient.SqlDataReader = ClsDb.GetRecords(TableName, Fields.DateTime & ", " & Fields.No & ", " & Fields.Branch & ", " & Fields.User & IIf(Fields.Lock.Trim.Length = 0, "", ", " & Fields.Lock) & IIf(Fields.Cancel.Trim.Length = 0, "", ", " & Fields.Cancel) & IIf(Fields.Confirm.Trim.Length = 0, "", ", " & Fields.Confirm) & IIf(Fields.Entry_ID Is Nothing, "", ", " & Fields.Entry_ID) & IIf(ExtraFieldNames.Trim.Length = 0, "", ", " & ExtraFieldNames), "ID=" & MovementId, "")
+        Using Rst As SqlClient.SqlDataReader = ClsDb.GetRecords(TableName, Fields.DateTime & ", " & Fields.No & ", " & Fields.Branch & ", " & Fields.User & IIf(Fields.Lock.Trim.Length = 0, "", ", " & Fields.Lock) & IIf(Fields.Cancel.Trim.Length = 0, "", ", " & Fields.Cancel) & IIf(Fields.Confirm.Trim.Length = 0, "", ", " & Fields.Confirm) & IIf(Fields.Entry_ID Is Nothing, "", ", " & Fields.Entry_ID) & IIf(ExtraFieldNames.Trim.Length = 0, "", ", " & ExtraFieldNames), "ID=" & MovementId, "")
         ' With no matching row, the list shows only its column headers.
         If Rst.HasRows Then
             Rst.Read()
@@ -129,6 +129,7 @@ Public Class FrmMovementInformation
                 Next
             End If
         End If
+        End Using
     End Sub
 
 #End Region

@@ -5,6 +5,7 @@
 Namespace Global.System.Data.SqlClient
 
     Public Class SqlDataReader
+        Implements IDisposable
         Private ReadOnly Table As DataTable
         Private ReadOnly Reader As DataTableReader
 
@@ -37,6 +38,10 @@ Namespace Global.System.Data.SqlClient
 
         Public Sub Close()
             Reader.Close()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Close()
         End Sub
     End Class
 
