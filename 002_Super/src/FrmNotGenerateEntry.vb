@@ -144,6 +144,7 @@ Public Class FrmNotGenerateEntry
         ' The form only becomes visible when the permission for that kind grants Read.
         If Permission.Read = False Then
             MsgBox(getLanguage(364), MsgBoxStyle.Exclamation + msgBoxAlignment(), getLanguage(161))
+            If FormSource IsNot Nothing Then FormSource.Dispose()
         Else
             If FormSource IsNot Nothing Then
                 With FormSource
