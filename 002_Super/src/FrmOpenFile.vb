@@ -57,8 +57,9 @@ Public Class FrmOpenFile
     End Sub
 
     Private Sub FillFileList()
-        Dim sHistoryFile As New System.IO.StreamReader((Application.StartupPath & "\Recent.txt"))
         LstFiles.Items.Clear()
+        If Not File.Exists(Application.StartupPath & "\Recent.txt") Then Exit Sub
+        Dim sHistoryFile As New System.IO.StreamReader((Application.StartupPath & "\Recent.txt"))
         Do
             Dim sFile As String = sHistoryFile.ReadLine
             If sFile <> "" Then
