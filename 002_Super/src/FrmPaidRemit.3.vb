@@ -89,6 +89,7 @@ Partial Public Class FrmPaidRemit
             frmRptViewer.Show()
         Else
             ClsReport.PrintReport(frmRptViewer.RptViewer.LocalReport, ClsSetting.PrinterName)
+            frmRptViewer.Dispose()
         End If
 
         frmRptViewer = Nothing
@@ -189,6 +190,7 @@ Partial Public Class FrmPaidRemit
             CmbReceiver.Focus()
             EnabledState()
         End If
+        FrmSearch.Dispose()
     End Sub
     Private Sub FillBaseData()
 
