@@ -41,6 +41,7 @@ Partial Public Class FrmReceiptRemit
             'No Show Print View
             'Direct Print Report
             ClsReport.PrintReport(frm.RptViewer.LocalReport, ClsSetting.PrinterName)
+            frm.Dispose()
         End If
         ' This only drops the local reference; a viewer opened with Show stays on screen.
         frm = Nothing
