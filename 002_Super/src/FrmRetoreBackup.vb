@@ -17,9 +17,12 @@ Public Class FrmRetoreBackup
             If ClsDbManagement.RestoreDataBase(Me.txtFileName.Text, lblDatabase.Text, mdfname, ClsDbManagement.Database_LogFilepath, filelogicalname, logfilelogicalname) Then
                 MessageBox.Show(ModValues.getLanguage(699), ModValues.getLanguage(697), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
                 Me.Dispose()
+            Else
+                BtnRestore.Enabled = True
             End If
         Catch ex As Exception
-            MsgBox("Restore Operation not Successfully", MsgBoxStyle.Critical, Nothing)
+            BtnRestore.Enabled = True
+            MsgBox("Restore Operation not Successfully" & vbCrLf & ex.Message, MsgBoxStyle.Critical, Nothing)
         End Try
 
     End Sub
@@ -36,7 +39,7 @@ Public Class FrmRetoreBackup
     End Sub
 
     Private Sub btnBrowse_Click(sender As Object, e As EventArgs) Handles btnBrowse.Click
-        Dim openFile As New OpenFileDialog
+        Using openFile As New OpenFileDialog
 
         openFile.InitialDirectory = "c:\"
         openFile.Filter = "Super bak files (*.bak)|*.bak|All files (*.*)|*.*"
@@ -59,6 +62,7 @@ Public Class FrmRetoreBackup
             End If
 
         End If
+        End Using
     End Sub
 
 End Class
