@@ -38,6 +38,7 @@ Public Class FrmTellers
             ' and delete all branch on it.
             BtnSave.Tag = ds.Item("ID")
         End While
+        ds.Close()
         'Read Branch currencies
         LstCurrencies.Items.Clear()
         ' Rebuilds the available list with this teller's ID, replacing what Control_LostFocus
@@ -46,6 +47,7 @@ Public Class FrmTellers
         While ds.Read
             LstCurrencies.Items.Add(ds.Item("currency_name").ToString).Tag = ds.Item("Currecny_ID")
         End While
+        ds.Close()
         'Read selected currencies
         LstTellerCurrencies.Items.Clear()
         ' Ordered by Currency_Order, which save writes from list position, so the list shows the
@@ -54,6 +56,7 @@ Public Class FrmTellers
         While ds.Read
             LstTellerCurrencies.Items.Add(ds.Item("currency_name").ToString).Tag = ds.Item("Currency_ID")
         End While
+        ds.Close()
         EnabledState()
     End Sub
     Private Sub Enter_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _
@@ -356,7 +359,12 @@ Public Class FrmTellers
         list.ImageSize = New System.Drawing.Size(30, 30)
         RotateImageRightLayout(Image)
         list.Images.Add(Image)
+        ' Creating the handle copies the picture into the list, so the file image can be released.
+        Dim listHandle As IntPtr = list.Handle
+        Image.Dispose()
+        Dim oldList As ImageList = Me.LstTellers.StateImageList
         Me.LstTellers.StateImageList = list
+        If oldList IsNot Nothing Then oldList.Dispose()
         ds = GetRecords("Tb_ExcTeller", "ID, Teller_Desc, IS_Active", "Branch_ID = " & CmbBranch.SelectedValue, "")
         LstTellers.Items.Clear()
         While ds.Read
