@@ -303,7 +303,7 @@ Public Class FrmTrailBalance
                                                                End Sub)
                                                  Catch ex As Exception
 
-                                                     Me.Invoke(Sub()
+                                                     SafeInvoke(Sub()
                                                                    If Controls.Find("waitTitle", True).Length > 0 Then
                                                                        Controls.Find("waitTitle", True)(0).Text = getLanguage(1009)
                                                                        Controls.Find("waitTitle", True)(0).Text += vbCrLf & ex.Message
@@ -312,7 +312,7 @@ Public Class FrmTrailBalance
                                                                End Sub)
                                                  Finally
 
-                                                     Me.Invoke(Sub()
+                                                     SafeInvoke(Sub()
                                                                    'Stop stopwatch And set the Form Text total number of seconds
                                                                    Dim endTime As DateTime = DateTime.UtcNow
                                                                    ' The Finally block runs on both success and
@@ -327,6 +327,17 @@ Public Class FrmTrailBalance
                 FillThread.Start()
             End If
         End If
+    End Sub
+
+    Private Sub SafeInvoke(Action As Action)
+        If Me.IsDisposed OrElse Not Me.IsHandleCreated Then
+            Exit Sub
+        End If
+        Try
+            Me.Invoke(Action)
+        Catch ex As ObjectDisposedException
+        Catch ex As InvalidOperationException
+        End Try
     End Sub
 
     ''' <summary>
@@ -449,7 +460,7 @@ Public Class FrmTrailBalance
         If AnswerAllCurrEqual = MsgBoxResult.Cancel Then
             Exit Sub
         End If
-        If AnswerAllCurrEqual = vbYes Then
+        If AnswerAllCurrEqual = vbYes AndAlso DgvAccounts.Templates(0).DataSource IsNot Nothing Then
             Dim LastAccId As Integer = 0
             Dim LastAccName As String = ""
             ' Rows with CreditBalance - DebtBalance <= 0, including balanced rows, go on the debit
