@@ -97,6 +97,8 @@ Public Class FrmUpdate
 
                         FilesList(FilesList.Length - 1) = Reader.ReadLine()
                     End While
+                    Reader.Close()
+                    If FilesList Is Nothing Then FilesList = New String() {}
 
                     Me.Progress.Minimum = 0
                     Me.Progress.Maximum = FilesList.Length
@@ -166,6 +168,8 @@ Public Class FrmUpdate
             ' A failed build does not stop later builds from running.
             IsSuccess = IsSuccess And LocalSuccess
         Next
+
+        Me.LblBuildDatabase.Text = ClsDb.GetDataTable("Tb_ReleaseHistory", "ISNULL(MAX(V_Build), 0)", "", "")(0)(0)
 
         Me.BtnUpdate.Enabled = True
 
