@@ -134,7 +134,8 @@ Module ModFunction
         Else
             con = ClsDb.Connect
         End If
-        If con.State = ConnectionState.Closed Then con.Open()
+        Dim openedHere As Boolean = (con.State = ConnectionState.Closed)
+        If openedHere Then con.Open()
         Dim Cmd As New SqlCommand(CommandStr, con)
         Dim dr As SqlDataReader = Cmd.ExecuteReader()
         While dr.Read
@@ -142,7 +143,7 @@ Module ModFunction
             ExchangePrice = dr("Price")
         End While
         dr.Close()
-        con.Close()
+        If openedHere Then con.Close()
         Return ExchangePrice
     End Function
 
@@ -525,7 +526,9 @@ Module ModFunction
             MsgBox(getLanguage(364), MsgBoxStyle.Exclamation + msgBoxAlignment, getLanguage(161))
             Exit Sub
         End If
-        Dim ID As Integer = ClsDb.GetDataTable("Tb_AccEntry", "ID", "Cancel_Status=0 and KindEntry=" & KindEntry & " and MoveID = " & Move_ID, "")(0)(0)
+        Dim dtEntry = ClsDb.GetDataTable("Tb_AccEntry", "ID", "Cancel_Status=0 and KindEntry=" & KindEntry & " and MoveID = " & Move_ID, "")
+        If dtEntry.Rows.Count = 0 Then Exit Sub
+        Dim ID As Integer = dtEntry(0)(0)
         Dim Entry = New FrmEntryReview(Val(ID), permission)
         Entry.MdiParent = FrmMain
         Entry.Show()
@@ -721,6 +724,9 @@ Module ModFunction
             ElseIf col - 26 - 26 - 26 <= 26 Then
                 result = result & "C"
                 col = (col - 26 - 26 - 26)
+            Else
+                result = result & convertNumberColumnToChar((col - 1) \ 26)
+                col = (col - 1) Mod 26 + 1
             End If
 
         End While
