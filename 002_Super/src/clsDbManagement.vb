@@ -167,7 +167,7 @@ Public Class ClsDbManagement
             Return True
         Catch ex As Exception
 
-            MsgBox(ex)
+            MsgBox(ex.Message)
 
             Return False
         End Try
@@ -300,6 +300,7 @@ Public Class ClsDbManagement
 
             Dim cmd As New SqlCommand
             cmd.Connection = ClsDb.Connect
+            cmd.CommandTimeout = 0
             cmd.Connection.ChangeDatabase("master")
             cmd.CommandText = sqlSTR
             cmd.Parameters.AddWithValue("@DestinationDatabaseName", destinationDatabaseName)
@@ -313,7 +314,7 @@ Public Class ClsDbManagement
             Return True
 
         Catch ex As Exception
-            MsgBox(ex)
+            MsgBox(ex.Message)
             Return False
 
         End Try
@@ -351,7 +352,7 @@ Public Class ClsDbManagement
         Catch ex As Exception
 
 
-            MsgBox(ex)
+            MsgBox(ex.Message)
 
 
         End Try
@@ -411,11 +412,15 @@ Public Class ClsDbManagement
             DbTable.Columns.Add("LogFiles")
             If srv.Databases.Count > 0 Then
                 For Each db As Database In srv.Databases
-                    If Not db.IsSystemObject And Not db.IsDatabaseSnapshotBase Then
-                        ' Only the first log file of each database is listed.
-                        DbTable.Rows.Add(New Object() {db.ID, db.Name, db.CreateDate, db.PrimaryFilePath, db.LogFiles(0).FileName})
+                    Try
+                        If Not db.IsSystemObject And Not db.IsDatabaseSnapshotBase Then
+                            ' Only the first log file of each database is listed.
+                            DbTable.Rows.Add(New Object() {db.ID, db.Name, db.CreateDate, db.PrimaryFilePath, db.LogFiles(0).FileName})
 
-                    End If
+                        End If
+                    Catch
+                        ' A database whose properties cannot be read is left out of the list.
+                    End Try
                 Next
                 If DbTable.Rows.Count > 0 Then
                     Return DbTable
@@ -427,7 +432,7 @@ Public Class ClsDbManagement
             End If
 
         Catch ex As Exception
-            MessageBox.Show("Could not find any User database", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return Nothing
         End Try
 
