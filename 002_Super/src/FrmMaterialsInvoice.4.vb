@@ -367,7 +367,7 @@ Partial Public Class FrmMaterialsInvoice
                     Else
                         Label14.Text = Label14.Tag & " (" & getLanguage(55) & ")"
                     End If
-                    TxtAccountBalance.Tag = Math.Ceiling(balance)
+                    TxtAccountBalance.Tag = Math.Sign(balance) * Math.Ceiling(Math.Abs(balance))
                     TxtAccountBalance.Text = Format(Math.Ceiling(Math.Abs(balance)), getFormatNumber(False))
                 End If
             End If
