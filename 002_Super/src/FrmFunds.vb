@@ -29,7 +29,7 @@ Public Class FrmFunds
         ' the text "1/1/1".
         cmdCurrencies.Parameters.AddWithValue("@FromDate", IIf(DtpFromDate.Checked, DtpFromDate.Value, "1/1/1"))
         ' ToDate is sent as yyyy/MM/dd text, so its time of day is dropped.
-        cmdCurrencies.Parameters.AddWithValue("@ToDate", DtpToDate.Value.ToString("yyyy/MM/dd"))
+        cmdCurrencies.Parameters.AddWithValue("@ToDate", DtpToDate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
         cmdCurrencies.Parameters.AddWithValue("@ShowPreBalance", IIf(ChkShowPreviousBalance.Checked, 1, 0))
 
         Dim tblCurrencies = New DataSet

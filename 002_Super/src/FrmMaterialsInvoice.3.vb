@@ -158,8 +158,8 @@ Partial Public Class FrmMaterialsInvoice
 
             Dim _MaterialRows As DataTable = ClsDb.ExecuteQueryResultTable(
                     "SELECT dbo.F_GetBalanceMaterial(" & Val(DgvDetails.Rows(RowIndex).Cells("ColMaterial").Tag) & ", " & UnitIndex & ", " & DgvDetails.Rows(RowIndex).Cells("ColStore").Value & ") Balance, " &
-                            "dbo.F_GetLastPriceMaterial(" & Val(DgvDetails.Rows(RowIndex).Cells("ColMaterial").Tag) & ", " & UnitIndex & ", 0, " & CmbCurrency.SelectedValue & ", " & currentLoginBranchId & ", '" & DtpDate.Value.ToString("yyyy/MM/dd") & "', 0) LastPrice, " &
-                            "dbo.F_GetAveragePriceMaterial(" & Val(DgvDetails.Rows(RowIndex).Cells("ColMaterial").Tag) & ", " & UnitIndex & ", 0, " & CmbCurrency.SelectedValue & ", " & currentLoginBranchId & ", '" & DtpDate.Value.ToString("yyyy/MM/dd") & "') AveragePrice")
+                            "dbo.F_GetLastPriceMaterial(" & Val(DgvDetails.Rows(RowIndex).Cells("ColMaterial").Tag) & ", " & UnitIndex & ", 0, " & CmbCurrency.SelectedValue & ", " & currentLoginBranchId & ", '" & DtpDate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) & "', 0) LastPrice, " &
+                            "dbo.F_GetAveragePriceMaterial(" & Val(DgvDetails.Rows(RowIndex).Cells("ColMaterial").Tag) & ", " & UnitIndex & ", 0, " & CmbCurrency.SelectedValue & ", " & currentLoginBranchId & ", '" & DtpDate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) & "') AveragePrice")
 
             ' The header shows the balance in the row's store and, unless hidden by the menu, the
             ' last purchase price.

@@ -106,11 +106,11 @@ Public Class FrmTransactions
         Dim array(5) As String
         If Me.DtpFromDate.Checked And Me.DtpToDate.Checked Then
             ' Dates are compared without the time part, and both ends of the range are included.
-            array(0) = "CONVERT(DATE, Tran_Date) BETWEEN '" & Format(Me.DtpFromDate.Value, "yyyy/MM/dd") & "' AND '" & Format(Me.DtpToDate.Value, "yyyy/MM/dd") & "'"
+            array(0) = "CONVERT(DATE, Tran_Date) BETWEEN '" & Me.DtpFromDate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & Me.DtpToDate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) & "'"
         ElseIf Me.DtpFromDate.Checked And Not Me.DtpToDate.Checked Then
-            array(0) = "CONVERT(DATE, Tran_Date) >= '" & Format(Me.DtpFromDate.Value, "yyyy/MM/dd") & "'"
+            array(0) = "CONVERT(DATE, Tran_Date) >= '" & Me.DtpFromDate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) & "'"
         ElseIf Not Me.DtpFromDate.Checked And Me.DtpToDate.Checked Then
-            array(0) = "CONVERT(DATE, Tran_Date) <= '" & Format(Me.DtpToDate.Value, "yyyy/MM/dd") & "'"
+            array(0) = "CONVERT(DATE, Tran_Date) <= '" & Me.DtpToDate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) & "'"
         Else
             array(0) = ""
         End If
