@@ -104,7 +104,7 @@ Public Module ClsReport
         Dim Viewer As New FrmPrintViewer({New ReportDataSource("DataSet1", ClsDb.GetDataTable(View, "*", "ID = @0", "", {Id}))}, False)
         Viewer.RptViewer.LocalReport.ReportPath = CreateReportWithFormat(ReportFile, Application.StartupPath & "\report\", Parameters)
         Viewer.RptViewer.RefreshReport()
-        If ClsOption.GetOptionScalar(IntOption.ShowDialog) Then Viewer.Show() Else PrintReport(Viewer.RptViewer.LocalReport, ClsSetting.PrinterName)
+        If ClsOption.GetOptionScalar(IntOption.ShowDialog) Then Viewer.Show() Else PrintReport(Viewer.RptViewer.LocalReport, ClsSetting.PrinterName) : Viewer.Dispose()
     End Sub
 
     ''' <summary>

@@ -218,6 +218,7 @@ Public Class FrmCarsExpensesInquiry
             Frm.Show()
         Else
             ClsReport.PrintReport(Frm.RptViewer.LocalReport, ClsSetting.PrinterName)
+            Frm.Dispose()
         End If
         Frm = Nothing
 

@@ -133,6 +133,7 @@ Public Class FrmMaterialsExceededBalance
                 printReport.Show()
             Else
                 ClsReport.PrintReport(printReport.RptViewer.LocalReport, PrinterName)
+                printReport.Dispose()
             End If
             printReport = Nothing
             '-------------------------------------------------------------------------------------------

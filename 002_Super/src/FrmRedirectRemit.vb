@@ -124,9 +124,10 @@ Partial Public Class FrmRedirectRemit
     Private Sub Pay_SearchRequest() Handles Pay.SearchRequest
         Dim FrmSearch As New FrmSearchRemitToPaid()
         FrmSearch.RemitGeneralNo = RemitGeneralNo
-        If FrmSearch.ShowDialog <> DialogResult.OK Then Exit Sub
+        If FrmSearch.ShowDialog <> DialogResult.OK Then FrmSearch.Dispose() : Exit Sub
         RemitId = Val(FrmSearch.SelectedRow.Tag)
         RemitGeneralNo = Val(FrmSearch.SelectedRow.Cells(FrmSearch.ColGeneralNo.Index).Value)
+        FrmSearch.Dispose()
         Pay.ShowRemit(RemitId)
         Pay.EnabledState()
         TxtRedDeserve.Focus()
