@@ -41,7 +41,7 @@ Public Class FrmCarsExpensesInquiry
     Private Sub FrmCarsExpensesInquiry_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             If MessageQuestionCloseWindows() = MsgBoxResult.Yes Then
-                MyBase.Dispose()
+                Close()
             End If
         End If
     End Sub

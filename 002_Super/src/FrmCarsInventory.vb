@@ -31,7 +31,7 @@ Public Class FrmCarsInventory
     Private Sub FrmCarsInventory_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             If MessageQuestionCloseWindows() = MsgBoxResult.Yes Then
-                Dispose()
+                Close()
             End If
         End If
     End Sub

@@ -36,7 +36,7 @@ Public Class FrmTrailBalance
     Private Sub FrmTrailBalance_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = System.Windows.Forms.Keys.Escape Then
             If MessageQuestionCloseWindows() = vbYes Then
-                Me.Dispose()
+                Me.Close()
             End If
         End If
     End Sub
