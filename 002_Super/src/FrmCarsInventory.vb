@@ -158,12 +158,15 @@ Public Class FrmCarsInventory
                                                  Catch ex As Exception
                                                      ' On failure the wait panel is left in place and its
                                                      ' title is turned red with the error text.
+                                                     Try
                                                      Invoke(Sub()
                                                                 If Controls.Find("waitTitle", True).Length > 0 Then
                                                                     Controls.Find("waitTitle", True)(0).Text = getLanguage(1009)
                                                                     Controls.Find("waitTitle", True)(0).ForeColor = colorRed
                                                                 End If
                                                             End Sub)
+                                                     Catch ex2 As InvalidOperationException
+                                                     End Try
                                                  End Try
                                              End Sub)
         ThreadFillDgv.Start()

@@ -87,6 +87,7 @@ Public Class FrmMaterialsExceededBalance
             ' The fill runs off the UI thread, and every control access below goes through Invoke
             ' because controls may only be touched from their own thread.
             Dim thr As New Thread(New ThreadStart(Sub()
+                                                      Try
                                                       da.Fill(ds)
                                                       DgvDetails.Invoke(Sub()
                                                                             ' The grid columns bind by DataPropertyName to the
@@ -99,6 +100,8 @@ Public Class FrmMaterialsExceededBalance
                                                                     ' bound.
                                                                     Me.Controls.RemoveByKey("waitPanal")
                                                                 End Sub)
+                                                      Catch ex As InvalidOperationException
+                                                      End Try
                                                   End Sub))
             thr.Start()
         End If
