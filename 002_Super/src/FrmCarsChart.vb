@@ -51,7 +51,9 @@ Public Class FrmCarsChart
         A.Images.Add(Image.FromFile(Application.StartupPath & "/img/form/tree_item.png"))
         A.Images.Add(Image.FromFile(Application.StartupPath & "/img/form/car.png"))
         A.ColorDepth = ColorDepth.Depth32Bit
+        Dim OldList As ImageList = TreCars.ImageList
         TreCars.ImageList = A
+        If OldList IsNot Nothing Then OldList.Dispose()
         ClsDb.FillTree(TreCars, "Tb_Car", "CarNo + ' ' + CarName", "Id", "CarParent", {"CarLevel=1", "CarLevel=2"}, {"CarLevel=1", "CarLevel=2"}, "")
         TreCars.SelectedNode = Nothing
         ' Clearing SelectedNode is followed by a direct AfterSelect call, so the buttons and menu

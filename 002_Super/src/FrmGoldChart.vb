@@ -63,7 +63,9 @@ Public Class FrmGoldChart
         Il.Images.Add(Image.FromFile(Application.StartupPath & "/img/MaterialLevel3.png"))
         Il.ColorDepth = ColorDepth.Depth32Bit
 
+        Dim OldList As ImageList = TreItems.ImageList
         TreItems.ImageList = Il
+        If OldList IsNot Nothing Then OldList.Dispose()
         FillTree(TreItems, "Tb_Gold", "No + ' ' + Name", "Id", "Parent", {"Level=1", "Level=2", "Level=3"}, {"Level=1", "Level=2", "Level=3"}, "")
         TreItems.SelectedNode = Nothing
         ' Setting SelectedNode to Nothing may not raise AfterSelect, so the handler is called

@@ -64,7 +64,9 @@ Public Class FrmMaterialsChart
         Images.Images.Add(Image.FromFile(Application.StartupPath & "/img/MaterialLevel1.png"))
         Images.Images.Add(Image.FromFile(Application.StartupPath & "/img/MaterialLevel3.png"))
         Images.ColorDepth = ColorDepth.Depth32Bit
+        Dim OldList As ImageList = TreMaterials.ImageList
         TreMaterials.ImageList = Images
+        If OldList IsNot Nothing Then OldList.Dispose()
         Call FillTree(TreMaterials, "Tb_Material", "MaterialNo + ' ' + MaterialName", "Id", "MaterialParent", {"MaterialLevel=1", "MaterialLevel=2", "MaterialLevel=3"}, {"MaterialLevel=1", "MaterialLevel=2", "MaterialLevel=3"}, "")
         ' Clearing the selection and then calling the handler directly puts every button into its
         ' no-selection state after a reload. The handler reads only TreMaterials, so Nothing
