@@ -87,15 +87,15 @@ Public Class AccountsTest
             For Each Acc As Integer In {Expense, Revenue}
                 Grid.Rows(Grid.Rows.Add()).Cells("ColAccount").Tag = Acc
             Next
+            Grid("ColCurrency", 1).Value = Foreign
             StringAssert.Contains(getLanguage(170), Said(Frm.BtnSave))
         End Using
         Assert.AreEqual(Expense + Revenue, Value("SELECT sum(AccountId) FROM Tb_Closing_Template WHERE BranchId = @0", currentLoginBranchId))
         Using Frm As New FrmAccountsClosingTemplate
             Frm.Show()
             Dim Grid As DataGridView = Frm.DgvDetails
-            CollectionAssert.AreEquivalent({"99 AT expense", "99 AT revenue", ""}, Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("ColAccount").Value & ""))
-            ' The new row shows no currency (its list first met there), a row read back all currencies.
-            Assert.AreEqual({"", getLanguage(547)}, {Grid("ColCurrency", 2).FormattedValue, Grid("ColCurrency", 0).FormattedValue})
+            ' The new row shows no currency (its list first met there), a row saved without one all currencies.
+            CollectionAssert.AreEquivalent({"99 AT expense|" & getLanguage(547), "99 AT revenue|AccountsTest", "|"}, Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("ColAccount").Value & "|" & r.Cells("ColCurrency").FormattedValue))
         End Using
     End Sub
 

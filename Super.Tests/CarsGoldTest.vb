@@ -158,6 +158,7 @@ Public Class CarsGoldTest
         End Using
         Using Frm As New FrmCarsExpensesInquiry(New ClsPermission(currentLoginUserId, 7305, currentLoginBranchId))
             Frm.Show()
+            Assert.AreEqual(New Date(Today.Year, Today.Month, 1), Frm.DtpFromDate.Value)
             Frm.TxtCard.Text = Card2
             Frm.BtnDisplay.PerformClick()
             Dim Table As DataTable = Frm.DgvDetails.DataSource
