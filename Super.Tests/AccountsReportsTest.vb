@@ -85,12 +85,12 @@ Public Class AccountsReportsTest
         End Using
     End Sub
 
-    ' Print, its question answered No (one line per account): the preview shows the report's name and rows.
-    <Test>
-    Public Sub ThePrintedTrialBalanceShowsItsNameAndALinePerAccount()
-        Using Frm As FrmTrailBalance = TrialBalance(Nothing)
+    ' Print, its question answered No, or Yes with one currency checked (no lines per currency then): the preview shows the report's name and a line per account.
+    <TestCase(False), TestCase(True)>
+    Public Sub ThePrintedTrialBalanceShowsItsNameAndALinePerAccount(ByVal OneCurrency As Boolean)
+        Using Frm As FrmTrailBalance = TrialBalance(Sub(f) If OneCurrency Then CType(C(f, "LstCurrency"), ListView).Items.Cast(Of ListViewItem).ToList.ForEach(Sub(i) i.Checked = i.Tag = Usd))
             Dim Answer As New Timer With {.Interval = 50, .Enabled = True}
-            AddHandler Answer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToList.ForEach(Sub(Box) Box.DialogResult = DialogResult.No)
+            AddHandler Answer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToList.ForEach(Sub(Box) Box.DialogResult = If(OneCurrency, DialogResult.Yes, DialogResult.No))
             Click(Frm, "BtnPrint")
             Answer.Dispose()
             Using Viewer As FrmPrintViewer = Application.OpenForms.OfType(Of FrmPrintViewer).Last

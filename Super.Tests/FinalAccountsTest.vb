@@ -30,6 +30,13 @@ Public Class FinalAccountsTest
             Credit = CType(C(Frm, "DgvFinalCredit"), RadGridView).DataSource
             Assert.AreEqual(3000, Credit.Select("ID = 301")(0)("Exch_Balance"))
             Assert.AreEqual({103000, 103000, 0}, Array.ConvertAll({"LblTotalDebit", "LblTotalCredit", "LblDifference"}, Function(l) N(C(Frm, l).Text)))
+            Assert.AreEqual(getLanguage(61), C(Frm, "Label13").Text)
+            ' A year without entries, the balanced accounts left out: the profit's nil line alone, no sub-accounts.
+            CType(C(Frm, "ChkShowBalanced"), CheckBox).Checked = False
+            Dates(Frm, 2000)
+            Click(Frm, "BtnPreview")
+            Dim Sides As RadGridView = C(Frm, "DgvFinalCredit")
+            Assert.AreEqual({1, 0}, {Sides.DataSource.Rows.Count, Sides.Templates(0).DataSource.Rows.Count})
         End Using
     End Sub
 End Class
