@@ -49,7 +49,7 @@ Friend MustInherit Class ClsRemitScreen
         Loop
         Frm = Screen
         ' The owner names the window's own events for the receipt and the paying screen only.
-        If Kind = 71 OrElse Kind = 76 Then
+        If Kind = IntVoucherEntry.Rem_Storage OrElse Kind = 76 Then
             AddHandler Frm.Activated, AddressOf Frm_Activated
             AddHandler Frm.FormClosing, AddressOf Frm_FormClosing
             AddHandler Frm.KeyDown, AddressOf Frm_KeyDown

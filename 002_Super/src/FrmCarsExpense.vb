@@ -618,7 +618,7 @@ Public Class FrmCarsExpense
         If Not CheckActiveAndCountEntries() Then Exit Sub
         ' With option 8 off, the entry-time check runs only when the date differs from the one
         ' loaded in ReadData.
-        If Not ClsOption.GetOptionScalar(8) Then If Not dateTime = DtpDate.Value Then ClsDb.CheckLastTimeEntryOfDay(DtpDate.Value)
+        If Not ClsOption.GetOptionScalar(OptionField.Allow_Change_Datime_Of_The_Payment_Entry) Then If Not dateTime = DtpDate.Value Then ClsDb.CheckLastTimeEntryOfDay(DtpDate.Value)
         If Not Permission.GetPermissionExceedDateDaily(DtpDate.Value) Then Exit Sub
         If CmbMethod.SelectedIndex = 2 AndAlso CheckData.CheckNo.Trim.Length = 0 Then
             MsgBox(getLanguage(357), vbExclamation + msgBoxAlignment(), getLanguage(161))

@@ -214,7 +214,7 @@ Public Class FrmCarsExpensesInquiry
 
         ' When the option is set the report is previewed, otherwise it goes straight to the
         ' configured printer.
-        If ClsOption.GetOptionScalar(6) Then
+        If ClsOption.GetOptionScalar(IntOption.ShowDialog) Then
             Frm.Show()
         Else
             ClsReport.PrintReport(Frm.RptViewer.LocalReport, ClsSetting.PrinterName)

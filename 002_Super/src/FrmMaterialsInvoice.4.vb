@@ -396,9 +396,9 @@ Partial Public Class FrmMaterialsInvoice
 
     Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles BtnSave.Click
         If Not CheckActiveAndCountEntries() Then Exit Sub
-        ' With option 8 off, the entry-time check runs only when the date was changed from the
+        ' With the option off, the entry-time check runs only when the date was changed from the
         ' one read.
-        If Not ClsOption.GetOptionScalar(8) Then If dateTime <> DtpDate.Value Then ClsDb.CheckLastTimeEntryOfDay(DtpDate.Value)
+        If Not ClsOption.GetOptionScalar(OptionField.Allow_Change_Datime_Of_The_Payment_Entry) Then If dateTime <> DtpDate.Value Then ClsDb.CheckLastTimeEntryOfDay(DtpDate.Value)
         If Not Permission.GetPermissionExceedDateDaily(DtpDate.Value) Then Exit Sub
 
         If CmbMethod.SelectedIndex = 2 AndAlso CheckData.CheckNo.Trim.Length = 0 Then

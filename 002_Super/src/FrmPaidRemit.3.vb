@@ -83,9 +83,9 @@ Partial Public Class FrmPaidRemit
         frmRptViewer.RptViewer.LocalReport.ReportPath = pathReport
         frmRptViewer.RptViewer.RefreshReport()
 
-        ' Option 6 chooses between a preview window and printing straight to the configured
+        ' The option chooses between a preview window and printing straight to the configured
         ' printer.
-        If ClsOption.GetOptionScalar(6) Then
+        If ClsOption.GetOptionScalar(IntOption.ShowDialog) Then
             frmRptViewer.Show()
         Else
             ClsReport.PrintReport(frmRptViewer.RptViewer.LocalReport, ClsSetting.PrinterName)
