@@ -200,10 +200,9 @@ Public Class FrmCarsExpense
         ' The Save label depends on whether a stored voucher is shown.
         BtnSave.Text = IIf(BtnNew.Enabled, getLanguage(51), getLanguage(48))
         BtnLock.Text = IIf(BtnLock.Tag, getLanguage(348), getLanguage(347))
-        Dim ToolTip As ToolTip = RecordToolTip
-        ToolTip.RemoveAll()
+        RecordToolTip.RemoveAll()
         ' The record-number box's tooltip shows the voucher's database id.
-        ToolTip.SetToolTip(TxtRecordNum, BtnSave.Tag)
+        RecordToolTip.SetToolTip(TxtRecordNum, BtnSave.Tag)
     End Sub
 
     ''' <summary>

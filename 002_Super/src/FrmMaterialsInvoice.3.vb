@@ -225,9 +225,8 @@ Partial Public Class FrmMaterialsInvoice
         BtnSave.Text = IIf(BtnNew.Enabled, getLanguage(51), getLanguage(48))
         BtnLock.Text = IIf(CBool(BtnLock.Tag), getLanguage(348), getLanguage(347))
 
-        Dim TooL As ToolTip = RecordNumToolTip
-        TooL.RemoveAll()
-        TooL.SetToolTip(TxtRecordNum, BtnSave.Tag)
+        RecordNumToolTip.RemoveAll()
+        RecordNumToolTip.SetToolTip(TxtRecordNum, BtnSave.Tag)
 
     End Sub
 
