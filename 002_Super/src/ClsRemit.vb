@@ -41,7 +41,7 @@ Friend Class ClsRemit
 
     Public Sub New(ByVal Screen As Form, ByVal RemitKind As Integer, ByVal Id As Long, ByVal Perm As ClsPermission)
         MyBase.New(Screen, RemitKind, Id, Perm, "Tb_Rem_Storage")
-        ' What the owner names for one of the two screens only: on the bank remittance Enter on an
+        ' For one of the two screens only: on the bank remittance Enter on an
         ' account takes its price again and the country list moves on with Enter; on the receipt the
         ' sending account chosen does, and the country and the incoming number show their focus.
         If Kind = 74 Then

@@ -37,9 +37,9 @@ Friend Class ClsRemitPay
     Friend WithEvents DgvResult As DataGridView
     Friend WithEvents ChkShowShowRemittancesPaid As CheckBox
 
-    Public Sub New(ByVal Screen As Form, ByVal PayKind As Integer, ByVal Id As Long, ByVal Perm As ClsPermission, ByVal ParamArray Own() As String)
-        MyBase.New(Screen, PayKind, Id, Perm, "Tb_Rem_Paid", Own)
-        ' What the owner names for some of the screens only: the account typed in and looked up with
+    Public Sub New(ByVal Screen As Form, ByVal PayKind As Integer, ByVal Id As Long, ByVal Perm As ClsPermission, ByVal ParamArray WithoutEvents() As String)
+        MyBase.New(Screen, PayKind, Id, Perm, "Tb_Rem_Paid", WithoutEvents)
+        ' For some of the screens only: the account typed in and looked up with
         ' Enter on the deposit and redirect screens (the paying screen has its own Enter), the agents
         ' of the account chosen and the beneficiary typed in on the redirect screen.
         If Kind <> 76 Then
@@ -398,10 +398,10 @@ Friend Class ClsRemitPay
     End Sub
 
     ''' <summary>
-    ''' Shows the remittance RemitId; a payment of it being read (Own, what that payment settled) is
+    ''' Shows the remittance RemitId; a payment of it being read (PaidByThis, what that payment settled) is
     ''' left out of what was paid, a new one settles all that is left, in the remittance currency.
     ''' </summary>
-    Friend Sub ShowRemit(ByVal RemitId As Integer, Optional ByVal Own As Double = 0)
+    Friend Sub ShowRemit(ByVal RemitId As Integer, Optional ByVal PaidByThis As Double = 0)
         Dim DT As DataTable = ClsDb.GetDataTable("Viw_Rem_ReadyToPay", "*", "ID = @0", "", {RemitId})
         If DT.Rows.Count = 0 Then Exit Sub
         Dim R As DataRow = DT.Rows(0)
@@ -411,7 +411,7 @@ Friend Class ClsRemitPay
         LblRemitCurrency.Tag = R("Currency_ID_Out")
         LblRemitCurrency.Text = R("Out_currency_name")
         LblRemitAmount.Text = Format(R("Total_NoneDelivery"), getFormatNumber(False))
-        LblRemitTotalPaid.Text = Format(R("Total_Paid") - Own, getFormatNumber(False))
+        LblRemitTotalPaid.Text = Format(R("Total_Paid") - PaidByThis, getFormatNumber(False))
         LblRemitReceiptAccount.Tag = R("Account_ID_IN")
         LblRemitReceiptAccount.Text = R("In_Acc_No") & " " & R("In_Acc_Name")
         LblRemitFromBranch.Tag = R("Branch_ID")
@@ -421,7 +421,7 @@ Friend Class ClsRemitPay
         OneRow(CmbBeneficiary, R("Beneficiary_ID"), R("BeneficiaryName").ToString)
         If TxtBeneficiaryPhone IsNot Nothing Then TxtBeneficiaryPhone.Text = R("Beneficiary_Phones").ToString
         If TxtBeneficiaryAddress IsNot Nothing Then TxtBeneficiaryAddress.Text = R("Beneficiary_Address").ToString
-        If Own = 0 Then
+        If PaidByThis = 0 Then
             TxtPayDeserve.Text = Format(R("DeserveAmount"), getFormatNumber(False))
             CmbPayCurrency.SelectedValue = R("Currency_ID_Out")
             SetPrice()

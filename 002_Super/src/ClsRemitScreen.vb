@@ -5,8 +5,8 @@ Imports System.Reflection
 ''' <summary>
 ''' What the handlers of the remittance screens (ClsRemit, ClsRemitPay) share. The screen's controls
 ''' of the names of their WithEvents fields are taken from it (ScreenName gives the name on the
-''' screen); those named in Own are taken without their events, which the screen has for itself or
-''' the owner does not name for it.
+''' screen); those named in WithoutEvents are taken without their events, which the screen handles
+''' itself or which are left unhandled.
 ''' The documents of the screen, rows of Table of the kind Kind in the login branch, are moved
 ''' through with the record buttons, locked, confirmed and cancelled, deleted; the account menu
 ''' serves a box of accounts and a label whose Tag is an account.
@@ -30,7 +30,7 @@ Friend MustInherit Class ClsRemitScreen
     Friend WithEvents CMnuCard, CMnuLedger, CMnuBalance As ToolStripMenuItem
 
     Protected Sub New(ByVal Screen As Form, ByVal DocumentKind As Integer, ByVal Id As Long, ByVal Perm As ClsPermission, ByVal DocumentTable As String,
-                      ByVal ParamArray Own() As String)
+                      ByVal ParamArray WithoutEvents() As String)
         Kind = DocumentKind
         Dim T As Type = Me.GetType
         Do Until T Is GetType(Object)
@@ -39,7 +39,7 @@ Friend MustInherit Class ClsRemitScreen
                 Dim Name As String = Field.Name.TrimStart("_"c)
                 Dim Source As PropertyInfo = Screen.GetType.GetProperty(ScreenName(Name), BindingFlags.Instance Or BindingFlags.NonPublic)
                 If Source Is Nothing Then Continue For
-                If Own.Contains(Name) Then
+                If WithoutEvents.Contains(Name) Then
                     Field.SetValue(Me, Source.GetValue(Screen))
                 Else
                     T.GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Me, Source.GetValue(Screen))
@@ -48,7 +48,7 @@ Friend MustInherit Class ClsRemitScreen
             T = T.BaseType
         Loop
         Frm = Screen
-        ' The owner names the window's own events for the receipt and the paying screen only.
+        ' The window's own events are handled for the receipt and the paying screen only.
         If Kind = IntVoucherEntry.Rem_Storage OrElse Kind = 76 Then
             AddHandler Frm.Activated, AddressOf Frm_Activated
             AddHandler Frm.FormClosing, AddressOf Frm_FormClosing
