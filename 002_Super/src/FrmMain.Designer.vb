@@ -3,6 +3,7 @@ Partial Class FrmMain
     Inherits System.Windows.Forms.Form
 
     Private components As System.ComponentModel.IContainer
+    Public WithEvents Menu_Main As System.Windows.Forms.MenuStrip
     Friend WithEvents MnuFile As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MnuFileOpenFile As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
