@@ -88,6 +88,22 @@ Partial Public Class StoresTest
         End Using
     End Sub
 
+    ' A discount of 5 on the first default expense account, in a currency at 2, takes 10 off a purchase of 100.
+    <Test>
+    Public Sub ExpenseDiscountInAnotherCurrencyIsTakenAtItsRate()
+        Dim Foreign As Integer = AddCurrency("StoresTest", 2, 2)
+        AddMaterial("D1", "Discounted tea", AddGroup("D"), 100)
+        Using Frm As Form = Invoice(101)
+            FirstLine(Frm)
+            TypeIn(Frm, "ColMaterial", "Discounted tea")
+            Dim Expense As DataGridViewRow = CType(C(Frm, "DgvExpenses"), DataGridView).Rows(0)
+            Expense.Cells("ColExCurrency").Value = Foreign
+            Expense.Cells("ColExDiscount").Value = 5
+            Run(Frm, "DgvExpenses_CellEndEdit", Nothing, Nothing)
+            Assert.AreEqual({10, 90}, {N(C(Frm, "TxtDiscountValue").Text), N(C(Frm, "TxtNet").Text)})
+        End Using
+    End Sub
+
     <Test>
     Public Sub LineWithoutPriceIsRefused()
         AddMaterial("Z1", "Priceless", AddGroup("Z"), 0)
@@ -170,6 +186,20 @@ Partial Public Class StoresTest
             FirstLine(Frm)
             TypeIn(Frm, "ColMaterial", "Boxed soap")
             Assert.AreEqual(2.5, Val(CType(C(Frm, "DgvDetails"), DataGridView).Rows(0).Cells("ColPrice").Value))
+        End Using
+    End Sub
+
+    ' Bought at its cost of 4 in a currency at 2, a material is sold at the account's last purchase price of 8: 3 for 24.
+    <Test>
+    Public Sub SaleAtTheAccountsLastPurchasePriceTakesItAsBought()
+        Dim Material As Integer = AddMaterial("L1", "Imported tea", AddGroup("L"), 4)
+        ClsDb.ExecuteNonQuery("UPDATE Tb_Material SET MaterialCurrencyId = @0 WHERE Id = @1", AddCurrency("StoresTest price", 2, 2), Material)
+        StringAssert.Contains(getLanguage(170), SaveInvoice(101, "Imported tea", 1))
+        Using Frm As Form = Invoice(102, "MnuLastPurchaseOfAccount")
+            FirstLine(Frm)
+            TypeIn(Frm, "ColMaterial", "Imported tea")
+            TypeIn(Frm, "ColCount", 3)
+            Assert.AreEqual(24, N(C(Frm, "TxtNet").Text))
         End Using
     End Sub
 
