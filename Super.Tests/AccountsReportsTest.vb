@@ -36,18 +36,18 @@ Public Class AccountsReportsTest
             Assert.AreEqual({15000, 0, 15000, 0}, Amounts(Lines, 207, Main))
             Assert.AreEqual({0, 10, 0, 10}, Amounts(Lines, 207, Usd))
             Assert.AreEqual({137000, 137000, 105000, 105000, 0}, Array.ConvertAll({"LblTotalDebit", "LblTotalCredit", "LblDebitBalance", "LblCreditBalance", "LblDifference"},
-                                                                               Function(l) N(C(Frm, l).Text)))
+                                                                               Function(l) Number(FindControl(Frm, l).Text)))
         End Using
     End Sub
 
     <Test>
     Public Sub OneCurrencyIsShownInItselfAndALevelSumsTheAccountsUnderIt()
         Using Frm As FrmTrailBalance = TrialBalance(Sub(f)
-                                                        Dim Currencies As ListView = C(f, "LstCurrency")
+                                                        Dim Currencies As ListView = FindControl(f, "LstCurrency")
                                                         For Each Item As ListViewItem In Currencies.Items
                                                             Item.Checked = Item.Tag = Usd
                                                         Next
-                                                        CType(C(f, "CmbLevelAccount"), ComboBox).SelectedIndex = 2
+                                                        CType(FindControl(f, "CmbLevelAccount"), ComboBox).SelectedIndex = 2
                                                     End Sub)
             Dim Accounts As DataTable = Grid(Frm).DataSource
             Assert.IsNull(Grid(Frm).Templates(0).DataSource)
@@ -63,9 +63,9 @@ Public Class AccountsReportsTest
     <Test>
     Public Sub AFilterAccountTypedInTheNewRowIsTheOneShown()
         Using Frm As FrmTrailBalance = TrialBalance(Sub(f)
-                                                        CType(C(f, "CmbLevelAccount"), ComboBox).SelectedIndex = 2
-                                                        Dim Filter As DataGridView = C(f, "DgvFilterAccount")
-                                                        Pick(Filter, Filter(0, 0), "1101")
+                                                        CType(FindControl(f, "CmbLevelAccount"), ComboBox).SelectedIndex = 2
+                                                        Dim Filter As DataGridView = FindControl(f, "DgvFilterAccount")
+                                                        EditCell(Filter, Filter(0, 0), "1101")
                                                         Pump(Function() Val(Filter(0, 0).Tag) > 0)
                                                     End Sub)
             Dim Accounts As DataTable = Grid(Frm).DataSource
@@ -77,7 +77,7 @@ Public Class AccountsReportsTest
     Public Sub WithoutACurrencyTheTrialBalanceIsRefused()
         Using Frm As New FrmTrailBalance(New ClsPermission(currentLoginUserId, 1001, currentLoginBranchId))
             Frm.Show()
-            For Each Item As ListViewItem In CType(C(Frm, "LstCurrency"), ListView).Items
+            For Each Item As ListViewItem In CType(FindControl(Frm, "LstCurrency"), ListView).Items
                 Item.Checked = False
             Next
             StringAssert.Contains(getLanguage(389), Said(Sub() Click(Frm, "BtnDisplay")))
@@ -88,7 +88,7 @@ Public Class AccountsReportsTest
     ' Print, its question answered No, or Yes with one currency checked (no lines per currency then): the preview shows the report's name and a line per account.
     <TestCase(False), TestCase(True)>
     Public Sub ThePrintedTrialBalanceShowsItsNameAndALinePerAccount(ByVal OneCurrency As Boolean)
-        Using Frm As FrmTrailBalance = TrialBalance(Sub(f) If OneCurrency Then CType(C(f, "LstCurrency"), ListView).Items.Cast(Of ListViewItem).ToList.ForEach(Sub(i) i.Checked = i.Tag = Usd))
+        Using Frm As FrmTrailBalance = TrialBalance(Sub(f) If OneCurrency Then CType(FindControl(f, "LstCurrency"), ListView).Items.Cast(Of ListViewItem).ToList.ForEach(Sub(i) i.Checked = i.Tag = Usd))
             Dim Answer As New Timer With {.Interval = 50, .Enabled = True}
             AddHandler Answer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToList.ForEach(Sub(Box) Box.DialogResult = If(OneCurrency, DialogResult.Yes, DialogResult.No))
             Click(Frm, "BtnPrint")
@@ -107,16 +107,16 @@ Public Class AccountsReportsTest
             Frm.Show()
             Pump(Function() Not Frm.Controls.ContainsKey("waitPanal"))
             Dates(Frm, 2001)
-            CType(C(Frm, "CmbAdjustingCurrency"), ComboBox).SelectedValue = Main
+            CType(FindControl(Frm, "CmbAdjustingCurrency"), ComboBox).SelectedValue = Main
             Click(Frm, "BtnPreview")
             Pump(Function() Not Frm.Controls.ContainsKey("waitPanal"))
-            Dim Rows = CType(C(Frm, "DgvCurrencies"), DataGridView).Rows.Cast(Of DataGridViewRow)
+            Dim Rows = CType(FindControl(Frm, "DgvCurrencies"), DataGridView).Rows.Cast(Of DataGridViewRow)
             Dim Cash = Rows.First(Function(r) Convert.ToString(r.Cells("ColAccount").Value).StartsWith("110101 "))
             Assert.AreEqual({105000, 17000, -88000}, {Cash.Cells("ColSumDebit").Value, Cash.Cells("ColSumCredit").Value, Cash.Cells("ColBalance").Value})
             Dim Foreign = Rows.First(Function(r) Convert.ToString(r.Cells("ColAccount").Value).StartsWith("110201 "))
             Assert.AreEqual({-10, -15500}, {Foreign.Cells("ColBalance").Value, Foreign.Cells("ColExchangeBalance").Value})
             ' The last row: a debit of 103500 in all.
-            Assert.AreEqual({getLanguage(54), 103500}, {Rows.Last.Cells("ColBalance").Value, N(Rows.Last.Cells("ColExchangeBalance").Value)})
+            Assert.AreEqual({getLanguage(54), 103500}, {Rows.Last.Cells("ColBalance").Value, Number(Rows.Last.Cells("ColExchangeBalance").Value)})
         End Using
     End Sub
 
@@ -133,7 +133,7 @@ Public Class AccountsReportsTest
 
 
     Private Function Grid(ByVal Frm As Form) As RadGridView
-        Return C(Frm, "DgvAccounts")
+        Return FindControl(Frm, "DgvAccounts")
     End Function
 
     ' Total debit, total credit, debit balance and credit balance of the account's row (in the currency given).

@@ -25,7 +25,7 @@ Public Class AccountsTest
             Dim Grid As DataGridView = Frm.DgvAccounts
             Assert.AreEqual(Value("SELECT count(*) FROM Tb_AccountsDefault"), Grid.RowCount)
             Dim Customers As DataGridViewRow = Grid.Rows.Cast(Of DataGridViewRow).First(Function(r) Val(r.Cells("ColDescription").Tag) = 6)
-            Pick(Grid, Customers.Cells("ColAccount"), "1104")
+            EditCell(Grid, Customers.Cells("ColAccount"), "1104")
             StringAssert.Contains(getLanguage(170), Said(Frm.BtnSave))
             Assert.AreEqual(Banks, Value("SELECT Default_Acc_No FROM Tb_AccountsDefault WHERE Default_ID = 6"))
             Frm.BtnRefresh.PerformClick()
@@ -33,7 +33,7 @@ Public Class AccountsTest
             StringAssert.StartsWith("1104 ", Customers.Cells("ColAccount").Value)
 
             ' A search that finds nothing leaves the role without an account, saved as 0.
-            Pick(Grid, Customers.Cells("ColAccount"), "none such")
+            EditCell(Grid, Customers.Cells("ColAccount"), "none such")
             Assert.AreEqual("", Customers.Cells("ColAccount").Value)
             Said(Frm.BtnSave)
             Assert.AreEqual(0, Value("SELECT Default_Acc_No FROM Tb_AccountsDefault WHERE Default_ID = 6"))
@@ -104,13 +104,13 @@ Public Class AccountsTest
     Public Sub TemplateSearchAfterADefaultAccountSearchFindsTheAccount()
         Using Frm As New FrmAccountsDefault
             Frm.Show()
-            Pick(Frm.DgvAccounts, Frm.DgvAccounts("ColAccount", 0), "1104")
+            EditCell(Frm.DgvAccounts, Frm.DgvAccounts("ColAccount", 0), "1104")
         End Using
         Using Frm As New FrmAccountsClosingTemplate
             Frm.Show()
             Frm.DgvDetails.Rows.Clear()
             Frm.DgvDetails.Rows.Add()
-            Pick(Frm.DgvDetails, Frm.DgvDetails("ColAccount", 0), "AT revenue")
+            EditCell(Frm.DgvDetails, Frm.DgvDetails("ColAccount", 0), "AT revenue")
             Assert.AreEqual(Revenue, Val(Frm.DgvDetails("ColAccount", 0).Tag))
         End Using
     End Sub
@@ -217,7 +217,7 @@ Public Class AccountsTest
     ' A remittance's Information button: its date, number, entry, state, branch, user and number.
     <Test>
     Public Sub InformationShowsARecordsDetails()
-        Dim Id As Integer = Value("SELECT ID FROM Tb_Rem_Storage WHERE R_UID = @0", Send(100, 0, Main, 0))
+        Dim Id As Integer = Value("SELECT ID FROM Tb_Rem_Storage WHERE R_UID = @0", SendRemittance(100, 0, Main, 0))
         Dim Info() As String = Nothing
         Using Frm As New FrmReceiptRemit(0, New ClsPermission(currentLoginUserId, 6505, currentLoginBranchId))
             Frm.Show()

@@ -135,7 +135,7 @@ Public Class CarsGoldTest
             Frm.Show()
             AddExpense(Frm, Type1, Card1, 30)
             Dim Grid As DataGridView = Frm.DgvDetails
-            Pick(Grid, Grid("ColCostCenter", 0), "none such")
+            EditCell(Grid, Grid("ColCostCenter", 0), "none such")
             Assert.AreEqual("", Grid("ColCostCenter", 0).Value)
             Assert.AreEqual(0, Grid("ColCostCenter", 0).Tag)
         End Using
@@ -200,7 +200,7 @@ Public Class CarsGoldTest
             Assert.AreEqual("+", Frm.TxtRecordNum.Text)
             AddGold(Frm, 0, Ring, 20, 50)
             AddGold(Frm, 1, Chain, 10, 60)
-            Assert.AreEqual(400, N(Frm.TxtNet.Text))
+            Assert.AreEqual(400, Number(Frm.TxtNet.Text))
             Assert.AreEqual(ClsNumber.getWords(400, Frm.CmbCurrency.Text), Frm.LblNetWrite.Text)
             StringAssert.Contains(getLanguage(170), Said(Frm.BtnSave))
             Dim Invoice As Integer = Val(Value("SELECT max(Id) FROM Tb_Gold_Invoice"))
@@ -211,7 +211,7 @@ Public Class CarsGoldTest
 
             Browse(Frm)
             Assert.AreEqual(3, Frm.DgvDetails.Rows.Count)
-            Assert.AreEqual(400, N(Frm.TxtNet.Text))
+            Assert.AreEqual(400, Number(Frm.TxtNet.Text))
             Frm.BtnPrint.PerformClick()
             Dim Viewer As FrmPrintViewer = Application.OpenForms.OfType(Of FrmPrintViewer).Last
             Assert.AreEqual(2, CType(Viewer.RptViewer.LocalReport.DataSources(0).Value, DataTable).Select("Id = " & Invoice).Length)

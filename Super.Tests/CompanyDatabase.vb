@@ -93,7 +93,7 @@ Public Class CompanyDatabase
     ' A remittance received in cash in the main currency and sent in Currency to the account of the
     ' remittances our branches pay, through the office Agent (0 none), by the procedure the receipt
     ' screen saves with; its general number.
-    Public Shared Function Send(ByVal Amount As Double, ByVal Commission As Double, ByVal Currency As Object, ByVal Agent As Object) As Long
+    Public Shared Function SendRemittance(ByVal Amount As Double, ByVal Commission As Double, ByVal Currency As Object, ByVal Agent As Object) As Long
         Dim Main As Object = Value("SELECT F_Main_Currency(@0)", currentLoginBranchId)
         Dim Id As Object = Value("CALL P_Tb_Rem_Storage_Ins(r_kind => 71, r_date => LOCALTIMESTAMP::timestamp, r_currency_id => @0, r_amount => @1, r_commission_v => @2, " &
                                  "sender_name => 'Adel Nasser', beneficiary_name => 'Hadi Salem', beneficiary_phones => '0933', account_id_in => 201, currency_id_in => @3, " &
@@ -103,16 +103,16 @@ Public Class CompanyDatabase
     End Function
 
     ' A number as the screens show it.
-    Public Shared Function N(ByVal Text As Object) As Double
+    Public Shared Function Number(ByVal Text As Object) As Double
         Return Val(Convert.ToString(Text).Replace(",", ""))
     End Function
 
-    Public Shared Function C(ByVal Frm As Form, ByVal Name As String) As Control
+    Public Shared Function FindControl(ByVal Frm As Form, ByVal Name As String) As Control
         Return Frm.Controls.Find(Name, True)(0)
     End Function
 
     Public Shared Sub Click(ByVal Frm As Form, ByVal Name As String)
-        CType(C(Frm, Name), Button).PerformClick()
+        CType(FindControl(Frm, Name), Button).PerformClick()
     End Sub
 
     ' A key typed in the control: its character (WM_CHAR) through the control's window procedure, as
@@ -123,7 +123,7 @@ Public Class CompanyDatabase
     End Sub
 
     ' A grid cell's text edited, as typing in it does.
-    Public Shared Sub Pick(ByVal Grid As DataGridView, ByVal Cell As DataGridViewCell, ByVal Text As String)
+    Public Shared Sub EditCell(ByVal Grid As DataGridView, ByVal Cell As DataGridViewCell, ByVal Text As String)
         Grid.CurrentCell = Cell
         Grid.BeginEdit(False)
         Grid.EditingControl.Text = Text
@@ -132,8 +132,8 @@ Public Class CompanyDatabase
 
     ' The last document, reached by typing its number and Enter.
     Public Shared Sub Browse(ByVal Frm As Form)
-        C(Frm, "TxtRecordNum").Text = Mid(C(Frm, "LblRecordCount").Text, 2)
-        KeyPress(C(Frm, "TxtRecordNum"), ChrW(13))
+        FindControl(Frm, "TxtRecordNum").Text = Mid(FindControl(Frm, "LblRecordCount").Text, 2)
+        KeyPress(FindControl(Frm, "TxtRecordNum"), ChrW(13))
     End Sub
 
     Public Shared Sub Run(ByVal Frm As Form, ByVal Method As String, ByVal ParamArray Args() As Object)
@@ -142,10 +142,10 @@ Public Class CompanyDatabase
 
     ' The whole year, the from-date checked.
     Public Shared Sub Dates(ByVal Frm As Form, ByVal Year As Integer)
-        Dim From As DateTimePicker = C(Frm, "DtpFromDate")
+        Dim From As DateTimePicker = FindControl(Frm, "DtpFromDate")
         From.Checked = True
         From.Value = New Date(Year, 1, 1)
-        CType(C(Frm, "DtpToDate"), DateTimePicker).Value = New Date(Year, 12, 31)
+        CType(FindControl(Frm, "DtpToDate"), DateTimePicker).Value = New Date(Year, 12, 31)
     End Sub
 
     ' Runs the events until Done holds, for a minute at most.

@@ -11,18 +11,18 @@ Public Class ExchangeTest
     Public Sub TellerIsAddedEditedAndDeleted()
         Using Frm As New FrmTellers
             Frm.Show()
-            C(Frm, "TxtName").Text = "Front desk"
-            Dim Account As ComboBox = C(Frm, "CmbAccount")
+            FindControl(Frm, "TxtName").Text = "Front desk"
+            Dim Account As ComboBox = FindControl(Frm, "CmbAccount")
             Account.Text = "110201"
             KeyPress(Account, ChrW(13))
             GetType(Control).GetMethod("OnLostFocus", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Account, {EventArgs.Empty})
-            Dim Available As ListView = C(Frm, "LstCurrencies"), Chosen As ListView = C(Frm, "LstTellerCurrencies")
+            Dim Available As ListView = FindControl(Frm, "LstCurrencies"), Chosen As ListView = FindControl(Frm, "LstTellerCurrencies")
             Dim All As Integer = Available.Items.Count
             Assert.Greater(All, 1)
-            CType(C(Frm, "TabTeller"), TabControl).SelectedIndex = 1
+            CType(FindControl(Frm, "TabTeller"), TabControl).SelectedIndex = 1
             Available.Items(0).Selected = True
             Click(Frm, "BtnMove")
-            C(Frm, "TxtMaximum").Text = "1500.5"
+            FindControl(Frm, "TxtMaximum").Text = "1500.5"
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
             Dim Id As Integer = Value("SELECT max(ID) FROM Tb_ExcTeller WHERE Teller_Desc = 'Front desk'")
             Assert.AreEqual(202, Value("SELECT Account_ID FROM Tb_ExcTeller WHERE ID = @0", Id))
@@ -30,20 +30,20 @@ Public Class ExchangeTest
 
             ' Opened again: the allowed currency, the others still available; one more is added
             ' before it, the name and limit change and the teller is set inactive.
-            Dim Tellers As ListView = C(Frm, "LstTellers")
+            Dim Tellers As ListView = FindControl(Frm, "LstTellers")
             Tellers.Items.Cast(Of ListViewItem).First(Function(x) Val(x.Tag) = Id).Selected = True
-            Assert.AreEqual("1,500.5", C(Frm, "TxtMaximum").Text)
+            Assert.AreEqual("1,500.5", FindControl(Frm, "TxtMaximum").Text)
             Assert.AreEqual(1, Chosen.Items.Count)
             Assert.AreEqual(All - 1, Available.Items.Count)
             Dim First As Object = Chosen.Items(0).Tag
-            CType(C(Frm, "TabTeller"), TabControl).SelectedIndex = 1
+            CType(FindControl(Frm, "TabTeller"), TabControl).SelectedIndex = 1
             Available.Items(0).Selected = True
             Click(Frm, "BtnMove")
             Chosen.Items(1).Selected = True
             Click(Frm, "BtnUp")
-            C(Frm, "TxtName").Text = "Back desk"
-            C(Frm, "TxtMaximum").Text = "200"
-            CType(C(Frm, "ChkActivate"), CheckBox).Checked = False
+            FindControl(Frm, "TxtName").Text = "Back desk"
+            FindControl(Frm, "TxtMaximum").Text = "200"
+            CType(FindControl(Frm, "ChkActivate"), CheckBox).Checked = False
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
             Assert.AreEqual("Back desk", Value("SELECT Teller_Desc FROM Tb_ExcTeller WHERE ID = @0", Id))
             Assert.AreEqual(200, Value("SELECT Teller_Limit FROM Tb_ExcTeller WHERE ID = @0", Id))
@@ -62,7 +62,7 @@ Public Class ExchangeTest
         Dim Before As Object = Value("SELECT count(*) FROM Tb_ExcTeller")
         Using Frm As New FrmTellers
             Frm.Show()
-            C(Frm, "TxtName").Text = " "
+            FindControl(Frm, "TxtName").Text = " "
             StringAssert.Contains(getLanguage(452), Said(Sub() Click(Frm, "BtnSave")))
         End Using
         Assert.AreEqual(Before, Value("SELECT count(*) FROM Tb_ExcTeller"))
@@ -74,7 +74,7 @@ Public Class ExchangeTest
         AddTransaction(Tellers, "2024-05-01", Nothing)
         Using Frm As New FrmTellers
             Frm.Show()
-            CType(C(Frm, "LstTellers"), ListView).Items.Cast(Of ListViewItem).First(Function(x) Val(x.Tag) = Tellers(0)).Selected = True
+            CType(FindControl(Frm, "LstTellers"), ListView).Items.Cast(Of ListViewItem).First(Function(x) Val(x.Tag) = Tellers(0)).Selected = True
             StringAssert.Contains(getLanguage(177), Said(Sub() Click(Frm, "BtnDelete")))
         End Using
         Assert.AreEqual(1, Value("SELECT count(*) FROM Tb_ExcTeller WHERE ID = @0", Tellers(0)))
@@ -88,16 +88,16 @@ Public Class ExchangeTest
         AddTransaction(Tellers, "2024-03-06", False)
         Using Frm As New FrmTransactions(New ClsPermission(currentLoginUserId, 6005, currentLoginBranchId))
             Frm.Show()
-            Dim FromDate As DateTimePicker = C(Frm, "DtpFromDate"), ToDate As DateTimePicker = C(Frm, "DtpToDate")
+            Dim FromDate As DateTimePicker = FindControl(Frm, "DtpFromDate"), ToDate As DateTimePicker = FindControl(Frm, "DtpToDate")
             FromDate.Value = #3/1/2024# : FromDate.Checked = True
             ToDate.Value = #3/5/2024# : ToDate.Checked = True
-            CType(C(Frm, "CmbToTeller"), ComboBox).SelectedValue = Tellers(1)
-            Dim Grid As DataGridView = C(Frm, "DgvTransactions")
+            CType(FindControl(Frm, "CmbToTeller"), ComboBox).SelectedValue = Tellers(1)
+            Dim Grid As DataGridView = FindControl(Frm, "DgvTransactions")
             Click(Frm, "BtnPreview")
             Assert.AreEqual({Open}, Ids(Grid))
             Assert.AreEqual("Box A", Grid.Rows(0).Cells("ColTellerFrom").Value)
             Assert.AreEqual("Box B", Grid.Rows(0).Cells("ColTellerTo").Value)
-            CType(C(Frm, "ChkShowConfirmTransaction"), CheckBox).Checked = True
+            CType(FindControl(Frm, "ChkShowConfirmTransaction"), CheckBox).Checked = True
             Click(Frm, "BtnPreview")
             Assert.AreEqual({Open, Confirmed}, Ids(Grid))
         End Using

@@ -16,26 +16,26 @@ Public Class FinalAccountsTest
         Using Frm As New FrmFinalAccounts
             Frm.Show()
             Dates(Frm, 2004)
-            CType(C(Frm, "CmbCurrency"), ComboBox).SelectedValue = 1
-            CType(C(Frm, "CmbFinalAccount"), ComboBox).SelectedValue = 301
+            CType(FindControl(Frm, "CmbCurrency"), ComboBox).SelectedValue = 1
+            CType(FindControl(Frm, "CmbFinalAccount"), ComboBox).SelectedValue = 301
             Click(Frm, "BtnPreview")
-            Dim Debit As DataTable = CType(C(Frm, "DgvFinalDebit"), RadGridView).DataSource
-            Dim Credit As DataTable = CType(C(Frm, "DgvFinalCredit"), RadGridView).DataSource
+            Dim Debit As DataTable = CType(FindControl(Frm, "DgvFinalDebit"), RadGridView).DataSource
+            Dim Credit As DataTable = CType(FindControl(Frm, "DgvFinalCredit"), RadGridView).DataSource
             Assert.AreEqual(-2000, Debit.Select("ID = 110")(0)("Exch_Balance"))
             Assert.AreEqual(5000, Credit.Select("ID = 129")(0)("Exch_Balance"))
-            Assert.AreEqual({2000, 5000, 3000}, Array.ConvertAll({"LblTotalDebit", "LblTotalCredit", "LblDifference"}, Function(l) N(C(Frm, l).Text)))
+            Assert.AreEqual({2000, 5000, 3000}, Array.ConvertAll({"LblTotalDebit", "LblTotalCredit", "LblDifference"}, Function(l) Number(FindControl(Frm, l).Text)))
             ' The balance sheet takes the profit on its credit side and balances.
-            CType(C(Frm, "CmbFinalAccount"), ComboBox).SelectedValue = 302
+            CType(FindControl(Frm, "CmbFinalAccount"), ComboBox).SelectedValue = 302
             Click(Frm, "BtnPreview")
-            Credit = CType(C(Frm, "DgvFinalCredit"), RadGridView).DataSource
+            Credit = CType(FindControl(Frm, "DgvFinalCredit"), RadGridView).DataSource
             Assert.AreEqual(3000, Credit.Select("ID = 301")(0)("Exch_Balance"))
-            Assert.AreEqual({103000, 103000, 0}, Array.ConvertAll({"LblTotalDebit", "LblTotalCredit", "LblDifference"}, Function(l) N(C(Frm, l).Text)))
-            Assert.AreEqual(getLanguage(61), C(Frm, "Label13").Text)
+            Assert.AreEqual({103000, 103000, 0}, Array.ConvertAll({"LblTotalDebit", "LblTotalCredit", "LblDifference"}, Function(l) Number(FindControl(Frm, l).Text)))
+            Assert.AreEqual(getLanguage(61), FindControl(Frm, "Label13").Text)
             ' A year without entries, the balanced accounts left out: the profit's nil line alone, no sub-accounts.
-            CType(C(Frm, "ChkShowBalanced"), CheckBox).Checked = False
+            CType(FindControl(Frm, "ChkShowBalanced"), CheckBox).Checked = False
             Dates(Frm, 2000)
             Click(Frm, "BtnPreview")
-            Dim Sides As RadGridView = C(Frm, "DgvFinalCredit")
+            Dim Sides As RadGridView = FindControl(Frm, "DgvFinalCredit")
             Assert.AreEqual({1, 0}, {Sides.DataSource.Rows.Count, Sides.Templates(0).DataSource.Rows.Count})
         End Using
     End Sub

@@ -14,10 +14,10 @@ Public Class NonPostingTest
         ClsDb.ExecuteNonQuery("DELETE FROM Tb_AccEntry WHERE KindEntry = 17 AND MoveID = @0", Missing)
         Using Frm As New FrmNotGenerateEntry
             Frm.Show()
-            CType(C(Frm, "DtpFromDate"), DateTimePicker).Value = #1/1/2003#
-            CType(C(Frm, "DtpToDate"), DateTimePicker).Value = #12/31/2003#
+            CType(FindControl(Frm, "DtpFromDate"), DateTimePicker).Value = #1/1/2003#
+            CType(FindControl(Frm, "DtpToDate"), DateTimePicker).Value = #12/31/2003#
             Click(Frm, "BtnDisplay")
-            Dim Rows As DataRowCollection = CType(CType(C(Frm, "RadDVGEntry"), RadGridView).DataSource, DataTable).Rows
+            Dim Rows As DataRowCollection = CType(CType(FindControl(Frm, "RadDVGEntry"), RadGridView).DataSource, DataTable).Rows
             Assert.AreEqual(1, Rows.Count)
             Assert.AreEqual({Missing, 17, ClsDb.GetOperationName(17)}, {Rows(0)("ID"), Rows(0)("KindEntry"), Rows(0)("OperateTitle")})
         End Using

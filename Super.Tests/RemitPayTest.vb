@@ -19,26 +19,26 @@ Public Class RemitPayTest
 
     <Test>
     Public Sub PaidInPartThenInFullTheRemainderFollows()
-        Dim No As Long = Send(1000, 20, Main, 0)
+        Dim No As Long = SendRemittance(1000, 20, Main, 0)
         Using Frm As New FrmPaidRemit(0, New ClsPermission(currentLoginUserId, 6507, currentLoginBranchId))
             Said(Of FrmSearchRemitToPaid)(AddressOf Frm.Show, Sub(Search) Choose(Search, No))
-            Assert.AreEqual(980, N(C(Frm, "TxtPayDeserve").Text))
-            C(Frm, "CmbReceiver").Text = "Rami Salem"
-            C(Frm, "TxtPayDeserve").Text = "500"
-            Assert.AreEqual(480, N(C(Frm, "TxtPayRemainder").Text))
+            Assert.AreEqual(980, Number(FindControl(Frm, "TxtPayDeserve").Text))
+            FindControl(Frm, "CmbReceiver").Text = "Rami Salem"
+            FindControl(Frm, "TxtPayDeserve").Text = "500"
+            Assert.AreEqual(480, Number(FindControl(Frm, "TxtPayRemainder").Text))
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
             Assert.AreEqual(480, Owed(No))
 
             ' The next payment of the remittance settles what is left, by a bank cheque.
             Said(Of FrmSearchRemitToPaid)(Sub() Click(Frm, "BtnNew"), Sub(Search) Choose(Search, No))
-            Assert.AreEqual(480, N(C(Frm, "TxtPayDeserve").Text))
-            Assert.AreEqual(500, N(C(Frm, "LblRemitTotalPaid").Text))
-            C(Frm, "CmbReceiver").Text = "Rami Salem"
-            CType(C(Frm, "CmbPayMethod"), ComboBox).SelectedIndex = 1
-            Dim Lnk As LinkLabel = C(Frm, "LnkCheck")
+            Assert.AreEqual(480, Number(FindControl(Frm, "TxtPayDeserve").Text))
+            Assert.AreEqual(500, Number(FindControl(Frm, "LblRemitTotalPaid").Text))
+            FindControl(Frm, "CmbReceiver").Text = "Rami Salem"
+            CType(FindControl(Frm, "CmbPayMethod"), ComboBox).SelectedIndex = 1
+            Dim Lnk As LinkLabel = FindControl(Frm, "LnkCheck")
             Said(Of FrmCheckData)(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Lnk, {New LinkLabelLinkClickedEventArgs(Lnk.Links(0))}),
                                   Sub(Cheque)
-                                      C(Cheque, "TxtCheckNo").Text = "CH-1"
+                                      FindControl(Cheque, "TxtCheckNo").Text = "CH-1"
                                       Click(Cheque, "BtnOk")
                                   End Sub)
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
@@ -51,11 +51,11 @@ Public Class RemitPayTest
 
             ' The last payment read back, and its receipt previewed.
             Click(Frm, "BtnLast")
-            Assert.AreEqual(480, N(C(Frm, "TxtPayDeserve").Text))
-            Assert.AreEqual(0, N(C(Frm, "TxtPayRemainder").Text))
+            Assert.AreEqual(480, Number(FindControl(Frm, "TxtPayDeserve").Text))
+            Assert.AreEqual(0, Number(FindControl(Frm, "TxtPayRemainder").Text))
             Click(Frm, "BtnPrint")
             Dim Viewer As FrmPrintViewer = Application.OpenForms.OfType(Of FrmPrintViewer).Last
-            Dim Report As Microsoft.Reporting.WinForms.LocalReport = CType(C(Viewer, "RptViewer"), Microsoft.Reporting.WinForms.ReportViewer).LocalReport
+            Dim Report As Microsoft.Reporting.WinForms.LocalReport = CType(FindControl(Viewer, "RptViewer"), Microsoft.Reporting.WinForms.ReportViewer).LocalReport
             Assert.AreEqual(No, Report.DataSources(0).Value.Rows(0)("R_UID"))
             Assert.AreEqual("Rami", Report.DataSources(0).Value.Rows(0)("F_Name_By"))
             Viewer.Close()
@@ -64,23 +64,23 @@ Public Class RemitPayTest
         ' The payments of the remittance list both.
         Using Movements As New FrmPaidMovements(No)
             Movements.Show()
-            Assert.AreEqual(2, CType(C(Movements, "DgvPaids"), DataGridView).Rows.Count)
-            Assert.AreEqual(980, N(C(Movements, "LblRemitTotalPaid").Text))
-            Assert.AreEqual(0, N(C(Movements, "LblRemitRemainder").Text))
+            Assert.AreEqual(2, CType(FindControl(Movements, "DgvPaids"), DataGridView).Rows.Count)
+            Assert.AreEqual(980, Number(FindControl(Movements, "LblRemitTotalPaid").Text))
+            Assert.AreEqual(0, Number(FindControl(Movements, "LblRemitRemainder").Text))
         End Using
     End Sub
 
     <Test>
     Public Sub WithoutReceiverBeyondWhatIsOwedOrWithoutChequeNoNothingIsPaid()
-        Dim No As Long = Send(300, 0, Main, 0)
+        Dim No As Long = SendRemittance(300, 0, Main, 0)
         Using Frm As New FrmPaidRemit(0, New ClsPermission(currentLoginUserId, 6507, currentLoginBranchId))
             Said(Of FrmSearchRemitToPaid)(AddressOf Frm.Show, Sub(Search) Choose(Search, No))
             StringAssert.Contains(getLanguage(955), Said(Sub() Click(Frm, "BtnSave")))
-            C(Frm, "CmbReceiver").Text = "Lina Haddad"
-            C(Frm, "TxtPayDeserve").Text = "301"
+            FindControl(Frm, "CmbReceiver").Text = "Lina Haddad"
+            FindControl(Frm, "TxtPayDeserve").Text = "301"
             StringAssert.Contains(getLanguage(371), Said(Sub() Click(Frm, "BtnSave")))
-            C(Frm, "TxtPayDeserve").Text = "300"
-            CType(C(Frm, "CmbPayMethod"), ComboBox).SelectedIndex = 1
+            FindControl(Frm, "TxtPayDeserve").Text = "300"
+            CType(FindControl(Frm, "CmbPayMethod"), ComboBox).SelectedIndex = 1
             StringAssert.Contains(getLanguage(357), Said(Sub() Click(Frm, "BtnSave")))
         End Using
         Assert.AreEqual(300, Owed(No))
@@ -89,29 +89,29 @@ Public Class RemitPayTest
     <Test>
     Public Sub ACommissionTypedInReadsBackAsSaved()
         ' A receipt of 227 less 7 (3.08 %) and its payment of 5 on 220.
-        Dim No As Long = Send(227, 7, Main, 0)
+        Dim No As Long = SendRemittance(227, 7, Main, 0)
         Dim Id As Object = Value("UPDATE Tb_Rem_Storage SET R_Commission_P = 3.08 WHERE R_UID = @0 RETURNING ID", No)
         Using Frm As New FrmReceiptRemit(Id, New ClsPermission(currentLoginUserId, 6505, currentLoginBranchId))
             Frm.Show()
-            Assert.AreEqual(7, N(C(Frm, "TxtRemitCommValue").Text))
+            Assert.AreEqual(7, Number(FindControl(Frm, "TxtRemitCommValue").Text))
         End Using
         Using Frm As New FrmPaidRemit(0, New ClsPermission(currentLoginUserId, 6507, currentLoginBranchId))
             Said(Of FrmSearchRemitToPaid)(AddressOf Frm.Show, Sub(Search) Choose(Search, No))
-            C(Frm, "CmbReceiver").Text = "Rami Salem"
-            CType(C(Frm, "CmbPayComm"), ComboBox).SelectedIndex = 1
-            C(Frm, "TxtPayCommValue").Text = "5"
+            FindControl(Frm, "CmbReceiver").Text = "Rami Salem"
+            CType(FindControl(Frm, "CmbPayComm"), ComboBox).SelectedIndex = 1
+            FindControl(Frm, "TxtPayCommValue").Text = "5"
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
             Click(Frm, "BtnLast")
-            Assert.AreEqual("5 215", N(C(Frm, "TxtPayCommValue").Text) & " " & N(C(Frm, "TxtPayNet").Text))
+            Assert.AreEqual("5 215", Number(FindControl(Frm, "TxtPayCommValue").Text) & " " & Number(FindControl(Frm, "TxtPayNet").Text))
         End Using
     End Sub
 
     <Test>
     Public Sub TheAccountMenuServesTheReceiptAccountShown()
-        Dim No As Long = Send(200, 0, Main, 0)
+        Dim No As Long = SendRemittance(200, 0, Main, 0)
         Using Frm As New FrmPaidRemit(0, New ClsPermission(currentLoginUserId, 6507, currentLoginBranchId))
             Said(Of FrmSearchRemitToPaid)(AddressOf Frm.Show, Sub(Search) Choose(Search, No))
-            Dim Lbl As Control = C(Frm, "LblRemitReceiptAccount")
+            Dim Lbl As Control = FindControl(Frm, "LblRemitReceiptAccount")
             ' The menu key on the label (WM_CONTEXTMENU), as a right click sends it.
             GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Lbl, {Message.Create(Lbl.Handle, &H7B, Lbl.Handle, New IntPtr(-1))})
             Dim Account As Integer
@@ -122,16 +122,16 @@ Public Class RemitPayTest
 
     <Test>
     Public Sub DepositedIntoAnAccountFromItsSearchTab()
-        Dim No As Long = Send(700, 0, Main, 0)
+        Dim No As Long = SendRemittance(700, 0, Main, 0)
         Using Frm As New FrmDepositRemit(0, New ClsPermission(currentLoginUserId, 6508, currentLoginBranchId))
             Frm.Show()
-            C(Frm, "TxtSearchGeneralNo").Text = No
+            FindControl(Frm, "TxtSearchGeneralNo").Text = No
             Click(Frm, "BtnPreview")
-            Assert.AreEqual(1, CType(C(Frm, "DgvResult"), DataGridView).Rows.Count)
+            Assert.AreEqual(1, CType(FindControl(Frm, "DgvResult"), DataGridView).Rows.Count)
             Click(Frm, "BtnPaid")
-            Assert.AreSame(C(Frm, "TabPagePaid"), CType(C(Frm, "TabPaid"), TabControl).SelectedTab)
-            Assert.AreEqual(700, N(C(Frm, "TxtPayDeserve").Text))
-            Account(C(Frm, "CmbPayAccount"), "210101")
+            Assert.AreSame(FindControl(Frm, "TabPagePaid"), CType(FindControl(Frm, "TabPaid"), TabControl).SelectedTab)
+            Assert.AreEqual(700, Number(FindControl(Frm, "TxtPayDeserve").Text))
+            Account(FindControl(Frm, "CmbPayAccount"), "210101")
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
         End Using
         Assert.AreEqual(0, Owed(No))
@@ -145,15 +145,15 @@ Public Class RemitPayTest
 
     <Test>
     Public Sub RedirectedToAnAgentForAnotherBeneficiary()
-        Dim No As Long = Send(400, 0, Main, 0)
+        Dim No As Long = SendRemittance(400, 0, Main, 0)
         Dim Agent As Object = Value("INSERT INTO Tb_Agents (Agent_Name, Account_ID) VALUES ('Redirect Agent', 204) RETURNING ID")
         Using Frm As New FrmRedirectRemit(0, New ClsPermission(currentLoginUserId, 6509, currentLoginBranchId))
             Frm.Show()
             Said(Of FrmSearchRemitToPaid)(Sub() Click(Frm, "BtnNew"), Sub(Search) Choose(Search, No))
-            Assert.AreEqual(400, N(C(Frm, "TxtRedDeserve").Text))
-            C(Frm, "CmbBeneficiaryAlternative").Text = "Maya Khoury"
-            Account(C(Frm, "CmbRedAccount"), "210101")
-            CType(C(Frm, "CmbRedAgent"), ComboBox).SelectedValue = Agent
+            Assert.AreEqual(400, Number(FindControl(Frm, "TxtRedDeserve").Text))
+            FindControl(Frm, "CmbBeneficiaryAlternative").Text = "Maya Khoury"
+            Account(FindControl(Frm, "CmbRedAccount"), "210101")
+            CType(FindControl(Frm, "CmbRedAgent"), ComboBox).SelectedValue = Agent
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
         End Using
         Assert.AreEqual(0, Owed(No))
@@ -166,20 +166,20 @@ Public Class RemitPayTest
     Public Sub UndeliveredTotalShowsWhatIsStillToPayPerCurrencyAndAgent()
         Dim Cur As Integer = AddCurrency("UndelivTest", 1, 1)
         Dim Agent As Object = Value("INSERT INTO Tb_Agents (Agent_Name, Account_ID) VALUES ('Aleppo Office', 221) RETURNING ID")
-        Send(100, 0, Cur, Agent)
-        Dim No As Long = Send(250, 10, Cur, 0)
+        SendRemittance(100, 0, Cur, Agent)
+        Dim No As Long = SendRemittance(250, 10, Cur, 0)
         Value("CALL P_Tb_Rem_Paid_Ins(p_kind => 76, paid_date => LOCALTIMESTAMP::timestamp, rem_id => @0, " &
               "receiver_name => 'Part Payee', paid_account_id => 201, paid_currency_id => @1, amount_owed => 40, amount_paid => 40, " &
               "total_paid_amount => 40, userid => @2, branchid => @3)", Value("SELECT ID FROM Tb_Rem_Storage WHERE R_UID = @0", No), Cur, currentLoginUserId, currentLoginBranchId)
         Using Frm As New FrmRemitUnDelivtotal
             Frm.Show()
-            CType(C(Frm, "CmbBranch"), ComboBox).SelectedValue = 0
+            CType(FindControl(Frm, "CmbBranch"), ComboBox).SelectedValue = 0
             Click(Frm, "BtnPreview")
-            Dim Grid As Telerik.WinControls.UI.RadGridView = C(Frm, "DgvResult")
+            Dim Grid As Telerik.WinControls.UI.RadGridView = FindControl(Frm, "DgvResult")
             Dim Total As DataRow = CType(Grid.DataSource, DataTable).Select("Currency_ID = " & Cur)(0)
-            Assert.AreEqual("2 340 40 300", String.Join(" ", Total("CountRemit"), N(Total("ExTotal_NoneDelivery")), N(Total("ExTotal_Paid")), N(Total("ExDeserveAmount"))))
+            Assert.AreEqual("2 340 40 300", String.Join(" ", Total("CountRemit"), Number(Total("ExTotal_NoneDelivery")), Number(Total("ExTotal_Paid")), Number(Total("ExDeserveAmount"))))
             Dim Agents As DataRow() = CType(Grid.Templates(0).DataSource, DataTable).Select("Currency_ID = " & Cur, "Agent_Name")
-            Assert.AreEqual("Aleppo Office 100, " & Value("SELECT Acc_Name FROM Tb_AccountsChart WHERE ID = 221") & " 200", String.Join(", ", Agents.Select(Function(a) a("Agent_Name") & " " & N(a("DeserveAmount")))))
+            Assert.AreEqual("Aleppo Office 100, " & Value("SELECT Acc_Name FROM Tb_AccountsChart WHERE ID = 221") & " 200", String.Join(", ", Agents.Select(Function(a) a("Agent_Name") & " " & Number(a("DeserveAmount")))))
         End Using
     End Sub
 
@@ -196,7 +196,7 @@ Public Class RemitPayTest
 
     ' The remittance No chosen in the search for a remittance to pay.
     Private Sub Choose(ByVal Search As Form, ByVal No As Long)
-        C(Search, "TxtSearchGeneralNo").Text = No
+        FindControl(Search, "TxtSearchGeneralNo").Text = No
         Click(Search, "BtnPreview")
         Click(Search, "BtnOk")
     End Sub

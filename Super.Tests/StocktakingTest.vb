@@ -16,10 +16,10 @@ Partial Public Class StoresTest
     Private Function ClosingStock() As Double
         Using Frm As New FrmFinalAccounts
             Frm.Show()
-            CType(C(Frm, "CmbCurrency"), ComboBox).SelectedValue = 1
-            CType(C(Frm, "CmbFinalAccount"), ComboBox).SelectedValue = 301
+            CType(FindControl(Frm, "CmbCurrency"), ComboBox).SelectedValue = 1
+            CType(FindControl(Frm, "CmbFinalAccount"), ComboBox).SelectedValue = 301
             Click(Frm, "BtnPreview")
-            Return CType(CType(C(Frm, "DgvFinalCredit"), RadGridView).DataSource, DataTable).Select("ID = " &
+            Return CType(CType(FindControl(Frm, "DgvFinalCredit"), RadGridView).DataSource, DataTable).Select("ID = " &
                 ClsDb.ExecuteQueryResultTable("SELECT Default_Acc_No FROM Tb_AccountsDefault WHERE Default_ID = 17").Rows(0)(0))(0)("Exch_Balance")
         End Using
     End Function

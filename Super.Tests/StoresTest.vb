@@ -13,7 +13,7 @@ Partial Public Class StoresTest
         Dim Kept As Integer = AddMaterial("C1", "Chart kept", Group, 0)
         Dim Gone As Integer = AddMaterial("C2", "Chart gone", Group, 0)
         Using Chart As Form = OpenChart()
-            Dim Tree As TreeView = C(Chart, "TreMaterials")
+            Dim Tree As TreeView = FindControl(Chart, "TreMaterials")
             Dim Node As TreeNode = Tree.Nodes.Find(Gone, True)(0)
             Assert.AreEqual("C2 Chart gone", Node.Text)
             Assert.AreEqual(Group, Node.Parent.Tag)
@@ -38,12 +38,12 @@ Partial Public Class StoresTest
             TypeIn(Frm, "ColMaterial", "Invoice water")
             TypeIn(Frm, "ColCount", 2)
             TypeIn(Frm, "ColDiscount", 10)
-            CType(C(Frm, "DgvExpenses"), DataGridView).Rows(0).Cells("ColExAdded").Value = 15
+            CType(FindControl(Frm, "DgvExpenses"), DataGridView).Rows(0).Cells("ColExAdded").Value = 15
             Run(Frm, "DgvExpenses_CellEndEdit", Nothing, Nothing)
-            Assert.AreEqual(123, N(C(Frm, "TxtNet").Text))
+            Assert.AreEqual(123, Number(FindControl(Frm, "TxtNet").Text))
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
             Dim Id As Integer = Value("SELECT max(Id) FROM Tb_Material_Invoice WHERE InvoiceCode = 101")
-            Assert.AreEqual("+", C(Frm, "TxtRecordNum").Text)
+            Assert.AreEqual("+", FindControl(Frm, "TxtRecordNum").Text)
             Assert.AreEqual({2, 0, 2, 108, 1}, ClsDb.ExecuteQueryResultTable("SELECT InvoiceInput, InvoiceOutput, InvoiceMaterialUnit, InvoiceNet, (InvoiceNote IS NULL)::int " &
                                                                             "FROM Tb_Material_Invoice_Det WHERE InvoiceId = @0", Id).Rows(0).ItemArray)
             Assert.AreEqual({15, 15}, ClsDb.ExecuteQueryResultTable("SELECT InvoiceTaxValue, (SELECT AddedValue FROM Tb_Material_Invoice_Expenses WHERE InvoiceId = @0) " &
@@ -52,10 +52,10 @@ Partial Public Class StoresTest
 
             ' Browsed back to, the invoice shows its line and expense; a changed count is updated.
             Browse(Frm)
-            Dim Line As DataGridViewRow = CType(C(Frm, "DgvDetails"), DataGridView).Rows(0)
+            Dim Line As DataGridViewRow = CType(FindControl(Frm, "DgvDetails"), DataGridView).Rows(0)
             Assert.AreEqual("P1 Invoice water", Line.Cells("ColMaterial").Value)
             Assert.AreEqual("Carton", Line.Cells("ColUnit").Value)
-            Assert.AreEqual(123, N(C(Frm, "TxtNet").Text))
+            Assert.AreEqual(123, Number(FindControl(Frm, "TxtNet").Text))
             TypeIn(Frm, "ColCount", 3)
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
             Assert.AreEqual({3, 162}, ClsDb.ExecuteQueryResultTable("SELECT InvoiceInput, InvoiceNet FROM Tb_Material_Invoice_Det WHERE InvoiceId = @0", Id).Rows(0).ItemArray)
@@ -68,11 +68,11 @@ Partial Public Class StoresTest
         Using Frm As New FrmMaterialsInvoice(0, 102, New ClsPermission(currentLoginUserId, 7004, currentLoginBranchId))
             Frm.Show()
             Click(Frm, "BtnLast")
-            Dim Line As DataGridViewRow = CType(C(Frm, "DgvDetails"), DataGridView).Rows(0)
+            Dim Line As DataGridViewRow = CType(FindControl(Frm, "DgvDetails"), DataGridView).Rows(0)
             Assert.AreEqual("P1 Invoice water", Line.Cells("ColMaterial").Value)
             Assert.AreEqual(3, Val(Line.Cells("ColCount").Value))
-            Assert.AreEqual(12, Val(C(Frm, "TxtNet").Text))
-            Dim Id As Integer = C(Frm, "BtnSave").Tag
+            Assert.AreEqual(12, Val(FindControl(Frm, "TxtNet").Text))
+            Dim Id As Integer = FindControl(Frm, "BtnSave").Tag
             Assert.AreEqual({"201 12 0", "209 0 12"}, EntryLines(102, Id))
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnDelete")))
             Assert.AreEqual({0, 0}, ClsDb.ExecuteQueryResultTable("SELECT (SELECT count(*) FROM Tb_Material_Invoice_Det WHERE InvoiceId = @0), " &
@@ -81,7 +81,7 @@ Partial Public Class StoresTest
         Assert.AreEqual(36, Balance(Material))
         ' A material a document uses is not deleted.
         Using Chart As Form = OpenChart()
-            Dim Tree As TreeView = C(Chart, "TreMaterials")
+            Dim Tree As TreeView = FindControl(Chart, "TreMaterials")
             Tree.SelectedNode = Tree.Nodes.Find(Material, True)(0)
             StringAssert.Contains(getLanguage(177), Said(Sub() Click(Chart, "BtnDelete")))
             Assert.AreEqual(1, Tree.Nodes.Find(Material, True).Length)
@@ -96,11 +96,11 @@ Partial Public Class StoresTest
         Using Frm As Form = Invoice(101)
             FirstLine(Frm)
             TypeIn(Frm, "ColMaterial", "Discounted tea")
-            Dim Expense As DataGridViewRow = CType(C(Frm, "DgvExpenses"), DataGridView).Rows(0)
+            Dim Expense As DataGridViewRow = CType(FindControl(Frm, "DgvExpenses"), DataGridView).Rows(0)
             Expense.Cells("ColExCurrency").Value = Foreign
             Expense.Cells("ColExDiscount").Value = 5
             Run(Frm, "DgvExpenses_CellEndEdit", Nothing, Nothing)
-            Assert.AreEqual({10, 90}, {N(C(Frm, "TxtDiscountValue").Text), N(C(Frm, "TxtNet").Text)})
+            Assert.AreEqual({10, 90}, {Number(FindControl(Frm, "TxtDiscountValue").Text), Number(FindControl(Frm, "TxtNet").Text)})
         End Using
     End Sub
 
@@ -119,10 +119,10 @@ Partial Public Class StoresTest
         AddMaterial("T1", "Typed nails", AddGroup("T"), 2)
         Using Frm As Form = Invoice(101)
             Application.DoEvents()
-            Typed(C(Frm, "DgvDetails"), "ColMaterial", "Typed nails", "ColCount")
+            Typed(FindControl(Frm, "DgvDetails"), "ColMaterial", "Typed nails", "ColCount")
             Application.DoEvents()
-            Typed(C(Frm, "DgvDetails"), "ColCount", "1000", "ColPrice")
-            Assert.AreEqual(2000, N(C(Frm, "TxtNet").Text))
+            Typed(FindControl(Frm, "DgvDetails"), "ColCount", "1000", "ColPrice")
+            Assert.AreEqual(2000, Number(FindControl(Frm, "TxtNet").Text))
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnSave")))
         End Using
     End Sub
@@ -132,10 +132,10 @@ Partial Public Class StoresTest
     Public Sub ChartSearchWithOneMatchSelectsItsNode()
         Dim Material As Integer = AddMaterial("S1", "Lone search", AddGroup("S"), 0)
         Using Chart As Form = OpenChart()
-            C(Chart, "CmbSearch").Text = "Lone search"
-            KeyPress(C(Chart, "CmbSearch"), ChrW(13))
+            FindControl(Chart, "CmbSearch").Text = "Lone search"
+            KeyPress(FindControl(Chart, "CmbSearch"), ChrW(13))
             Click(Chart, "BtnSearch")
-            Assert.AreEqual(Material, CType(C(Chart, "TreMaterials"), TreeView).SelectedNode?.Tag)
+            Assert.AreEqual(Material, CType(FindControl(Chart, "TreMaterials"), TreeView).SelectedNode?.Tag)
         End Using
     End Sub
 
@@ -144,16 +144,16 @@ Partial Public Class StoresTest
     Public Sub SaleOnAccountShowsTheRemainingAfterThePayment()
         AddMaterial("K1", "Owed tea", AddGroup("K"), 4)
         Using Frm As Form = Invoice(102)
-            CType(C(Frm, "CmbMethod"), ComboBox).SelectedIndex = 3
-            C(Frm, "CmbAccount").Text = "1102"
-            KeyPress(C(Frm, "CmbAccount"), ChrW(13))
+            CType(FindControl(Frm, "CmbMethod"), ComboBox).SelectedIndex = 3
+            FindControl(Frm, "CmbAccount").Text = "1102"
+            KeyPress(FindControl(Frm, "CmbAccount"), ChrW(13))
             FirstLine(Frm)
             TypeIn(Frm, "ColMaterial", "Owed tea")
             TypeIn(Frm, "ColCount", 3)
-            C(Frm, "TxtPayment").Text = "5"
-            Dim Remaining As Double = Val(C(Frm, "TxtAccountBalance").Tag) - 7
-            Assert.AreEqual(Math.Abs(Remaining), N(C(Frm, "TxtRemaining").Text))
-            StringAssert.EndsWith("(" & getLanguage(IIf(Remaining <= 0, 54, 55)) & ")", C(Frm, "Label12").Text)
+            FindControl(Frm, "TxtPayment").Text = "5"
+            Dim Remaining As Double = Val(FindControl(Frm, "TxtAccountBalance").Tag) - 7
+            Assert.AreEqual(Math.Abs(Remaining), Number(FindControl(Frm, "TxtRemaining").Text))
+            StringAssert.EndsWith("(" & getLanguage(IIf(Remaining <= 0, 54, 55)) & ")", FindControl(Frm, "Label12").Text)
         End Using
     End Sub
 
@@ -185,7 +185,7 @@ Partial Public Class StoresTest
         Using Frm As Form = Invoice(102, "MnuLastPurchase")
             FirstLine(Frm)
             TypeIn(Frm, "ColMaterial", "Boxed soap")
-            Assert.AreEqual(2.5, Val(CType(C(Frm, "DgvDetails"), DataGridView).Rows(0).Cells("ColPrice").Value))
+            Assert.AreEqual(2.5, Val(CType(FindControl(Frm, "DgvDetails"), DataGridView).Rows(0).Cells("ColPrice").Value))
         End Using
     End Sub
 
@@ -199,7 +199,7 @@ Partial Public Class StoresTest
             FirstLine(Frm)
             TypeIn(Frm, "ColMaterial", "Imported tea")
             TypeIn(Frm, "ColCount", 3)
-            Assert.AreEqual(24, N(C(Frm, "TxtNet").Text))
+            Assert.AreEqual(24, Number(FindControl(Frm, "TxtNet").Text))
         End Using
     End Sub
 
@@ -213,7 +213,7 @@ Partial Public Class StoresTest
         ' Minimums of 5 set through the balance range of the group.
         Using Range As New FrmMaterialsBalanceRange(Group)
             Range.Show()
-            For Each Row As DataGridViewRow In CType(C(Range, "DgvDetails"), DataGridView).Rows
+            For Each Row As DataGridViewRow In CType(FindControl(Range, "DgvDetails"), DataGridView).Rows
                 Row.Cells("ColMin").Value = 5
             Next
             StringAssert.Contains("2 " & getLanguage(734) & " 2", Said(Sub() Click(Range, "BtnSave")))
@@ -221,8 +221,8 @@ Partial Public Class StoresTest
 
         Using Frm As New FrmMaterialsExceededBalance(New ClsPermission(currentLoginUserId, 7107, currentLoginBranchId))
             Frm.Show()
-            CType(C(Frm, "OptLess"), RadioButton).Checked = True
-            Dim Dgv As DataGridView = C(Frm, "DgvDetails")
+            CType(FindControl(Frm, "OptLess"), RadioButton).Checked = True
+            Dim Dgv As DataGridView = FindControl(Frm, "DgvDetails")
             Click(Frm, "BtnDisplay")
             Dim Until As Date = Now.AddSeconds(20)
             While Dgv.DataSource Is Nothing AndAlso Now < Until
@@ -233,7 +233,7 @@ Partial Public Class StoresTest
             Assert.AreEqual(0, Rows.Select("MaterialId = " & Enough).Length)
             Click(Frm, "BtnPrint")
             Dim Viewer As FrmPrintViewer = Application.OpenForms.OfType(Of FrmPrintViewer).Last
-            Dim Report As Microsoft.Reporting.WinForms.LocalReport = CType(C(Viewer, "RptViewer"), Microsoft.Reporting.WinForms.ReportViewer).LocalReport
+            Dim Report As Microsoft.Reporting.WinForms.LocalReport = CType(FindControl(Viewer, "RptViewer"), Microsoft.Reporting.WinForms.ReportViewer).LocalReport
             Assert.AreSame(Rows, Report.DataSources(0).Value)
             Viewer.Close()
         End Using
@@ -297,7 +297,7 @@ Partial Public Class StoresTest
 
     ' A first line in the details, in the first store of the branch.
     Private Sub FirstLine(ByVal Frm As Form)
-        Dim Dgv As DataGridView = C(Frm, "DgvDetails")
+        Dim Dgv As DataGridView = FindControl(Frm, "DgvDetails")
         Dgv.Rows.Add()
         Dgv.Rows(0).Cells("ColStore").Value = CType(Dgv.Columns("ColStore"), DataGridViewComboBoxColumn).DataSource.Rows(0)("Id")
     End Sub
@@ -313,7 +313,7 @@ Partial Public Class StoresTest
     ' Puts the text into the cell of the first line and ends the edit as the grid does when the
     ' text is typed, which runs the form's handlers.
     Private Sub TypeIn(ByVal Frm As Form, ByVal Column As String, ByVal Text As String)
-        Dim Dgv As DataGridView = C(Frm, "DgvDetails")
+        Dim Dgv As DataGridView = FindControl(Frm, "DgvDetails")
         Dgv.CurrentCell = Dgv.Rows(0).Cells(Column)
         Dgv.CurrentCell.Value = Text
         GetType(DataGridView).GetMethod("OnCellEndEdit", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Dgv, {New DataGridViewCellEventArgs(Dgv.CurrentCell.ColumnIndex, 0)})

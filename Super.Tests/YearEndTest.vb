@@ -44,8 +44,8 @@ Public Class YearEndTest
         Dim Entries As Object = Value("SELECT count(*) FROM Tb_AccEntry")
         Using Frm As New FrmBackup
             Frm.Show()
-            C(Frm, "txtFileName").Text = Folder
-            C(Frm, "BtnBackup").Enabled = True
+            FindControl(Frm, "txtFileName").Text = Folder
+            FindControl(Frm, "BtnBackup").Enabled = True
             StringAssert.Contains(getLanguage(698), Said(Sub() Click(Frm, "BtnBackup")))
         End Using
         Dim Backup As String = Directory.GetFiles(Folder, "*.bak").Single
@@ -55,8 +55,8 @@ Public Class YearEndTest
         Assert.Greater(ClsDbManagement.VerifybackupToDataTable(Backup).Rows.Count, 0)
         Using Frm As New FrmRetoreBackup
             Frm.Show()
-            C(Frm, "txtFileName").Text = Backup
-            C(Frm, "BtnRestore").Enabled = True
+            FindControl(Frm, "txtFileName").Text = Backup
+            FindControl(Frm, "BtnRestore").Enabled = True
             StringAssert.Contains(getLanguage(699), Said(Sub() Click(Frm, "BtnRestore")))
         End Using
         Assert.AreEqual(Entries, Value("SELECT count(*) FROM Tb_AccEntry"))
@@ -69,16 +69,16 @@ Public Class YearEndTest
     Public Sub BackupIsLockedUntilAFolderIsKnownAndRestoreUntilABackupIsVerified()
         Using Frm As New FrmBackup
             Frm.Show()
-            Assert.AreEqual({False, False, False}, {C(Frm, "BtnBackup").Enabled, C(Frm, "txtFileName_2").Enabled, C(Frm, "btnAdd_2").Enabled})
+            Assert.AreEqual({False, False, False}, {FindControl(Frm, "BtnBackup").Enabled, FindControl(Frm, "txtFileName_2").Enabled, FindControl(Frm, "btnAdd_2").Enabled})
         End Using
         ClsDb.ExecuteNonQuery("UPDATE Tb_Options SET BackupPath_1 = @0", Folder)
         Using Frm As New FrmBackup
             Frm.Show()
-            Assert.AreEqual({True, True, True}, {C(Frm, "BtnBackup").Enabled, C(Frm, "txtFileName_2").Enabled, C(Frm, "btnAdd_2").Enabled})
+            Assert.AreEqual({True, True, True}, {FindControl(Frm, "BtnBackup").Enabled, FindControl(Frm, "txtFileName_2").Enabled, FindControl(Frm, "btnAdd_2").Enabled})
         End Using
         Using Frm As New FrmRetoreBackup
             Frm.Show()
-            Assert.IsFalse(C(Frm, "BtnRestore").Enabled)
+            Assert.IsFalse(FindControl(Frm, "BtnRestore").Enabled)
         End Using
     End Sub
 
@@ -92,27 +92,27 @@ Public Class YearEndTest
         Using Frm As New FrmCloseFile
             Frm.Show()
             Assert.AreEqual("", Said(Sub() Click(Frm, "BtnNext")))
-            CType(C(Frm, "CmbAccountCapital"), ComboBox).SelectedValue = 205
-            CType(C(Frm, "CmbAccountCutting"), ComboBox).SelectedValue = 207
-            CType(C(Frm, "CmbAccountStoreMaterials"), ComboBox).SelectedValue = 212
+            CType(FindControl(Frm, "CmbAccountCapital"), ComboBox).SelectedValue = 205
+            CType(FindControl(Frm, "CmbAccountCutting"), ComboBox).SelectedValue = 207
+            CType(FindControl(Frm, "CmbAccountStoreMaterials"), ComboBox).SelectedValue = 212
             Assert.AreEqual("", Said(Sub() Click(Frm, "BtnNext")))
             ' The closing entry of the main currency takes the sales into the cutting account.
-            Dim Entry As DataGridView = C(Frm, "DgvEntry1")
-            Assert.IsTrue(Entry.Rows.Cast(Of DataGridViewRow).Any(Function(r) r.Cells(2).Tag = 209 AndAlso N(r.Cells(0).Value) >= 9000))
+            Dim Entry As DataGridView = FindControl(Frm, "DgvEntry1")
+            Assert.IsTrue(Entry.Rows.Cast(Of DataGridViewRow).Any(Function(r) r.Cells(2).Tag = 209 AndAlso Number(r.Cells(0).Value) >= 9000))
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnInsertEntry")))
             Assert.AreEqual(0, Value("SELECT count(*) FROM (SELECT 1 FROM Viw_AccLines WHERE Account_ID IN (SELECT ID FROM Viw_AccountsIncome) " &
                                    "GROUP BY Account_ID, Currency_ID HAVING sum(Debit - Credit) <> 0) x"))
             ' The revaluation: the 100 bought at 1400 are worth 1500 now, at least that profit goes to the capital.
             StringAssert.Contains(getLanguage(170), Said(Sub() Click(Frm, "BtnInsertCutting")))
             Assert.AreEqual(0, Value("SELECT COALESCE(sum(Debit - Credit), 0) FROM Viw_AccLines WHERE Account_ID = 207 AND Currency_ID = @0", Usd))
-            C(Frm, "TxtFileName").Text = currentDatabase & "_next"
-            C(Frm, "TxtFilePath").Text = Folder
+            FindControl(Frm, "TxtFileName").Text = currentDatabase & "_next"
+            FindControl(Frm, "TxtFilePath").Text = Folder
             Assert.AreEqual("", Said(Sub() Click(Frm, "BtnNext")))
             Spr = Path.Combine(Folder, currentDatabase & "_next", currentDatabase & "_next.spr")
             Made.Add(currentDatabase & "_next")
             Assert.AreEqual("", Said(Sub() Click(Frm, "BtnRotate")))
             Pump(Function() File.Exists(Spr) AndAlso ClsDb.ConnectionData.Database = currentDatabase)
-            Assert.AreEqual(getLanguage(170), C(Frm, "Label22").Text)
+            Assert.AreEqual(getLanguage(170), FindControl(Frm, "Label22").Text)
         End Using
 
         ' The first-time goods the new year posts for the stock of the stores left aside.
@@ -129,8 +129,8 @@ Public Class YearEndTest
         Assert.AreEqual(0, Value("SELECT count(*) FROM (SELECT 1 FROM Viw_AccLines GROUP BY Currency_ID HAVING sum(Debit - Credit) <> 0) x"))
         Using Frm As New FrmLogin
             Frm.Show()
-            C(Frm, "TxtLoginName").Text = TestCompany.AdminName
-            C(Frm, "TxtLoginPassword").Text = TestCompany.AdminPassword
+            FindControl(Frm, "TxtLoginName").Text = TestCompany.AdminName
+            FindControl(Frm, "TxtLoginPassword").Text = TestCompany.AdminPassword
             Assert.AreEqual("", Said(Sub() Click(Frm, "BtnLogin")))
             Assert.IsTrue(Frm.IsDisposed)
         End Using
@@ -146,10 +146,10 @@ Public Class YearEndTest
         Dim Old As DataTable = ClsDb.ExecuteQueryResultTable(Balances)
         Said(AddressOf TestCompany.Forms.FrmMain.MnuAccountsRotateDb.PerformClick)
         Using Frm As Form = TestCompany.Forms.FrmMain.MdiChildren.OfType(Of FrmCreateFileMoveNewDb).Single
-            C(Frm, "txtBackupPath").Text = Folder
-            C(Frm, "TxtFileName").Text = currentDatabase & "_moved"
-            C(Frm, "TxtFilePath").Text = Folder
-            C(Frm, "TxtNote").Text = "Opening"
+            FindControl(Frm, "txtBackupPath").Text = Folder
+            FindControl(Frm, "TxtFileName").Text = currentDatabase & "_moved"
+            FindControl(Frm, "TxtFilePath").Text = Folder
+            FindControl(Frm, "TxtNote").Text = "Opening"
             Made.Add(currentDatabase & "_moved")
             Said(Sub() GetType(FrmCreateFileMoveNewDb).GetMethod("RadWizardCycle_Finish", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Frm, {Nothing, EventArgs.Empty}))
         End Using
@@ -170,12 +170,12 @@ Public Class YearEndTest
         Using Frm As New FrmCloseFile
             Frm.Show()
             StringAssert.Contains(getLanguage(346), Said(Sub() Click(Frm, "BtnNext")))
-            Assert.AreEqual(0, CType(C(Frm, "TabWizard"), TabControl).SelectedIndex)
+            Assert.AreEqual(0, CType(FindControl(Frm, "TabWizard"), TabControl).SelectedIndex)
         End Using
         Using Frm As New FrmCreateFileMoveNewDb
             Frm.Show()
-            Assert.AreEqual(1, CType(C(Frm, "DGEntitiesON2"), DataGridView).Rows(0).Cells("ColCount").Value)
-            Assert.AreEqual(1, CType(C(Frm, "DGRemittNonApprove"), DataGridView).Rows(0).Cells("Col1Count").Value)
+            Assert.AreEqual(1, CType(FindControl(Frm, "DGEntitiesON2"), DataGridView).Rows(0).Cells("ColCount").Value)
+            Assert.AreEqual(1, CType(FindControl(Frm, "DGRemittNonApprove"), DataGridView).Rows(0).Cells("Col1Count").Value)
         End Using
     End Sub
 
