@@ -8,6 +8,7 @@ Public Class FrmCarsExpense
     Private ReadMoveId As Long = 0
     Private GalleryIds As List(Of Long)
     Private dateTime As Date
+    Private RecordToolTip As New ToolTip
 
     Public Sub New(ByVal Id As Long, ByVal Perm As ClsPermission)
         InitializeComponent()
@@ -118,6 +119,7 @@ Public Class FrmCarsExpense
             DR.Close()
             SumRecords()
         Else
+            If DR IsNot Nothing Then DR.Close()
             MsgBox(getLanguage(178), vbExclamation + msgBoxAlignment(), getLanguage(161))
             ' When the voucher can't be read, this falls back to the last record. If that is the
             ' record that just failed, a new voucher is started instead, so the retry cannot loop.
@@ -127,6 +129,7 @@ Public Class FrmCarsExpense
                 ReadMoveId = 0
                 Call ReadData()
             Else
+                ReadMoveId = 0
                 Call BtnNew_Click(Nothing, Nothing)
             End If
         End If
@@ -197,10 +200,9 @@ Public Class FrmCarsExpense
         ' The Save label depends on whether a stored voucher is shown.
         BtnSave.Text = IIf(BtnNew.Enabled, getLanguage(51), getLanguage(48))
         BtnLock.Text = IIf(BtnLock.Tag, getLanguage(348), getLanguage(347))
-        Dim ToolTip As New ToolTip
-        ToolTip.RemoveAll()
+        RecordToolTip.RemoveAll()
         ' The record-number box's tooltip shows the voucher's database id.
-        ToolTip.SetToolTip(TxtRecordNum, BtnSave.Tag)
+        RecordToolTip.SetToolTip(TxtRecordNum, BtnSave.Tag)
     End Sub
 
     ''' <summary>
@@ -279,6 +281,7 @@ Public Class FrmCarsExpense
             End If
         End If
         ' The form is disposed on every close that isn't cancelled.
+        RecordToolTip.Dispose()
         MyBase.Dispose()
     End Sub
 
@@ -442,6 +445,7 @@ Public Class FrmCarsExpense
             If Val(DgvDetails.Rows(e.RowIndex).Cells("ColProperties").Tag) > 0 Then
                 Dim Form As New FrmCarProperties(Val(DgvDetails.Rows(e.RowIndex).Cells("ColProperties").Tag))
                 Form.ShowDialog()
+                Form.Dispose()
             End If
         End If
     End Sub
@@ -465,6 +469,7 @@ Public Class FrmCarsExpense
                     DgvDetails.CurrentCell.Value = ""
                     DgvDetails.CurrentCell.Tag = 0
                     DgvDetails.Rows(e.RowIndex).Tag = 0
+                    DgvDetails.Rows(e.RowIndex).Cells("ColProperties").Tag = 0
                     Exit Sub
                 Else
                     ' The row Tag holds the card cost, purchase price plus expenses so far, which
@@ -476,6 +481,7 @@ Public Class FrmCarsExpense
             Else
                 DgvDetails.CurrentCell.Value = ""
                 DgvDetails.CurrentCell.Tag = 0
+                DgvDetails.Rows(e.RowIndex).Cells("ColProperties").Tag = 0
             End If
         ElseIf DgvDetails.Columns(e.ColumnIndex) Is ColCostCenter Then
             FrmCostCentersSearch.TextSearch = DgvDetails.CurrentCell.Value
@@ -502,6 +508,8 @@ Public Class FrmCarsExpense
         ' Only text columns reach DirectCast; ColType edits in a ComboBox and would not cast to
         ' TextBox.
         If DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColCar Or DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColAmount Or DgvDetails.Columns(DgvDetails.CurrentCell.ColumnIndex) Is ColCostCenter Then
+            RemoveHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
+            RemoveHandler DirectCast(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
             AddHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf TextColumn_KeyPress
             AddHandler DirectCast(e.Control, TextBox).TextChanged, AddressOf TextColumn_TextChanged
         End If
@@ -609,7 +617,7 @@ Public Class FrmCarsExpense
         If Not CheckActiveAndCountEntries() Then Exit Sub
         ' With option 8 off, the entry-time check runs only when the date differs from the one
         ' loaded in ReadData.
-        If Not ClsOption.GetOptionScalar(8) Then If Not dateTime = DtpDate.Value Then ClsDb.CheckLastTimeEntryOfDay(DtpDate.Value)
+        If Not ClsOption.GetOptionScalar(OptionField.Allow_Change_Datime_Of_The_Payment_Entry) Then If Not dateTime = DtpDate.Value Then ClsDb.CheckLastTimeEntryOfDay(DtpDate.Value)
         If Not Permission.GetPermissionExceedDateDaily(DtpDate.Value) Then Exit Sub
         If CmbMethod.SelectedIndex = 2 AndAlso CheckData.CheckNo.Trim.Length = 0 Then
             MsgBox(getLanguage(357), vbExclamation + msgBoxAlignment(), getLanguage(161))

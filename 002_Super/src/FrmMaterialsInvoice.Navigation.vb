@@ -1,6 +1,8 @@
 Partial Public Class FrmMaterialsInvoice
     Inherits System.Windows.Forms.Form
 
+    Private ReadOnly RecordNumToolTip As New ToolTip
+
     Public Sub showInvoiceProfit()
 
         Try
@@ -156,8 +158,8 @@ Partial Public Class FrmMaterialsInvoice
 
             Dim _MaterialRows As DataTable = ClsDb.ExecuteQueryResultTable(
                     "SELECT dbo.F_GetBalanceMaterial(" & Val(DgvDetails.Rows(RowIndex).Cells("ColMaterial").Tag) & ", " & UnitIndex & ", " & DgvDetails.Rows(RowIndex).Cells("ColStore").Value & ") Balance, " &
-                            "dbo.F_GetLastPriceMaterial(" & Val(DgvDetails.Rows(RowIndex).Cells("ColMaterial").Tag) & ", " & UnitIndex & ", 0, " & CmbCurrency.SelectedValue & ", " & currentLoginBranchId & ", '" & DtpDate.Value.ToString("yyyy/MM/dd") & "', 0) LastPrice, " &
-                            "dbo.F_GetAveragePriceMaterial(" & Val(DgvDetails.Rows(RowIndex).Cells("ColMaterial").Tag) & ", " & UnitIndex & ", 0, " & CmbCurrency.SelectedValue & ", " & currentLoginBranchId & ", '" & DtpDate.Value.ToString("yyyy/MM/dd") & "') AveragePrice")
+                            "dbo.F_GetLastPriceMaterial(" & Val(DgvDetails.Rows(RowIndex).Cells("ColMaterial").Tag) & ", " & UnitIndex & ", 0, " & CmbCurrency.SelectedValue & ", " & currentLoginBranchId & ", '" & DtpDate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) & "', 0) LastPrice, " &
+                            "dbo.F_GetAveragePriceMaterial(" & Val(DgvDetails.Rows(RowIndex).Cells("ColMaterial").Tag) & ", " & UnitIndex & ", 0, " & CmbCurrency.SelectedValue & ", " & currentLoginBranchId & ", '" & DtpDate.Value.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) & "') AveragePrice")
 
             ' The header shows the balance in the row's store and, unless hidden by the menu, the
             ' last purchase price.
@@ -223,9 +225,8 @@ Partial Public Class FrmMaterialsInvoice
         BtnSave.Text = IIf(BtnNew.Enabled, getLanguage(51), getLanguage(48))
         BtnLock.Text = IIf(CBool(BtnLock.Tag), getLanguage(348), getLanguage(347))
 
-        Dim TooL As New ToolTip
-        TooL.RemoveAll()
-        TooL.SetToolTip(TxtRecordNum, BtnSave.Tag)
+        RecordNumToolTip.RemoveAll()
+        RecordNumToolTip.SetToolTip(TxtRecordNum, BtnSave.Tag)
 
     End Sub
 
@@ -318,6 +319,7 @@ Partial Public Class FrmMaterialsInvoice
         End If
         ' Disposing here also closes the form when this is called directly from the Escape
         ' handler.
+        RecordNumToolTip.Dispose()
         Me.Dispose()
     End Sub
 

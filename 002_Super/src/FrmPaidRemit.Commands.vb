@@ -83,12 +83,13 @@ Partial Public Class FrmPaidRemit
         frmRptViewer.RptViewer.LocalReport.ReportPath = pathReport
         frmRptViewer.RptViewer.RefreshReport()
 
-        ' Option 6 chooses between a preview window and printing straight to the configured
+        ' The option chooses between a preview window and printing straight to the configured
         ' printer.
-        If ClsOption.GetOptionScalar(6) Then
+        If ClsOption.GetOptionScalar(IntOption.ShowDialog) Then
             frmRptViewer.Show()
         Else
             ClsReport.PrintReport(frmRptViewer.RptViewer.LocalReport, ClsSetting.PrinterName)
+            frmRptViewer.Dispose()
         End If
 
         frmRptViewer = Nothing
@@ -189,6 +190,7 @@ Partial Public Class FrmPaidRemit
             CmbReceiver.Focus()
             EnabledState()
         End If
+        FrmSearch.Dispose()
     End Sub
     Private Sub FillBaseData()
 
