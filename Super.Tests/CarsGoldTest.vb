@@ -9,7 +9,7 @@ Public Class CarsGoldTest
     Private Gallery, Group, Car, Card1, Card2, CarSold, Card3, Type1, Type2, Ring, Chain As Integer
 
     <OneTimeSetUp>
-    Public Sub Rows()
+    Public Sub AddCarsAndGold()
         If Not TestCompany.Forms.FrmMain.Controls.ContainsKey("ToolStripBar") Then TestCompany.Forms.FrmMain.CreateControlsForToolsbar()
         Gallery = Value("INSERT INTO Tb_Gallery (GalleryName, BranchId) VALUES ('G1', @0) RETURNING Id", currentLoginBranchId)
         Group = Value("INSERT INTO Tb_Car (CarNo, CarName, CarParent, CarLevel) VALUES ('T', 'Toyota', 0, 1) RETURNING Id")
