@@ -100,7 +100,18 @@ Public Class FrmMaterialsExceededBalance
                                                                     ' bound.
                                                                     Me.Controls.RemoveByKey("waitPanal")
                                                                 End Sub)
-                                                      Catch ex As InvalidOperationException
+                                                      Catch ex As Exception
+                                                      ' On failure the wait panel stays and its title shows
+                                                      ' message 1009 in red.
+                                                      Try
+                                                      Me.Invoke(Sub()
+                                                                    If Me.Controls.Find("waitTitle", True).Length > 0 Then
+                                                                        Me.Controls.Find("waitTitle", True)(0).Text = getLanguage(1009)
+                                                                        Me.Controls.Find("waitTitle", True)(0).ForeColor = colorRed
+                                                                    End If
+                                                                End Sub)
+                                                      Catch ex2 As InvalidOperationException
+                                                      End Try
                                                       End Try
                                                   End Sub))
             thr.Start()
